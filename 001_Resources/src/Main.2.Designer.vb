@@ -1,0 +1,52 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ts As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsc As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents pBody As System.Windows.Forms.Panel
+    Friend WithEvents lSubject As System.Windows.Forms.Label
+    Friend WithEvents pHTMLToolbar As System.Windows.Forms.Panel
+    Friend WithEvents bImg As System.Windows.Forms.Button
+    Friend WithEvents bLink As System.Windows.Forms.Button
+    Friend WithEvents bRLink As System.Windows.Forms.Button
+    Friend WithEvents bRight As System.Windows.Forms.Button
+    Friend WithEvents bLeft As System.Windows.Forms.Button
+    Friend WithEvents bCenter As System.Windows.Forms.Button
+    Friend WithEvents bInc As System.Windows.Forms.Button
+    Friend WithEvents bSymbol As System.Windows.Forms.Button
+    Friend WithEvents bNum As System.Windows.Forms.Button
+    Friend WithEvents bDec As System.Windows.Forms.Button
+    Friend WithEvents bBack As System.Windows.Forms.Button
+    Friend WithEvents bUnderline As System.Windows.Forms.Button
+    Friend WithEvents bFore As System.Windows.Forms.Button
+    Friend WithEvents bItalic As System.Windows.Forms.Button
+    Friend WithEvents cbFontSize As System.Windows.Forms.ComboBox
+    Friend WithEvents cbFontName As System.Windows.Forms.ComboBox
+    Friend WithEvents bBold As System.Windows.Forms.Button
+    Friend WithEvents tcR As System.Windows.Forms.TabControl
+    Friend WithEvents tpDesign As System.Windows.Forms.TabPage
+    Friend WithEvents wbDesign As System.Windows.Forms.WebBrowser
+    Friend WithEvents tpSource As System.Windows.Forms.TabPage
+    Friend WithEvents tbSource As System.Windows.Forms.TextBox
+    Friend WithEvents tpPreview As System.Windows.Forms.TabPage
+    Friend WithEvents wbPreview As System.Windows.Forms.WebBrowser
+    Friend WithEvents tbBody As System.Windows.Forms.TextBox
+    Friend WithEvents pColor As System.Windows.Forms.Panel
+    Friend WithEvents lMore As System.Windows.Forms.Label
+    Friend WithEvents lWh As System.Windows.Forms.Label
+    Friend WithEvents lAq As System.Windows.Forms.Label
+    Friend WithEvents lFu As System.Windows.Forms.Label
+    Friend WithEvents lBlu As System.Windows.Forms.Label
+    Friend WithEvents lYe As System.Windows.Forms.Label
+    Friend WithEvents lLi As System.Windows.Forms.Label
+    Friend WithEvents lRe As System.Windows.Forms.Label
+    Friend WithEvents lSi As System.Windows.Forms.Label
+    Friend WithEvents lGra As System.Windows.Forms.Label
+    Friend WithEvents lTe As System.Windows.Forms.Label
+    Friend WithEvents lPu As System.Windows.Forms.Label
+    Friend WithEvents lNa As System.Windows.Forms.Label
+    Friend WithEvents lOl As System.Windows.Forms.Label
+    Friend WithEvents lGr As System.Windows.Forms.Label
+    Friend WithEvents lMa As System.Windows.Forms.Label
+    Friend WithEvents lBl As System.Windows.Forms.Label
+End Class

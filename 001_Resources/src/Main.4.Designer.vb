@@ -1,0 +1,55 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pInputRecButtonsBCC As Panel
+    Friend WithEvents bSaveRecBCC As Button
+    Friend WithEvents bSelRecBCC As Button
+    Friend WithEvents bClsRecBCC As Button
+    Friend WithEvents pUseFileButtonsBCC As Panel
+    Friend WithEvents bViewRecFileBCC As Button
+    Friend WithEvents bSelRecFileBCC As Button
+    Friend WithEvents lRecFileBCC As Label
+    Friend WithEvents lBCC As Label
+    Friend WithEvents tlvTemps As TSSFL.UIControl.TListView
+    Friend WithEvents chName As ColumnHeader
+    Friend WithEvents pTemps As Panel
+    Friend WithEvents bRename As Button
+    Friend WithEvents bAdd As Button
+    Friend WithEvents bRemove As Button
+    Friend WithEvents tsddbSave As ToolStripDropDownButton
+    Friend WithEvents tsmiSave As ToolStripMenuItem
+    Friend WithEvents tsmiSaveAs As ToolStripMenuItem
+    Friend WithEvents lTL As Label
+    Friend WithEvents pSche As Panel
+    Friend WithEvents lSche As Label
+    Friend WithEvents bDelS As Button
+    Friend WithEvents bAddS As Button
+    Friend WithEvents bClsS As Button
+    Friend WithEvents tlvSche As TSSFL.UIControl.TListView
+    Friend WithEvents chType As ColumnHeader
+    Friend WithEvents chTime As ColumnHeader
+    Friend WithEvents tsddbToggle As ToolStripDropDownButton
+    Friend WithEvents tsmiTemps As ToolStripMenuItem
+    Friend WithEvents tsmiSche As ToolStripMenuItem
+    Friend WithEvents tsmiHeader As ToolStripMenuItem
+    Friend WithEvents tsmiContent As ToolStripMenuItem
+    Friend WithEvents tsmiLeft As ToolStripMenuItem
+    Friend WithEvents tsmiRight As ToolStripMenuItem
+    Friend WithEvents chRepeat As ColumnHeader
+    Friend WithEvents lDT As Label
+    Friend WithEvents dtpT As DateTimePicker
+    Friend WithEvents dtpD As DateTimePicker
+    Friend WithEvents rbCustom As RadioButton
+    Friend WithEvents rbActual As RadioButton
+    Friend WithEvents cbOBO As CheckBox
+    Friend WithEvents ni As NotifyIcon
+    Friend WithEvents tStart As Timer
+    Friend WithEvents bClsFileBCC As Button
+    Friend WithEvents bClsFileCC As Button
+    Friend WithEvents bClsFileTo As Button
+    Friend WithEvents bHelpTime As Button
+    Friend WithEvents pQueue As Panel
+    Friend WithEvents lQueue As Label
+    Friend WithEvents bDelQ As Button
+    Friend WithEvents bClsQ As Button
+End Class

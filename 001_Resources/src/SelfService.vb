@@ -1,0 +1,1304 @@
+Imports System.IO
+Imports System.Text
+Imports Ionic.Zip
+Imports Starksoft.Net.Proxy
+Imports TSSFL.Net.Mail
+Imports TSSFL.Utility
+
+Module SelfService
+    Public Function TestSMTP(ByVal smtpAcc As String, Optional ByVal proxy As String = "") As Boolean
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim selSMTPInfo As Xml.XmlNode, conn As SMTP
+        Dim defProxies() As String
+        Dim result As Boolean = False
+        selSMTPInfo = DataService.QuerySMTP(smtpAcc)
+        If selSMTPInfo Is Nothing Then
+            Return False
+        End If
+        conn = New SMTP
+        Select Case selSMTPInfo.Attributes("protocol").Value
+            Case "N"
+                conn.Protocol = SecureProtocol.Normal
+            Case "S"
+                conn.Protocol = SecureProtocol.SSL
+            Case "T"
+                conn.Protocol = SecureProtocol.TLS
+        End Select
+
+        If proxy.Length > 0 Then
+            defProxies = Split(proxy, vbTab)
+            Dim selProxyInfo As Xml.XmlNode
+            selProxyInfo = DataService.QueryProxy(defProxies(0), defProxies(1), defProxies(2))
+            If selProxyInfo Is Nothing Then
+                GoTo speedit
+            End If
+            conn.ProxyHost = selProxyInfo.Attributes("server").Value
+            conn.ProxyPort = CInt(selProxyInfo.Attributes("port").Value)
+            conn.ProxyProtocol = IIf(selProxyInfo.Attributes("protocol").Value = "s5", ProxyType.Socks5, ProxyType.Http)
+            If selProxyInfo.Attributes("auth").Value = "Y" Then
+                conn.ProxyUser = selProxyInfo.Attributes("user").Value
+                conn.ProxyPasswd = Encoding.UTF8.GetString(Convert.FromBase64String(selProxyInfo.Attributes("passwd").Value))
+            End If
+        End If
+
+        If selSMTPInfo.Attributes("auth").Value = "Y" Then
+            conn.SMTPUser = selSMTPInfo.Attributes("user").Value
+            conn.SMTPPasswd = Encoding.UTF8.GetString(Convert.FromBase64String(selSMTPInfo.Attributes("passwd").Value))
+        End If
+
+        If conn.Connect(selSMTPInfo.Attributes("server").Value, CInt(selSMTPInfo.Attributes("port").Value)) = False Then GoTo speedit
+
+        If conn.TestLogon() = True Then result = True
+
+speedit:
+        conn = Nothing
+        Return result
+    End Function
+    Public Function TestProxy(server As String, port As String, user As String) As Boolean
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim selProxyInfo As Xml.XmlNode, conn As SMTP
+        selProxyInfo = DataService.QueryProxy(server, port, user)
+        If selProxyInfo Is Nothing Then
+            Return False
+        End If
+        conn = New SMTP
+        Dim result As Boolean = False
+        conn.Protocol = SecureProtocol.Normal
+        conn.ProxyHost = server
+        conn.ProxyPort = CInt(port)
+        conn.ProxyProtocol = IIf(selProxyInfo.Attributes("protocol").Value = "s5", ProxyType.Socks5, ProxyType.Http)
+        If selProxyInfo.Attributes("auth").Value = "Y" Then
+            conn.ProxyUser = selProxyInfo.Attributes("user").Value
+            conn.ProxyPasswd = Encoding.UTF8.GetString(Convert.FromBase64String(selProxyInfo.Attributes("passwd").Value))
+        End If
+
+        If conn.Connect(My.Settings.u_server, 80) = True Then result = True
+        conn.Disconnect()
+        conn = Nothing
+
+        Return result
+    End Function
+    Public Sub InitSettings()
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        My.Settings.useProxy = False
+        My.Settings.addSign = True
+        My.Settings.defFont = "Verdana"
+        My.Settings.defSize = "10"
+        My.Settings.defMailType = "P"
+        My.Settings.emptyFolder = False
+        My.Settings.startPos = "M"
+        My.Settings.resendInterval = 26
+        My.Settings.resendTimes = 1
+        My.Settings.failedInterval = 60
+        My.Settings.failedTimes = 1
+        My.Settings.oboInterval = 0
+        My.Settings.maxThreads = 5
+        My.Settings.getCopy = False
+        My.Settings.showExample = True
+        My.Settings.expirationNotice = False
+        My.Settings.noticeAdvance = 6
+        My.Settings.noticeEmail = ""
+        My.Settings.Save()
+    End Sub
+    Public Function SelRecFile() As String
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim OpenFileDialog1 As New OpenFileDialog
+        Dim selectedFileName As String = String.Empty
+        If My.Settings.showExample = True Then
+            If RecFileExamples.ShowDialog() <> DialogResult.OK Then Return ""
+        End If
+        OpenFileDialog1.Filter = Nosa("ams_filter")
+
+        OpenFileDialog1.Multiselect = False
+        OpenFileDialog1.ShowDialog()
+        selectedFileName = OpenFileDialog1.FileName
+        If selectedFileName.Length < 1 Then Return ""
+
+        Return selectedFileName
+    End Function
+    Public Function CheckGetRecip(ByVal recip As String) As System.Net.Mail.MailAddress
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim mailrecip As System.Net.Mail.MailAddress
+        Dim trimmedRecip As String = recip.Trim
+        Dim ptr As Integer = trimmedRecip.IndexOf("<")
+        If ptr > 0 Then
+            If trimmedRecip.Substring(trimmedRecip.Length - 1, 1) = ">" Then
+                If TMailMessage.CheckEmailAddress(trimmedRecip.Substring(ptr + 1, trimmedRecip.Length - ptr - 2)) = True Then
+                    mailrecip = New System.Net.Mail.MailAddress( _
+                        trimmedRecip.Substring(ptr + 1, trimmedRecip.Length - ptr - 2), _
+                        trimmedRecip.Substring(0, ptr).Trim)
+                End If
+            Else
+                Exit Function
+            End If
+        Else
+            If TMailMessage.CheckEmailAddress(trimmedRecip) = True Then
+                mailrecip = New System.Net.Mail.MailAddress(trimmedRecip)
+            End If
+        End If
+        Return mailrecip
+    End Function
+    Public Function CheckTemplate() As Boolean
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim toExist As Boolean = False
+        Declarer.checkingTemplate = True
+        With Main
+            Dim macr As System.Net.Mail.MailAddress
+            macTo = New TSSFL.Net.Mail.TMailAddressCollection
+            macCC = New TSSFL.Net.Mail.TMailAddressCollection
+            macBCC = New TSSFL.Net.Mail.TMailAddressCollection
+            Dim cnt As Integer
+            If .rbRecs.Checked = True Then
+                ReadRecipientsFromStr(.tbTo.Text, macTo, True)
+                .tbTo.Text = ""
+                For Each macr In macTo
+                    If macr.DisplayName.Trim.Length > 0 Then
+                        .tbTo.Text += macr.DisplayName & " <" & macr.Address & ">,"
+                    Else
+                        .tbTo.Text += macr.Address & ","
+                    End If
+                Next
+                If .tbTo.Text.Length > 0 Then
+                    If .tbTo.Text.Substring(.tbTo.Text.Length - 1, 1) = "," Then
+                        .tbTo.Text = .tbTo.Text.Substring(0, .tbTo.Text.Length - 1)
+                    End If
+                End If
+            End If
+            If .rbRecsCC.Checked = True Then
+                ReadRecipientsFromStr(.tbCC.Text, macCC, True)
+                .tbCC.Text = ""
+                cnt = macCC.Count - 1
+                For j As Integer = cnt To 0 Step -1
+                    If macTo.Contains(macCC(j)) Then
+                        macCC.RemoveAt(j)
+                    Else
+                        If macCC(j).DisplayName.Trim.Length > 0 Then
+                            .tbCC.Text += macCC(j).DisplayName & " <" & macCC(j).Address & ">,"
+                        Else
+                            .tbCC.Text += macCC(j).Address & ","
+                        End If
+                    End If
+                Next
+                If .tbCC.Text.Length > 0 Then
+                    If .tbCC.Text.Substring(.tbCC.Text.Length - 1, 1) = "," Then
+                        .tbCC.Text = .tbCC.Text.Substring(0, .tbCC.Text.Length - 1)
+                    End If
+                End If
+            End If
+            If .rbRecsBCC.Checked = True Then
+                ReadRecipientsFromStr(.tbBCC.Text, macBCC, True)
+                .tbBCC.Text = ""
+                cnt = macBCC.Count - 1
+                For j As Integer = cnt To 0 Step -1
+                    If macTo.Contains(macBCC(j)) OrElse macCC.Contains(macBCC(j)) Then
+                        macBCC.RemoveAt(j)
+                    Else
+                        If macBCC(j).DisplayName.Trim.Length > 0 Then
+                            .tbBCC.Text += macBCC(j).DisplayName & " <" & macBCC(j).Address & ">,"
+                        Else
+                            .tbBCC.Text += macBCC(j).Address & ","
+                        End If
+                    End If
+                Next
+                If .tbBCC.Text.Length > 0 Then
+                    If .tbBCC.Text.Substring(.tbBCC.Text.Length - 1, 1) = "," Then
+                        .tbBCC.Text = .tbBCC.Text.Substring(0, .tbBCC.Text.Length - 1)
+                    End If
+                End If
+            End If
+            If .rbFile.Checked = True Then
+                If FileIO.FileSystem.FileExists(.lRecFileTo.Text) = True Then
+                    toExist = True
+                    GoTo byesomeone
+                Else
+                    GoTo checkRecCC
+                End If
+            Else
+                If .tbTo.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+            End If
+checkRecCC:
+            If .rbFileCC.Checked = True Then
+                If FileIO.FileSystem.FileExists(.lRecFileCC.Text) = True Then
+                    toExist = True
+                    GoTo byesomeone
+                Else
+                    GoTo checkRecBCC
+                End If
+            Else
+                If .tbCC.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+            End If
+checkRecBCC:
+            If .rbFileBCC.Checked = True Then
+                If FileIO.FileSystem.FileExists(.lRecFileBCC.Text) = True Then
+                    toExist = True
+                    GoTo byesomeone
+                Else
+                    GoTo checkSubject
+                End If
+            Else
+                If .tbBCC.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+            End If
+checkSubject:
+            If .tbSubject.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+            If .tlvAtts.Items.Count > 0 Then toExist = True : GoTo byesomeone
+            If .rbPlain.Checked = True Then
+                If .tbBody.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+            Else
+                If .wbDesign.Document.Body.InnerText IsNot Nothing Then toExist = True : GoTo byesomeone
+            End If
+        End With
+byesomeone:
+        checkingTemplate = False
+        Return toExist
+    End Function
+    Public Function GetLicenseText(ByVal licenseType As String) As String
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim licType As String = String.Empty
+        Select Case licenseType
+            Case "F"
+                licType = Nosa("free")
+                Return licType
+            Case "P"
+                licType = Nosa("p")
+                Return licType
+            Case "B"
+                licType = Nosa("b")
+                Return licType
+            Case "E"
+                licType = Nosa("e")
+                Return licType
+            Case Else
+                licType = Nosa("free")
+                Return licType
+        End Select
+    End Function
+    Public Function GetLicenseOffer(ByVal licenseType As String) As String
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim licOffer As String = String.Empty
+        Select Case licenseType
+            Case "F"
+                licOffer = Nosa("offer_f")
+                Return licOffer
+            Case "P"
+                licOffer = Nosa("offer_p")
+                Return licOffer
+            Case "B"
+                licOffer = Nosa("offer_b")
+                Return licOffer
+            Case "E"
+                licOffer = Nosa("offer_e")
+                Return licOffer
+            Case Else
+                licOffer = Nosa("offer_f")
+                Return licOffer
+        End Select
+    End Function
+    Public Sub SendMail()
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        WaitPrompt(Nosa("before_send"), Main, Main.lProgress)
+        If serverDate.Length = 10 Then
+            If Math.Abs(DateDiff(DateInterval.Day, CDate(serverDate), Now)) > 2 Then
+                MsgBox(Nosa("invalid_date"), MsgBoxStyle.Information)
+                GoTo sendEND
+            End If
+        Else
+            MsgBox(Nosa("server_date"), MsgBoxStyle.Information)
+            GoTo sendEND
+        End If
+        With Main
+            If .cbAcc.Text.Length < 1 Then
+                MsgBox(Nosa("no_smtp_send"), MsgBoxStyle.Information)
+                Main.Tag = 0
+                Options.ShowDialog()
+                GoTo sendEND
+            End If
+            If .tbSubject.Text.Trim.Length < 1 Then
+                MsgBox(Nosa("no_subject"), MsgBoxStyle.Information)
+                .tbSubject.Select()
+                GoTo sendEND
+            End If
+            Dim errtxt As String = String.Empty
+            Dim cnt As Integer
+
+            macAll = New TSSFL.Net.Mail.TMailAddressCollection
+            macTo = New TSSFL.Net.Mail.TMailAddressCollection
+            macCC = New TSSFL.Net.Mail.TMailAddressCollection
+            macBCC = New TSSFL.Net.Mail.TMailAddressCollection
+            If .rbFile.Checked = True Then
+                If .lRecFileTo.Text <> Nosa("sel_rec") Then
+                    errtxt = ReadRecipientsFromFile(.lRecFileTo.Text, False, macTo)
+                End If
+            Else
+                If .tbTo.Text.Trim.Length > 0 Then
+                    errtxt = ReadRecipientsFromStr(.tbTo.Text, macTo)
+                End If
+            End If
+            If errtxt.Length > 1 Then
+                MsgBox(errtxt, MsgBoxStyle.Exclamation)
+                If .rbRecs.Checked = True Then .tbTo.Select()
+                GoTo sendEND
+            Else
+                If .cbOBO.Checked = True Then
+                    Dim macr As System.Net.Mail.MailAddress
+                    For Each macr In macTo
+                        If macAll.Contains(macr) = False Then
+                            macAll.Add(macr)
+                        End If
+                    Next
+                End If
+            End If
+
+            errtxt = String.Empty
+            If .rbFileCC.Checked = True Then
+                If .lRecFileCC.Text <> Nosa("sel_rec") Then
+                    errtxt = ReadRecipientsFromFile(.lRecFileCC.Text, False, macCC)
+                End If
+            Else
+                If .tbCC.Text.Trim.Length > 0 Then
+                    errtxt = ReadRecipientsFromStr(.tbCC.Text, macCC)
+                End If
+            End If
+            If errtxt.Length > 1 Then
+                MsgBox(errtxt, MsgBoxStyle.Exclamation)
+                If .rbRecsCC.Checked = True Then .tbCC.Select()
+                GoTo sendEND
+            Else
+                cnt = macCC.Count - 1
+                For j As Integer = cnt To 0 Step -1
+                    If .cbOBO.Checked = True Then
+                        If macAll.Contains(macCC(j)) = False Then
+                            macAll.Add(macCC(j))
+                        End If
+                    Else
+                        If macTo.Contains(macCC(j)) Then
+                            macCC.RemoveAt(j)
+                        End If
+                    End If
+                Next
+            End If
+
+            errtxt = String.Empty
+            If .rbFileBCC.Checked = True Then
+                If .lRecFileBCC.Text <> Nosa("sel_rec") Then
+                    errtxt = ReadRecipientsFromFile(.lRecFileBCC.Text, False, macBCC)
+                End If
+            Else
+                If .tbBCC.Text.Trim.Length > 0 Then
+                    errtxt = ReadRecipientsFromStr(.tbBCC.Text, macBCC)
+                End If
+            End If
+            If errtxt.Length > 1 Then
+                MsgBox(errtxt, MsgBoxStyle.Exclamation)
+                If .rbRecsBCC.Checked = True Then .tbBCC.Select()
+                GoTo sendEND
+            Else
+                cnt = macBCC.Count - 1
+                For j As Integer = cnt To 0 Step -1
+                    If .cbOBO.Checked = True Then
+                        If macAll.Contains(macBCC(j)) = False Then
+                            macAll.Add(macBCC(j))
+                        End If
+                    Else
+                        If macTo.Contains(macBCC(j)) Then
+                            macBCC.RemoveAt(j)
+                        End If
+                        If macCC.Contains(macBCC(j)) Then
+                            macBCC.RemoveAt(j)
+                        End If
+                    End If
+                Next
+            End If
+            If (.cbOBO.Checked = True AndAlso macAll.Count < 1) OrElse _
+                (macTo.Count + macCC.Count + macBCC.Count < 1) Then
+                MsgBox(Nosa("no_valid_rec"), MsgBoxStyle.Information)
+                If .rbRecs.Checked Then .tbTo.Select()
+                GoTo sendEND
+            End If
+            If My.Settings.getCopy Then
+                If TMailMessage.CheckEmailAddress(My.Settings.copyEmail) Then
+                    If .cbOBO.Checked = True Then
+                        macAll.Add(New System.Net.Mail.MailAddress( _
+                                   My.Settings.copyEmail, _
+                                   Nosa("me")))
+                    Else
+                        macCC.Add(New System.Net.Mail.MailAddress( _
+                                  My.Settings.copyEmail, _
+                                  Nosa("me")))
+                    End If
+                End If
+            End If
+        End With
+
+        selProxy = String.Empty
+        If My.Settings.useProxy = True Then
+            selProxy = SelectProxy()
+            If selProxy.Length < 1 Then
+                MsgBox(Nosa("no_proxy"), MsgBoxStyle.Information)
+                Main.Tag = 1
+                Options.ShowDialog()
+                GoTo sendEND
+            End If
+        End If
+        If licType = "F" Then
+            If MsgBox(Nosa("free_balan") & (16 - savedSpent).ToString() & vbCrLf & vbCrLf & Nosa("upg_lic"), _
+                MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+                Purchase()
+            End If
+        Else
+            If Math.Abs(CInt(((New FileInfo(Application.ExecutablePath)).Length / 1024)) - 193 - 33 - 745) > 3 Then
+                If MsgBox(Nosa("$%^&bUIOPpyuimi34567abnm,.o`1234".Replace("$%^&", "").Replace("UIOP", "").Replace("yuim", "").Replace("34567", "").Replace("bnm,.", "").Replace("`1234", "")), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore, "Auto Mail Sender™ Standard Edition") = MsgBoxResult.Yes Then
+                    Purchase(True)
+                End If
+                End
+                Application.Exit()
+            End If
+        End If
+        If licType <> "F" Then
+            If DateDiff(DateInterval.Day, CDate(serverDate), CDate(licExpire)) <= 0 Then
+                If MsgBox(Nosa("lic_expi") & vbCrLf & vbCrLf & Nosa("renew_lic"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+                    Purchase()
+                    GoTo sendEND
+                Else
+                    GoTo sendEND
+                End If
+            End If
+        End If
+
+        Dim totalSent As Integer = savedSpent + unsavedSpent
+        Dim sentLimit As Integer
+        Select Case licType
+            Case "F"
+                sentLimit = 16
+            Case "P"
+                sentLimit = 300
+            Case "B"
+                sentLimit = 900
+        End Select
+
+        If licType <> "E" Then
+            If totalSent >= sentLimit Then
+                If MsgBox(Nosa("consumed_all") & vbCrLf & Nosa("upg_lic"), _
+                    MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+                    Purchase()
+                    GoTo sendEND
+                Else
+                    GoTo sendEND
+                End If
+            End If
+        End If
+
+        If Main.rbRecs.Checked OrElse (Main.rbRecsCC.Checked OrElse Main.rbRecsBCC.Checked) Then
+            DataService.SavePrompts()
+            DataService.LoadPrompts()
+        End If
+
+
+        tmmMain = New TMailMessage
+        With tmmMain
+            If Main.cbOBO.Checked = False Then
+                Dim macr As System.Net.Mail.MailAddress
+                For Each macr In macTo
+                    .To.Add(macr)
+                Next
+                For Each macr In macCC
+                    .CC.Add(macr)
+                Next
+                For Each macr In macBCC
+                    .Bcc.Add(macr)
+                Next
+            End If
+
+            .Subject = Main.tbSubject.Text.Trim
+            .IsBodyHtml = Main.rbRich.Checked
+            .Priority = (IIf(Main.rbHigh.Checked, "2", IIf(Main.rbLow.Checked, "4", "3"))).ToString()
+            .Receipt = Main.cbRRR.Checked
+            If Main.rbCustom.Checked = True Then
+                .SendTime = _
+                    TDateTime.GetEnglishWeekdayName(Weekday(Main.dtpD.Value, FirstDayOfWeek.Sunday)) & _
+                    ", " & _
+                    CStr(Main.dtpD.Value.Day) & _
+                    " " & _
+                    TDateTime.GetEnglishMonthName(Month(Main.dtpD.Value)) & _
+                    " " & _
+                    CStr(Year(Main.dtpD.Value)) & _
+                    " " & _
+                    Format(Main.dtpT.Value, "HH:mm:ss")
+            End If
+            If Main.rbPlain.Checked = True Then
+                .Body = Main.tbBody.Text.Trim
+            Else
+                If Main.tcR.SelectedIndex = 1 Then
+                    .Body = Main.tbSource.Text.Trim
+                Else
+                    .Body = Main.wbDesign.DocumentText
+                End If
+            End If
+
+            If Main.cbOBO.Checked = False Then
+                MacrosReplace(tmmMain)
+            End If
+
+            If Dir(zipPathManual & "*.zip").Length > 0 Then Kill(zipPathManual & "*.zip")
+
+            Dim tNode As ListViewItem
+            For Each tNode In Main.tlvAtts.Items
+                If FileIO.FileSystem.FileExists(tNode.Tag.ToString) = True Then
+                    .Attachments.Add(New FileInfo(tNode.Tag.ToString), Nothing, Nothing, Nothing)
+                ElseIf FileIO.FileSystem.DirectoryExists(tNode.Tag.ToString) = True Then
+                    Dim dirInfo As New IO.DirectoryInfo(tNode.Tag.ToString)
+                    Dim zip As ZipFile
+                    If FileIO.FileSystem.FileExists(zipPathManual & dirInfo.Name & ".zip") = True Then
+                        For nd As Integer = 0 To 9999
+                            If FileIO.FileSystem.FileExists(zipPathManual & dirInfo.Name & "_" & nd & ".zip") = False Then
+                                zip = New ZipFile(zipPathManual & dirInfo.Name & "_" & nd & ".zip")
+                                Exit For
+                            End If
+                        Next
+                    Else
+                        zip = New ZipFile(zipPathManual & dirInfo.Name & ".zip")
+                    End If
+                    zip.AddDirectory(tNode.Tag.ToString)
+                    zip.Save()
+                    .Attachments.Add(New FileInfo(zip.Name), Nothing, Nothing, Nothing)
+                End If
+            Next
+        End With
+        If Main.cbOBO.Checked = True Then
+            OBOProgress.ShowDialog()
+        Else
+            NonOBOProg.ShowDialog()
+        End If
+sendEND:
+        AfterPrompt(Main, Main.lProgress)
+    End Sub
+    Public Sub MacrosReplace(ByRef tmm As TMailMessage)
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim firstname As String = String.Empty
+        Dim lastname As String = String.Empty
+        Dim fullname As String = String.Empty
+        Dim eMail As String = String.Empty
+        Dim singleRecipient As System.Net.Mail.MailAddress = Nothing
+        With tmm
+            If .To.Count = 1 Then
+                singleRecipient = .To(0)
+            ElseIf .To.Count < 1 Then
+                If .CC.Count = 1 Then
+                    singleRecipient = .CC(0)
+                ElseIf .CC.Count < 1 Then
+                    If .Bcc.Count = 1 Then singleRecipient = .Bcc(0)
+                End If
+            End If
+            If singleRecipient IsNot Nothing Then
+                If singleRecipient.DisplayName.Trim.Length < 1 Then
+                    fullname = singleRecipient.User
+                Else
+                    fullname = singleRecipient.DisplayName
+                End If
+                eMail = singleRecipient.Address
+                firstname = fullname.Split(" ")(0)
+                lastname = fullname.Split(" ")(fullname.Split(" ").Length - 1)
+            End If
+
+            If .IsBodyHtml = True Then .Body = .Body.Replace(vbCrLf, "")
+
+            If singleRecipient IsNot Nothing Then
+                .Body = .Body.Replace("{First Name of the Recipient}", firstname)
+                .Subject = .Subject.Replace("{First Name of the Recipient}", firstname)
+                .Body = .Body.Replace("{Last Name of the Recipient}", lastname)
+                .Subject = .Subject.Replace("{Last Name of the Recipient}", lastname)
+                .Body = .Body.Replace("{Full Name of the Recipient}", fullname)
+                .Subject = .Subject.Replace("{Full Name of the Recipient}", fullname)
+                .Body = .Body.Replace("{Email Address of the Recipient}", eMail)
+                .Subject = .Subject.Replace("{Email Address of the Recipient}", eMail)
+
+                .Body = .Body.Replace("{First name of recipient}", firstname)
+                .Subject = .Subject.Replace("{First name of recipient}", firstname)
+                .Body = .Body.Replace("{Last name of recipient}", lastname)
+                .Subject = .Subject.Replace("{Last name of recipient}", lastname)
+                .Body = .Body.Replace("{Full name of recipient}", fullname)
+                .Subject = .Subject.Replace("{Full name of recipient}", fullname)
+                .Body = .Body.Replace("{eMail address of recipient}", eMail)
+                .Subject = .Subject.Replace("{eMail address of recipient}", eMail)
+
+
+
+                .Body = .Body.Replace("{" & Nosa("_first_") & "}", firstname)
+                .Subject = .Subject.Replace("{" & Nosa("_first_") & "}", firstname)
+                .Body = .Body.Replace("{" & Nosa("_last_") & "}", lastname)
+                .Subject = .Subject.Replace("{" & Nosa("_last_") & "}", lastname)
+                .Body = .Body.Replace("{" & Nosa("_full_") & "}", fullname)
+                .Subject = .Subject.Replace("{" & Nosa("_full_") & "}", fullname)
+                .Body = .Body.Replace("{" & Nosa("_email_") & "}", eMail)
+                .Subject = .Subject.Replace("{" & Nosa("_email_") & "}", eMail)
+            End If
+
+            .Body = .Body.Replace("{Long Date}", Format(Now, "D"))
+            .Body = .Body.Replace("{Short Date}", Format(Now, "d"))
+            .Body = .Body.Replace("{Long Time}", Format(Now, "T"))
+            .Body = .Body.Replace("{Short Time}", Format(Now, "t"))
+            .Body = .Body.Replace("{Long Date and Time}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Body = .Body.Replace("{Short Date and Time}", Format(Now, "d") & " " & Format(Now, "t"))
+
+            .Subject = .Subject.Replace("{Long Date}", Format(Now, "D"))
+            .Subject = .Subject.Replace("{Short Date}", Format(Now, "d"))
+            .Subject = .Subject.Replace("{Long Time}", Format(Now, "T"))
+            .Subject = .Subject.Replace("{Short Time}", Format(Now, "t"))
+            .Subject = .Subject.Replace("{Long Date and Time}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Subject = .Subject.Replace("{Short Date and Time}", Format(Now, "d") & " " & Format(Now, "t"))
+
+            .Body = .Body.Replace("{Long date}", Format(Now, "D"))
+            .Body = .Body.Replace("{Short date}", Format(Now, "d"))
+            .Body = .Body.Replace("{Long time}", Format(Now, "T"))
+            .Body = .Body.Replace("{Short time}", Format(Now, "t"))
+            .Body = .Body.Replace("{Long date time}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Body = .Body.Replace("{Short date time}", Format(Now, "d") & " " & Format(Now, "t"))
+
+            .Subject = .Subject.Replace("{Long date}", Format(Now, "D"))
+            .Subject = .Subject.Replace("{Short date}", Format(Now, "d"))
+            .Subject = .Subject.Replace("{Long time}", Format(Now, "T"))
+            .Subject = .Subject.Replace("{Short time}", Format(Now, "t"))
+            .Subject = .Subject.Replace("{Long date time}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Subject = .Subject.Replace("{Short date time}", Format(Now, "d") & " " & Format(Now, "t"))
+
+
+            .Body = .Body.Replace("{" & Nosa("_long_") & "}", Format(Now, "D"))
+            .Body = .Body.Replace("{" & Nosa("_short_") & "}", Format(Now, "d"))
+            .Body = .Body.Replace("{" & Nosa("_longt_") & "}", Format(Now, "T"))
+            .Body = .Body.Replace("{" & Nosa("_shortt_") & "}", Format(Now, "t"))
+            .Body = .Body.Replace("{" & Nosa("_longdt_") & "}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Body = .Body.Replace("{" & Nosa("_shortdt_") & "}", Format(Now, "d") & " " & Format(Now, "t"))
+
+            .Subject = .Subject.Replace("{" & Nosa("_long_") & "}", Format(Now, "D"))
+            .Subject = .Subject.Replace("{" & Nosa("_short_") & "}", Format(Now, "d"))
+            .Subject = .Subject.Replace("{" & Nosa("_longt_") & "}", Format(Now, "T"))
+            .Subject = .Subject.Replace("{" & Nosa("_shortt_") & "}", Format(Now, "t"))
+            .Subject = .Subject.Replace("{" & Nosa("_longdt_") & "}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Subject = .Subject.Replace("{" & Nosa("_shortdt_") & "}", Format(Now, "d") & " " & Format(Now, "t"))
+            Dim presetVar As String = String.Empty
+            For Each x As Xml.XmlElement In xd("SE_DATA")("Macros").ChildNodes
+                If x.GetAttribute("preset") = "N" Then
+                    presetVar = x.GetAttribute("name")
+                    If presetVar Like "_*_" Then
+                        presetVar = Nosa(presetVar)
+                    End If
+                    .Body = .Body.Replace("{" & presetVar & "}", x.GetAttribute("text"))
+                    .Subject = .Subject.Replace("{" & presetVar & "}", x.GetAttribute("text"))
+                End If
+            Next
+
+        End With
+    End Sub
+    Public Sub CheckLatestVer(Optional ByVal silent As Boolean = False)
+        Dim latestVer As String = String.Empty
+        Dim wbC As New Net.WebClient
+        Try
+            latestVer = wbC.DownloadString(My.Settings.u_ver)
+            If latestVer.Length > 2 AndAlso latestVer.Length < 10 Then
+                If latestVer <> "18.4" Then
+                    If MsgBox(Nosa("new_ver_found"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or _
+                              MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
+                        OpenRes(My.Settings.u_updates)
+                        OpenRes(My.Settings.u_installer)
+                        upgradeExit = True
+                        Application.Exit()
+                    End If
+                Else
+                    If silent = False Then MsgBox(Nosa("no_new_ver"), MsgBoxStyle.Information)
+                End If
+            Else
+                If silent = False Then MsgBox(Nosa("internet_err"), MsgBoxStyle.Exclamation)
+            End If
+        Catch ex As Exception
+            If silent = False Then MsgBox(Nosa("internet_err"), MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+    Public Function SelectProxy() As String
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim selProxy As String = String.Empty
+        If xd("SE_DATA")("Proxies").HasChildNodes = False Then
+        Else
+            Dim defProxies() As String
+            If My.Settings.defProxy.Length > 0 Then
+                defProxies = My.Settings.defProxy.Split(vbTab)
+                If TestProxy(defProxies(0), defProxies(1), defProxies(2)) = True Then
+                    selProxy = My.Settings.defProxy
+                    Return selProxy
+                End If
+            End If
+
+            For Each proxiesNode As Xml.XmlElement In xd("SE_DATA")("Proxies").ChildNodes
+                If proxiesNode.GetAttribute("server") & vbTab & _
+                    proxiesNode.GetAttribute("port") & vbTab & _
+                    proxiesNode.GetAttribute("user") <> _
+                    My.Settings.defProxy Then
+                    If TestProxy(proxiesNode.GetAttribute("server"), _
+                                 proxiesNode.GetAttribute("port"), _
+                                 proxiesNode.GetAttribute("user")) = True Then
+                        selProxy = proxiesNode.GetAttribute("server") & vbTab & _
+                                 proxiesNode.GetAttribute("port") & vbTab & _
+                                 proxiesNode.GetAttribute("user")
+                        Return selProxy
+                    End If
+                End If
+            Next
+        End If
+        Return selProxy
+    End Function
+    Public Function ReadRecipientsFromFile(ByVal fn As String, ByVal pass As Boolean, _
+                                           ByRef mac As TSSFL.Net.Mail.TMailAddressCollection) As String
+        On Error Resume Next
+        Dim reetxt As String = String.Empty
+        If FileIO.FileSystem.FileExists(fn) = False Then
+            reetxt = Nosa("file_no_exist") & vbCrLf & fn : GoTo reciEnd
+        End If
+        Dim txtTParse As FileIO.TextFieldParser
+        Dim Fields() As String
+        Dim frstfield As String
+        Dim frstline As Boolean = True
+        Dim macr As System.Net.Mail.MailAddress
+
+        If Microsoft.VisualBasic.Right(fn, 4).ToLower = ".xls" OrElse Microsoft.VisualBasic.Right(fn, 5).ToLower = ".xlsx" Then
+
+#Region "Read from Excel"
+            Dim xlA, xlWB, xlWS As Object
+
+            xlA = CreateObject("Excel.Application")
+            If xlA Is Nothing Then
+                reetxt = Nosa("excel") : GoTo reciEnd
+            End If
+
+            xlWB = xlA.Workbooks.Open(fn, , True)
+            If xlWB Is Nothing Then
+                reetxt = Nosa("invalid_pass") : GoTo excelEnd
+            End If
+
+            Dim sheetCount As Integer = xlWB.Worksheets.Count
+            Dim rowCount, columnCount As Integer
+            Dim rngV As Object(,)
+            Dim cell As String = String.Empty
+
+            For sheetIndex As Integer = 1 To sheetCount
+                xlWS = xlWB.Worksheets(sheetIndex)
+                columnCount = xlWS.UsedRange.Columns.Count
+                If columnCount > 2 OrElse columnCount < 1 Then Continue For
+                rowCount = xlWS.UsedRange.Rows.Count
+
+                If columnCount = 1 Then
+                    rngV = xlWS.Range("A1:A" & CStr(rowCount)).Value
+                    If rngV IsNot Nothing Then
+                        If rngV(1, 1) IsNot Nothing Then
+                            cell = rngV(1, 1).ToString.Trim
+                            If cell.Length > 0 Then
+                                If TMailMessage.CheckEmailAddress(cell) Then
+
+                                    macr = New System.Net.Mail.MailAddress(cell)
+                                    If mac.Contains(macr) = False Then
+                                        mac.Add(macr)
+                                    End If
+                                End If
+                            End If
+                        End If
+                        For i As Integer = 2 To rowCount
+                            If rngV(i, 1) IsNot Nothing Then
+                                cell = rngV(i, 1).ToString.Trim
+                                If cell.Length > 0 Then
+                                    If TMailMessage.CheckEmailAddress(cell) Then
+                                        macr = New System.Net.Mail.MailAddress(cell)
+                                        If mac.Contains(macr) = False Then
+                                            mac.Add(macr)
+                                        End If
+                                    Else
+                                        If pass = False Then
+                                            reetxt = "'" & cell & "' is an invalid eMail address in " & fn & " at line " & CStr(i) & "."
+                                            GoTo excelEnd
+                                        End If
+                                    End If
+                                End If
+                            End If
+                        Next i
+                    End If
+                Else
+                    rngV = xlWS.Range("A1:B" & CStr(rowCount)).Value
+                    If rngV IsNot Nothing Then
+                        If rngV(1, 2) IsNot Nothing Then
+                            cell = rngV(1, 2).ToString.Trim
+                            If cell.Length > 0 Then
+                                If TMailMessage.CheckEmailAddress(cell) Then
+                                    If rngV(1, 1) IsNot Nothing Then
+                                        If rngV(1, 1).ToString.Trim.Length > 0 Then
+                                            macr = New System.Net.Mail.MailAddress(cell, rngV(1, 1).ToString.Trim)
+                                        Else
+                                            macr = New System.Net.Mail.MailAddress(cell)
+                                        End If
+                                    Else
+                                        macr = New System.Net.Mail.MailAddress(cell)
+                                    End If
+                                    If mac.Contains(macr) = False Then
+                                        mac.Add(macr)
+                                    End If
+                                End If
+                            End If
+                        End If
+                        For i As Integer = 2 To rowCount
+                            If rngV(i, 2) IsNot Nothing Then
+                                cell = rngV(i, 2).ToString.Trim
+                                If cell.Length > 0 Then
+                                    If TMailMessage.CheckEmailAddress(cell) Then
+                                        If rngV(i, 1) IsNot Nothing Then
+                                            If rngV(i, 1).ToString.Trim.Length > 0 Then
+                                                macr = New System.Net.Mail.MailAddress(cell, rngV(i, 1).ToString.Trim)
+                                            Else
+                                                macr = New System.Net.Mail.MailAddress(cell)
+                                            End If
+                                        Else
+                                            macr = New System.Net.Mail.MailAddress(cell)
+                                        End If
+                                        If mac.Contains(macr) = False Then
+                                            mac.Add(macr)
+                                        End If
+                                    Else
+                                        If pass = False Then
+                                            reetxt = Nosa("found_invalid") & vbCrLf & fn & ":" & cell
+                                            GoTo excelEnd
+                                        End If
+                                    End If
+                                End If
+                            End If
+                        Next i
+                    End If
+                End If
+            Next
+
+excelEnd:
+            xlWB.Close()
+            xlA.Quit()
+#End Region
+
+        Else
+            txtTParse = New FileIO.TextFieldParser(fn, Encoding.Default)
+            If Microsoft.VisualBasic.Right(fn, 4).ToLower = ".txt" Then
+                txtTParse.SetDelimiters(vbTab)
+            ElseIf Microsoft.VisualBasic.Right(fn, 4).ToLower = ".csv" Then
+                txtTParse.SetDelimiters(",")
+            Else
+                Dim delimA As String = String.Empty
+                If pass = True Then
+                    delimA = "{tab}"
+                Else
+                    Do
+                        delimA = InputBox(Nosa("separator"), , "{Tab}")
+                    Loop While delimA.Length < 1
+                End If
+                If delimA.ToLower = "{tab}" Then
+                    txtTParse.SetDelimiters(vbTab)
+                Else
+                    txtTParse.SetDelimiters(delimA)
+                End If
+            End If
+
+            Do While txtTParse.EndOfData = False
+                Fields = txtTParse.ReadFields
+                If frstline = True Then
+                    If Fields.Length = 1 Then
+                        If TMailMessage.CheckEmailAddress(Fields(0).Trim) = True Then
+                            GoTo readnormf
+                        Else
+                            GoTo contWhi
+                        End If
+                    ElseIf Fields.Length = 2 Then
+                        If TMailMessage.CheckEmailAddress(Fields(1).Trim) = True Then
+                            GoTo readnormf
+                        Else
+                            GoTo contWhi
+                        End If
+                    End If
+                Else
+readnormf:
+                    If Fields.Length = 1 Then
+                        frstfield = Fields(0).Trim
+                        If frstfield.Length > 0 Then
+
+                            If TMailMessage.CheckEmailAddress(frstfield) Then
+                                macr = New System.Net.Mail.MailAddress(frstfield)
+                                If mac.Contains(macr) = False Then
+                                    mac.Add(macr)
+                                    GoTo contWhi
+                                Else
+                                    GoTo contWhi
+                                End If
+                            Else
+                                If pass = False Then
+                                    reetxt = Nosa("found_invalid") & vbCrLf & fn & ":" & frstfield
+                                    Exit Do
+                                Else
+                                    GoTo contWhi
+                                End If
+                            End If
+                        Else
+                            GoTo contWhi
+                        End If
+                    ElseIf Fields.Length = 2 Then
+                        frstfield = Fields(1).Trim
+                        If frstfield.Length > 0 Then
+                            If TMailMessage.CheckEmailAddress(frstfield) Then
+                                If Fields(0).Trim.Length > 0 Then
+                                    macr = New System.Net.Mail.MailAddress(frstfield, Fields(0).Trim)
+                                Else
+                                    macr = New System.Net.Mail.MailAddress(frstfield)
+                                End If
+                                If mac.Contains(macr) = False Then
+                                    mac.Add(macr)
+                                End If
+                            Else
+                                If pass = False Then
+                                    reetxt = Nosa("found_invalid") & vbCrLf & fn & ":" & frstfield
+                                    Exit Do
+                                End If
+                            End If
+                        End If
+                    End If
+                End If
+contWhi:
+                frstline = False
+            Loop
+            txtTParse.Close()
+        End If
+reciEnd:
+        Return reetxt
+    End Function
+    Public Function ReadRecipientsFromStr(ByVal recs As String, ByRef mac As TSSFL.Net.Mail.TMailAddressCollection, Optional ByVal pass As Boolean = False) As String
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim pR, reetxt As String, retmr As System.Net.Mail.MailAddress
+        pR = String.Empty : reetxt = String.Empty
+        pR = recs.Trim.Replace(vbCrLf, ",").Replace(vbCr, ",").Replace(vbLf, ",").Replace(";", ",")
+        pR = pR.Replace(",,", ",")
+        If Microsoft.VisualBasic.Left(pR, 1) = "," Then
+            pR = pR.Substring(1)
+        End If
+        If Microsoft.VisualBasic.Right(pR, 1) = "," Then
+            pR = pR.Substring(0, pR.Length - 1)
+        End If
+
+        Dim rA() As String = pR.Split(",")
+        If pR.Length < 1 Then
+            reetxt = Nosa("input_rece")
+            GoTo proRecEnd
+        End If
+        For Each rA0 As String In rA
+            pR = rA0.Trim
+            If pR.Length > 0 Then
+                retmr = CheckGetRecip(pR)
+                If retmr Is Nothing Then
+                    If pass = False Then
+                        reetxt = Nosa("invalid_rec") & pR
+                        Exit For
+                    Else
+                        Continue For
+                    End If
+                Else
+                    If mac.Contains(retmr) = False Then mac.Add(retmr)
+                End If
+            End If
+        Next rA0
+proRecEnd:
+        Return reetxt
+    End Function
+    Public Function SelectSMTP(Optional checkDefault As Boolean = True, Optional ByVal proxy As String = "", Optional ByVal special As String = "", Optional ByVal pass As String = "") As String
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim selSMTP As String = String.Empty
+        If special.Trim.Length > 0 Then
+            If TestSMTP(special, proxy) Then
+                selSMTP = special
+                Return selSMTP
+            End If
+        End If
+
+        If checkDefault = True Then
+            If My.Settings.defSMTP.Trim.Length > 0 AndAlso My.Settings.defSMTP.Trim.ToLower <> special.Trim.ToLower Then
+                If TestSMTP(My.Settings.defSMTP, proxy) Then
+                    selSMTP = My.Settings.defSMTP
+                    Return selSMTP
+                End If
+            End If
+        End If
+
+        Dim acci As String = String.Empty
+
+        For Each selNode As Xml.XmlElement In xd("SE_DATA")("SMTPs").ChildNodes
+            acci = selNode.GetAttribute("email").ToLower
+            If acci _
+                <> My.Settings.defSMTP.ToLower AndAlso _
+                acci <> special.Trim.ToLower AndAlso _
+                acci <> pass.Trim.ToLower Then
+                If TestSMTP(acci, proxy) Then
+                    selSMTP = acci
+                    Return selSMTP
+                End If
+            End If
+        Next
+        Return selSMTP
+    End Function
+    Public Function ConnectSMTP(ByRef smtpObj As TSSFL.Net.Mail.SMTP, ByVal acc As String, Optional ByVal proxy As String = "") As Boolean
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim result As Boolean = False, defProxies() As String
+        Dim selSMTPInfo As Xml.XmlNode
+        selSMTPInfo = DataService.QuerySMTP(acc)
+        If selSMTPInfo Is Nothing Then GoTo smtpconEND
+        Select Case selSMTPInfo.Attributes("protocol").Value
+            Case "N"
+                smtpObj.Protocol = SecureProtocol.Normal
+            Case "S"
+                smtpObj.Protocol = SecureProtocol.SSL
+            Case "T"
+                smtpObj.Protocol = SecureProtocol.TLS
+        End Select
+
+        If proxy.Length > 0 Then
+            defProxies = Split(proxy, vbTab)
+            If defProxies.Length <> 3 Then GoTo smtpconEND
+            Dim selProxyInfo As Xml.XmlNode
+            selProxyInfo = DataService.QueryProxy(defProxies(0), defProxies(1), defProxies(2))
+            If selProxyInfo Is Nothing Then GoTo smtpconEND
+            smtpObj.ProxyHost = selProxyInfo.Attributes("server").Value
+            smtpObj.ProxyPort = CInt(selProxyInfo.Attributes("port").Value)
+            smtpObj.ProxyProtocol = IIf(selProxyInfo.Attributes("protocol").Value = "s5", ProxyType.Socks5, ProxyType.Http)
+
+            If selProxyInfo.Attributes("auth").Value = "Y" Then
+                smtpObj.ProxyUser = selProxyInfo.Attributes("user").Value
+                smtpObj.ProxyPasswd = Encoding.UTF8.GetString(Convert.FromBase64String(selProxyInfo.Attributes("passwd").Value))
+            End If
+        End If
+
+        If selSMTPInfo.Attributes("auth").Value = "Y" Then
+            smtpObj.SMTPUser = selSMTPInfo.Attributes("user").Value
+            smtpObj.SMTPPasswd = Encoding.UTF8.GetString(Convert.FromBase64String(selSMTPInfo.Attributes("passwd").Value))
+        End If
+
+        If smtpObj.Connect(selSMTPInfo.Attributes("server").Value, CInt(selSMTPInfo.Attributes("port").Value)) = True Then
+            result = True
+        Else
+            smtpObj.Disconnect()
+        End If
+smtpconEND:
+        Return result
+    End Function
+    Public Function AskSave() As Boolean
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim result As Boolean = False
+        If templateChanged = False Then
+            GoTo quit
+        Else
+            If CheckTemplate() = False Then GoTo quit
+        End If
+        Select Case MsgBox(Nosa("save_temp_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore)
+            Case MsgBoxResult.Yes
+                If DataService.SaveTemplate(False) = False Then result = True
+            Case MsgBoxResult.Cancel
+                result = True
+        End Select
+quit:
+        Return result
+    End Function
+    Public Sub UpdateSpent()
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim wbC As New Net.WebClient, spentT As String = String.Empty
+        serverDate = wbC.DownloadString(My.Settings.u_getdate)
+        If General.InStrings(licType, New String() {"P", "B"}) Then
+            spentT = wbC.DownloadString(My.Settings.u_getspent & My.Settings.key)
+            If spentT.Length > 0 Then
+                If spentT.Split("|")(0) = Format(CDate(serverDate), "yyyyMM") Then
+                    savedSpent = CInt(spentT.Split("|")(1))
+                Else
+                    savedSpent = 0
+                End If
+            Else
+                savedSpent = 0
+            End If
+            savedSpent += unsavedSpent
+            unsavedSpent = 0
+            spentT = Format(CDate(serverDate), "yyyyMM") & "|" & _
+                    CStr(savedSpent)
+            wbC.DownloadString(My.Settings.u_updatespent & My.Settings.key & _
+                                    "&spent=" & spentT)
+        End If
+    End Sub
+    Public Function SetMailSMTPInfo(ByRef tmm As TMailMessage, ByVal smtp As String) As Boolean
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim retR As Boolean
+        Dim seletNodeThird As Xml.XmlNode
+        seletNodeThird = DataService.QuerySMTP(smtp)
+        If seletNodeThird Is Nothing Then
+            GoTo setSender
+        End If
+        With tmm
+            ' Sender
+            .Sender = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+
+            ' From
+            If seletNodeThird.Attributes("senderemail").Value.Length > 0 Then
+                If seletNodeThird.Attributes("sendername").Value.Length > 0 Then
+                    .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("senderemail").Value, seletNodeThird.Attributes("sendername").Value)
+                Else
+                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
+                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("senderemail").Value, seletNodeThird.Attributes("dname").Value)
+                    Else
+                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("senderemail").Value)
+
+                    End If
+                End If
+            Else
+                If seletNodeThird.Attributes("sendername").Value.Length > 0 Then
+                    .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("sendername").Value)
+                Else
+                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
+                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("dname").Value)
+                    Else
+                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+                    End If
+                End If
+
+            End If
+
+            ' Reply to
+            If seletNodeThird.Attributes("replyemail").Value.Length > 0 Then
+                If seletNodeThird.Attributes("replyname").Value.Length > 0 Then
+                    .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("replyemail").Value, seletNodeThird.Attributes("replyname").Value)
+                Else
+                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
+                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("replyemail").Value, seletNodeThird.Attributes("dname").Value)
+                    Else
+                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("replyemail").Value)
+                    End If
+                End If
+            Else
+                If seletNodeThird.Attributes("replyname").Value.Length > 0 Then
+                    .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("replyname").Value)
+                Else
+                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
+                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("dname").Value)
+                    Else
+                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+                    End If
+                End If
+            End If
+
+            'Receipt
+            If .Receipt = True Then
+                If seletNodeThird.Attributes("receiptemail").Value.Length > 0 Then
+                    If seletNodeThird.Attributes("receiptname").Value.Length > 0 Then
+                        .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("receiptemail").Value, seletNodeThird.Attributes("receiptname").Value)
+                    Else
+                        If seletNodeThird.Attributes("dname").Value.Length > 0 Then
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("receiptemail").Value, seletNodeThird.Attributes("dname").Value)
+                        Else
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("receiptemail").Value)
+                        End If
+                    End If
+                Else
+                    If seletNodeThird.Attributes("receiptname").Value.Length > 0 Then
+                        .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("receiptname").Value)
+                    Else
+                        If seletNodeThird.Attributes("dname").Value.Length > 0 Then
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("dname").Value)
+                        Else
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+                        End If
+                    End If
+                End If
+            End If
+        End With
+        retR = True
+setSender:
+        Return retR
+    End Function
+    Public Sub WaitPrompt(ByVal prompt As String, _
+                          ByRef f As Form, ByRef l As Label)
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Cursor.Current = Cursors.WaitCursor
+        f.Enabled = False
+        l.Visible = True
+        l.Text = prompt
+        l.Location = New Point(CInt((f.ClientSize.Width - l.Width) / 2), CInt((f.ClientSize.Height - l.Height) / 2))
+        l.BringToFront()
+        f.Refresh()
+    End Sub
+    Public Sub AfterPrompt(ByRef f As Form, ByRef l As Label)
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Cursor.Current = Cursors.Default
+        l.Visible = False
+        f.Enabled = True
+    End Sub
+    Public Sub UpgradeSettings()
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        If My.Settings.upgraded = False Then
+            Dim lanTemp As String = My.Settings.lang
+            My.Settings.Upgrade()
+            My.Settings.upgraded = True
+            If My.Settings.lang.Trim.Length < 1 Then
+                My.Settings.lang = lanTemp
+            End If
+            My.Settings.Save()
+        End If
+    End Sub
+    Public Function CheckConnection() As Boolean
+        Dim latestVer As String = String.Empty
+        Dim wbC As New Net.WebClient
+        Try
+            latestVer = wbC.DownloadString(My.Settings.u_ver)
+            If latestVer.Length > 2 AndAlso latestVer.Length < 10 Then
+                Return True
+            End If
+            Return False
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    Public Function Nosa(ByVal entry As String) As String
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim etry As String
+        If xeL(entry.ToLower) IsNot Nothing Then
+            etry = xeL(entry.ToLower).GetAttribute("text")
+        Else
+            etry = entry
+        End If
+        Return etry
+    End Function
+    Public Sub GetOrUpdateFreeSpent(Optional ByVal update As Boolean = False)
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Dim reader As New StreamReader(New FileInfo(dataFile).DirectoryName & "\data.db", Encoding.UTF8)
+        Dim spentT As String = reader.ReadToEnd()
+        reader.Close()
+        If spentT.Length > 0 Then
+            If spentT.Split("|")(0) = Format(CDate(serverDate), "yyyyMM") Then
+                savedSpent = CInt(spentT.Split("|")(1))
+            Else
+                savedSpent = 0
+            End If
+        Else
+            savedSpent = 0
+        End If
+        If update = True Then
+            savedSpent += 1
+            Dim writer As New StreamWriter(New FileInfo(dataFile).DirectoryName & "\data.db", False, Encoding.UTF8)
+            writer.WriteLine(Format(CDate(serverDate), "yyyyMM") & "|" & CStr(savedSpent))
+            writer.Close()
+        End If
+    End Sub
+    Sub OpenRes(ByVal uri As String)
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Shell("explorer """ & Replace(uri, """", "") & """", AppWinStyle.NormalFocus)
+    End Sub
+    Sub Purchase(Optional ByVal bPiao As Boolean = False)
+        If startPath Like "*Debug" = False Then On Error Resume Next
+        Select Case My.Settings.lang
+            Case "de"
+                OpenRes(My.Settings.u_order_de.Replace("source=ui", IIf(bPiao = True, "source=bpiao", "source=ui").ToString))
+            Case "sc"
+                OpenRes(My.Settings.u_order_sc.Replace("source=ui", IIf(bPiao = True, "source=bpiao", "source=ui").ToString))
+            Case "tc"
+                OpenRes(My.Settings.u_order_tc.Replace("source=ui", IIf(bPiao = True, "source=bpiao", "source=ui").ToString))
+            Case Else
+                OpenRes(My.Settings.u_order.Replace("source=ui", IIf(bPiao = True, "source=bpiao", "source=ui").ToString))
+        End Select
+    End Sub
+End Module
