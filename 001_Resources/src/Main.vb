@@ -127,6 +127,7 @@ Partial Public Class Main
     Friend WithEvents tsmiLogViewer As ToolStripMenuItem
     Friend WithEvents tsmiVT As ToolStripMenuItem
     Friend WithEvents tsmiNew As ToolStripMenuItem
+    Friend WithEvents zalvinia2 As ToolStripSeparator
 
     ''' <summary>
     ''' These fields are plain state and are not WithEvents, so no Handles clause can bind to them.
