@@ -13,7 +13,7 @@ Imports System.Threading
 Module Harness
     Public ReadOnly Bin As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location)
     Public ReadOnly Root As String = FindRoot()
-    Public Const SmtpPort As Integer = 2526
+    Public ReadOnly SmtpPort As Integer = CInt(If(Environment.GetEnvironmentVariable("AMSSE_SMTP_PORT"), "2526"))
     Public MailDir As String
     Public DataDir As String
     ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
