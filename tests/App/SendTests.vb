@@ -6,7 +6,7 @@ Public Class SendTests
     Implements IClassFixture(Of Closing)
 
     ''' <summary>Shows Main as the start does and adds an SMTP account the way Options does.</summary>
-    Private Shared Function Start(Optional port As Integer = SmtpPort) As Main
+    Private Shared Function Start(Optional port As Integer = 0) As Main
         Reset()
         Dim m As Main = Nothing
         Ui(Sub()
@@ -16,7 +16,7 @@ Public Class SendTests
                With My.MyProject.Forms.SMTPEditor
                    .Text = SelfService.Nosa("add_smtp")
                    .tbServer.Text = "127.0.0.1"
-                   .tbPort.Text = port.ToString
+                   .tbPort.Text = If(port = 0, SmtpPort, port).ToString
                    .rbNone.Checked = True
                    .cbAuth.Checked = False
                    .tbEmail.Text = "me@example.com"
