@@ -37,6 +37,10 @@ Partial Public Class Main
 
         LoadPrompts()
         DelOldResendRecords()
+        ' The HTML toolbar's font list offers the installed fonts, as the list in Options does.
+        For Each ff As FontFamily In New Drawing.Text.InstalledFontCollection().Families
+            cbFontName.Items.Add(ff.Name)
+        Next
         LoadSMTPsMain()
         LoadLangText()
 

@@ -13,7 +13,9 @@ Partial Public Class Main
     Private Sub Colors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles lBl.Click, lMa.Click, lMore.Click, lTe.Click, lSi.Click, lOl.Click, _
         lNa.Click, lRe.Click, lLi.Click, lPu.Click, lGra.Click, lWh.Click, _
-        lFu.Click, lAq.Click, lBlu.Click, lGr.Click, lYe.Click
+        lFu.Click, lAq.Click, lBlu.Click, lGr.Click, lYe.Click, _
+        lWhC.Click, lAqC.Click, lFuC.Click, lBluC.Click, lYeC.Click, lLiC.Click, lReC.Click, lSiC.Click, _
+        lGraC.Click, lTeC.Click, lPuC.Click, lNaC.Click, lOlC.Click, lGrC.Click, lMaC.Click, lBlC.Click
         ' Errors are swallowed only when the start path does not end in "Debug", so debug runs
         ' still stop on them.
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
@@ -331,10 +333,11 @@ ENDBLOCK:
     End Sub
 
     ''' <summary>
-    ''' tbCC and tbBCC are also handled by Recs_TextChanged, so both handlers run on each change.
+    ''' tbTo, tbCC and tbBCC are also handled by Recs_TextChanged, so both handlers run on each
+    ''' change.
     ''' </summary>
     Private Sub TB_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
-        Handles tbSource.TextChanged, tbBody.TextChanged, tbCC.TextChanged, tbBCC.TextChanged
+        Handles tbSource.TextChanged, tbBody.TextChanged, tbCC.TextChanged, tbBCC.TextChanged, tbTo.TextChanged, tbSubject.TextChanged
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Declarer.templateChanged = True
     End Sub
@@ -344,7 +347,7 @@ ENDBLOCK:
 #Region "2. Main Control"
 
     Private Sub Recs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
-       Handles tbCC.TextChanged, tbBCC.TextChanged
+       Handles tbCC.TextChanged, tbBCC.TextChanged, tbTo.TextChanged
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' The suggestion list is hidden on every keystroke and shown again only when there is a
         ' match.

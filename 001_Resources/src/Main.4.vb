@@ -324,7 +324,7 @@ Partial Public Class Main
         _activeTB.Select()
     End Sub
 
-    Private Sub Recs_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCC.DoubleClick, tbBCC.DoubleClick
+    Private Sub Recs_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbCC.DoubleClick, tbBCC.DoubleClick, tbTo.DoubleClick
         If Not startPath Like "*Debug" Then On Error Resume Next
         lbFilter.Visible = False
         pColor.Visible = False

@@ -121,7 +121,7 @@ Partial Public Class Main
         wbDesign.Width = s.Width
     End Sub
 
-    Private Sub SelFile_Click(sender As Object, e As EventArgs) Handles lRecFileCC.Click, lRecFileBCC.Click
+    Private Sub SelFile_Click(sender As Object, e As EventArgs) Handles lRecFileCC.Click, lRecFileBCC.Click, lRecFileTo.Click
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
 
         Dim c As Control = DirectCast(sender, Control)
@@ -196,7 +196,7 @@ Partial Public Class Main
         Me.Activate()
     End Sub
 
-    Private Sub Me_Resize(sender As Object, e As EventArgs)
+    Private Sub Me_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' Minimizing hides the window; clicking the tray icon brings it back maximized.
         If Me.WindowState = FormWindowState.Minimized Then Me.Hide()
@@ -221,7 +221,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub RB_CheckedChanged(sender As Object, e As EventArgs) Handles rbActual.CheckedChanged
+    Private Sub RB_CheckedChanged(sender As Object, e As EventArgs) Handles rbActual.CheckedChanged, rbHigh.CheckedChanged, rbNormal.CheckedChanged, rbLow.CheckedChanged, cbRRR.CheckedChanged, cbOBO.Click
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Declarer.templateChanged = True
     End Sub
