@@ -191,14 +191,19 @@ Partial Public Class Main
 
     Private Sub ni_Click(sender As Object, e As EventArgs) Handles ni.Click
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Me.Show()
+        ' The window is maximised before it shows, and Me_Resize leaves it alone meanwhile:
+        ' Mono still reports it minimised while it shows it again.
+        _doNothing = True
         Me.WindowState = FormWindowState.Maximized
+        Me.Show()
         Me.Activate()
+        _doNothing = False
     End Sub
 
     Private Sub Me_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' Minimizing hides the window; clicking the tray icon brings it back maximized.
+        If _doNothing Then Exit Sub
         If Me.WindowState = FormWindowState.Minimized Then Me.Hide()
     End Sub
 
