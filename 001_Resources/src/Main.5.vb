@@ -240,7 +240,9 @@ Partial Public Class Main
         ' The loop runs until the window is hidden, rereading the queue file every 16 seconds.
         Do While True
             If FileIO.FileSystem.FileExists(Declarer.queueFile) Then
-                tlvQueue.Items.Clear()
+                ' The list is changed on the window's thread: Mono does not redraw a list that
+                ' another thread fills.
+                Me.Invoke(New MethodInvoker(AddressOf tlvQueue.Items.Clear))
                 Dim sr As New StreamReader(Declarer.queueFile, System.Text.Encoding.UTF8)
                 s = sr.ReadToEnd
                 sr.Close()
@@ -259,10 +261,9 @@ Partial Public Class Main
                         If i.Split("|"c)(3) = "N" Then Continue For
 
                         d = CDate(i.Split("|"c)(2))
-                        tlvQueue.Items.Add(i.Split("|"c)(1)).SubItems.Add(Format(d, "HH:mm:ss"))
                         ' The full Date is kept in the Tag, while the visible column shows only
                         ' the time.
-                        tlvQueue.Items(tlvQueue.Items.Count - 1).Tag = d
+                        Me.Invoke(New Func(Of ListViewItem, ListViewItem)(AddressOf tlvQueue.Items.Add), New ListViewItem({i.Split("|"c)(1), Format(d, "HH:mm:ss")}) With {.Tag = d})
                     Next
                 End If
             End If
