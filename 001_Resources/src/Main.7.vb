@@ -91,7 +91,7 @@ Partial Public Class Main
                 Schedule.ShowDialog()
             Case "bDelS"
                 If tlvSche.SelectedItems.Count < 1 Then Exit Sub
-                For Each lvi As ListViewItem In tlvSche.SelectedItems
+                For Each lvi As ListViewItem In tlvSche.SelectedItems.Cast(Of ListViewItem).ToList
                     lvi.Remove()
                 Next
                 Declarer.templateChanged = True
@@ -152,7 +152,7 @@ Partial Public Class Main
                 If fbd.ShowDialog() = DialogResult.OK Then AttachFolder(fbd.SelectedPath)
             Case "bDel"
                 If tlvAtts.SelectedItems.Count < 1 Then Exit Sub
-                For Each lvi As ListViewItem In tlvAtts.SelectedItems
+                For Each lvi As ListViewItem In tlvAtts.SelectedItems.Cast(Of ListViewItem).ToList
                     lvi.Remove()
                 Next
                 Declarer.templateChanged = True
