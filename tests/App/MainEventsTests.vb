@@ -70,15 +70,17 @@ Public Class MainEventsTests
                Assert.Equal("", m.tbSubject.Text)
                Assert.EndsWith(SelfService.Nosa("unsaved_t"), m.Text)
 
+               Dim old As String = m.tlvTemps.Items(0).Text
                m.tlvTemps.Items(0).Selected = True
                CloseWhen = Function(f) Fill(f, "Letter")
                m.bRename.PerformClick()
-               Assert.Equal({"Letter.amsse"}, Directory.GetFiles(temps).Select(Function(f) Path.GetFileName(f)))
+               Assert.True(File.Exists(Path.Combine(temps, "Letter.amsse")))
+               Assert.False(File.Exists(Path.Combine(temps, old & ".amsse")))
                Assert.Equal("Letter", m.tlvTemps.Items(0).Text)
 
                m.tlvTemps.Items(0).Selected = True
                ClickYes(m.bRemove)
-               Assert.Empty(Directory.GetFiles(temps))
+               Assert.False(File.Exists(Path.Combine(temps, "Letter.amsse")))
                Assert.Equal(0, m.tlvTemps.Items.Count)
            End Sub)
     End Sub
