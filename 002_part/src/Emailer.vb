@@ -568,7 +568,7 @@ rtr:
 
 enod:
             System.Threading.Thread.Sleep(60000)
-        Loop
+        Loop Until (System.Threading.Thread.CurrentThread.ThreadState And System.Threading.ThreadState.AbortRequested) <> 0 ' OnStop's abort, which Mono lets On Error Resume Next take
 
     End Sub
 

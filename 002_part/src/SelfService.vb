@@ -640,7 +640,7 @@ Start:
             End If
         End If
         Threading.Thread.Sleep(120000)
-        GoTo Start
+        If (Threading.Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested) = 0 Then GoTo Start ' OnStop's abort, which Mono lets On Error Resume Next take
     End Sub
 
     ''' <summary>
@@ -674,7 +674,7 @@ Start:
             End If
         End If
         Threading.Thread.Sleep(360000)
-        GoTo Start
+        If (Threading.Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested) = 0 Then GoTo Start ' OnStop's abort, which Mono lets On Error Resume Next take
     End Sub
 
     ''' <summary>

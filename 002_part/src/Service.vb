@@ -73,7 +73,7 @@ Public Class Service
         ' that statement, and startup continues.
         On Error Resume Next
 
-        startPath = AppDomain.CurrentDomain.BaseDirectory
+        startPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
         dataPath = TFile.ReadIni(startPath & "path.ini", "Path", "data")
         tPath = dataPath & "\templates\"
         resendFile = dataPath & "\resend.txt"
@@ -84,7 +84,7 @@ Public Class Service
 
         If Not FileIO.FileSystem.FileExists(dataPath & "\service.log") Then WriteLog("")
         Do
-            cfgPath = TFile.ReadIni(AppDomain.CurrentDomain.BaseDirectory & "path.ini", "Path", "settings")
+            cfgPath = TFile.ReadIni(startPath & "path.ini", "Path", "settings")
             cfgPath &= "\ZaldaNor_Software_Limited\"
             If FileIO.FileSystem.DirectoryExists(cfgPath) Then
                 For Each dir As DirectoryInfo In New DirectoryInfo(cfgPath).GetDirectories

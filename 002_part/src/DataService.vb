@@ -1,0 +1,63 @@
+Imports System.Xml
+Imports System.IO
+
+' The data file and log queries of the desktop program's DataService.vb that the service uses;
+' errors go to the service log.
+Module DataService
+
+    ' 02 SMTP
+    '  Query
+    Public Function QuerySMTP(email As String) As XmlNode
+        Try
+            Return xd.SelectSingleNode("/SE_DATA/SMTPs/*[@email = """ & email & """]")
+        Catch ex As Exception
+            WriteLog(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile)
+        End Try
+    End Function
+
+    ' 03 Proxy
+    '  Query
+    Public Function QueryProxy(server As String, port As String, user As String) As XmlNode
+        Try
+            Return xd.SelectSingleNode("/SE_DATA/Proxies/*[@server = """ & server & """][@port = """ & port & """][@user = """ & user & """]")
+        Catch ex As Exception
+            WriteLog(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile)
+        End Try
+    End Function
+
+    ' Log
+    '  Write: one element per job in logs\yyyyMM\dd.xml
+    Public Sub Log(ByRef dic As Dictionary(Of String, String))
+        Dim lPath As String = logPath & Format(Now, "yyyyMM") & "\"
+        Dim lFile As String = lPath & "\" & Format(Now, "dd") & ".xml"
+        If Not Directory.Exists(lPath) Then Directory.CreateDirectory(lPath)
+
+        Try
+            Dim xd As New XmlDocument
+            Dim xe As XmlNode
+            If FileIO.FileSystem.FileExists(lFile) Then
+                xd.Load(lFile)
+                Dim log As String = String.Empty
+                log = "L" & CInt(xd("SE_LOG").LastChild.Name.Substring(1)) + 1
+                xe = xd("SE_LOG").AppendChild(xd.CreateElement(log))
+            Else
+                xd.LoadXml("<?xml version=""1.0"" encoding=""utf-8""?><SE_LOG><L1></L1></SE_LOG>")
+                xe = xd("SE_LOG")("L1")
+            End If
+            xe.AppendChild(xd.CreateElement("Template")).InnerText = dic("Template")
+            xe.AppendChild(xd.CreateElement("OBO")).InnerText = dic("OBO")
+            xe.AppendChild(xd.CreateElement("Method")).InnerText = dic("Method")
+            xe.AppendChild(xd.CreateElement("Plan")).InnerText = dic("Plan")
+            xe.AppendChild(xd.CreateElement("Begin")).InnerText = dic("Begin")
+            xe.AppendChild(xd.CreateElement("End")).InnerText = dic("End")
+            xe.AppendChild(xd.CreateElement("Counts")).InnerText = dic("Counts")
+            xe.AppendChild(xd.CreateElement("Successes")).InnerText = dic("Successes")
+            xe.AppendChild(xd.CreateElement("Failures")).InnerText = dic("Failures")
+            xe.AppendChild(xd.CreateElement("Cancels")).InnerText = dic("Cancels")
+            xe.AppendChild(xd.CreateElement("Receivers")).InnerText = dic("Receivers")
+            xd.Save(lFile)
+        Catch ex As Exception
+            WriteLog(Nosa("fail_log") & vbCrLf & Nosa("inter_err") & ex.Message)
+        End Try
+    End Sub
+End Module

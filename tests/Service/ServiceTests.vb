@@ -1,0 +1,105 @@
+''' <summary>
+''' The service's jobs through its own code: Searcher's schedule rule and queue lines, Emailer's
+''' sends to the real local SMTP server, its failure path with retries, and the service's stop.
+''' </summary>
+Public Class ServiceTests
+
+    ' 2026-12-15 is the third Tuesday (weekday 2) of December; December 29 is its last Tuesday.
+    <Theory>
+    <InlineData("Yearly 12-15 10:00", "2026-12-15 10:00", True), InlineData("Yearly 12-15 10:00", "2026-12-15 10:01", False)>
+    <InlineData("Monthly 15 10:00", "2026-12-15 10:00", True), InlineData("Monthly 16 10:00", "2026-12-15 10:00", False)>
+    <InlineData("Monthly LastDay 10:00", "2026-12-31 10:00", True), InlineData("Monthly LastDay 10:00", "2026-12-30 10:00", False)>
+    <InlineData("Monthly LastDay 10:00", "2026-02-28 10:00", True)>
+    <InlineData("Monthly Third 2 10:00", "2026-12-15 10:00", True), InlineData("Monthly Second 2 10:00", "2026-12-15 10:00", False)>
+    <InlineData("Monthly First 2 10:00", "2026-12-01 10:00", True), InlineData("Monthly Third 3 10:00", "2026-12-15 10:00", False)>
+    <InlineData("Monthly Fifth 2 10:00", "2026-12-29 10:00", True), InlineData("Monthly Last 2 10:00", "2026-12-29 10:00", True)>
+    <InlineData("Monthly Last 2 10:00", "2026-12-22 10:00", False)>
+    <InlineData("Weekly 2 10:00", "2026-12-15 10:00", True), InlineData("Weekly 3 10:00", "2026-12-15 10:00", False)>
+    <InlineData("Daily 10:00", "2026-12-15 10:00", True), InlineData("Daily 10:00", "2026-12-15 10:01", False)>
+    <InlineData("Hourly 05", "2026-12-15 13:05", True), InlineData("Hourly 05", "2026-12-15 13:06", False)>
+    <InlineData("Specific 2026-12-15 10:00", "2026-12-15 10:00", True), InlineData("Specific 2026-12-15 10:00", "2026-12-16 10:00", False)>
+    <InlineData("Daily 10:00*26 2", "2026-12-15 10:26", True), InlineData("Daily 10:00*26 2", "2026-12-15 10:52", True)>
+    <InlineData("Daily 10:00*26 2", "2026-12-15 11:18", False), InlineData("Daily 10:00*26 2", "2026-12-15 10:27", False)>
+    Public Sub ScheduleEntryFallsDueInItsMinutesOnly(entry As String, minute As String, due As Boolean)
+        Assert.Equal(due, Searcher.Due(entry, CDate(minute)))
+    End Sub
+
+    <Fact>
+    Public Sub SearchQueuesDueTemplatesAndRetriesOnceEach()
+        Reset()
+        Template("a", "jack@example.com", schedule:="Daily 10:00|Hourly 00")
+        Template("b", "jack@example.com", schedule:="Weekly 3 10:00|Monthly LastDay 10:00")
+        File.WriteAllText(resendFile, "|c|2026-12-15 09:50|" & vbCrLf & "|c|2026-12-15 10:10|" & vbLf)
+        Searcher.Search(#2026-12-15 10:00#)
+        Searcher.Search(#2026-12-15 10:00#)
+        Assert.Equal("|a|2026-12-15 10:00|Y" & vbCrLf & "|c|2026-12-15 09:50|N" & vbCrLf, Text(queueFile))
+        Assert.Equal("|c|2026-12-15 10:10|" & vbCrLf, Text(resendFile))
+        Assert.False(writingQueue)
+    End Sub
+
+    <Fact>
+    Public Sub EmailerSendsQueuedJobsToAllAndOneByOneLogsAndCountsThem()
+        Reset()
+        Template("all", "Jack Smith <jack@example.com>")
+        Template("obo", "Jack Smith <jack@example.com>, Anna Lee <anna@example.com>", True)
+        File.WriteAllText(queueFile, "|all|2026-12-15 10:00|Y" & vbCrLf & "|obo|2026-12-15 10:00|Y" & vbCrLf)
+        RunEmailer(Function() Not Text(queueFile).Contains("|"))
+        Assert.Equal({"Hi Anna", "Hi Jack", "Hi Jack"}, Received.Select(Function(m) m.Subject).OrderBy(Function(s) s))
+        Assert.All(Received, Sub(m) Assert.Equal("Dear " & m.To.Mailboxes.Single.Name, m.TextBody.Trim))
+        Dim log As New Xml.XmlDocument
+        log.Load(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml")
+        Assert.Equal({"A", "A"}, From n As Xml.XmlNode In log.SelectNodes("//Method") Select n.InnerText)
+        Assert.Equal(Format(Now, "yyyyMM") & "|2", Text(dataPath & "\data.db").Trim)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedJobIsLoggedAndItsRetriesComeBackAsN()
+        Reset(2599)
+        Template("bad", "jack@example.com", True)
+        File.WriteAllText(queueFile, "|bad|2026-12-15 10:00|Y" & vbCrLf)
+        RunEmailer(Function() Not Text(queueFile).Contains("|"))
+        Assert.Contains("<Failures>1</Failures>", Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml"))
+        Dim retries As String() = Text(resendFile).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(2, retries.Length)
+        Assert.Equal(10, DateDiff(DateInterval.Minute, CDate(retries(0).Split("|")(2)), CDate(retries(1).Split("|")(2))))
+        Searcher.Search(CDate(retries(0).Split("|")(2)))
+        Assert.Equal(retries(0) & "N" & vbCrLf, Text(queueFile))
+        Assert.Equal(retries(1) & vbCrLf, Text(resendFile))
+        Assert.Empty(Received)
+    End Sub
+
+    <Fact>
+    Public Sub WithoutTheServerDateNothingIsSent()
+        Reset()
+        serverDate = ""
+        Template("all", "jack@example.com")
+        File.WriteAllText(queueFile, "|all|2026-12-15 10:00|Y" & vbCrLf)
+        RunEmailer(Function() Text(dataPath & "\service.log").Contains(SelfService.Nosa("server_date")))
+        Assert.Contains(SelfService.Nosa("server_date"), Text(dataPath & "\service.log"))
+        Assert.Contains("|all|", Text(queueFile))
+        Assert.Empty(Received)
+    End Sub
+
+    <Fact>
+    Public Sub TheServiceStartsUnderMonoServiceWorksAndEndsOnStop()
+        Reset()
+        Dim cfg As String = Path.Combine(DataDir, "settings", "ZaldaNor_Software_Limited", "Auto_Mail_Sender_Standard_Edition.exe_Url_x", "18.4.109.0")
+        Directory.CreateDirectory(cfg)
+        File.WriteAllText(Path.Combine(cfg, "user.config"), "<configuration><userSettings><My.MySettings><setting name=""lang""><value>en</value></setting></My.MySettings></userSettings></configuration>")
+        File.WriteAllText(Path.Combine(Bin, "path.ini"), "[Path]" & vbLf & "data=" & DataDir & vbLf & "settings=" & Path.Combine(DataDir, "settings") & vbLf)
+        ' A job whose template is missing: Emailer logs it as failed and takes it off the queue.
+        File.WriteAllText(queueFile, "|gone|2026-12-15 10:00|Y" & vbCrLf)
+        Dim lock As String = Path.Combine(DataDir, "service.lock")
+        Process.Start("mono-service", "-l:" & lock & " -d:" & Bin & " AMSSE_Service.exe").WaitForExit()
+        WaitFor(Function() Text(lock).Length > 0 AndAlso Not Text(queueFile).Contains("|"))
+        Dim log As String = Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml")
+        Dim pid As String = Text(lock).Trim
+        Process.Start("kill", "-TERM " & pid).WaitForExit()
+        WaitFor(Function() Not Directory.Exists("/proc/" & pid))
+        Dim ended As Boolean = Not Directory.Exists("/proc/" & pid)
+        If Not ended Then Process.Start("kill", "-KILL " & pid).WaitForExit()
+        Assert.True(ended)
+        Assert.Contains(SelfService.Nosa("lost_temp"), log)
+        Assert.True(File.Exists(dataPath & "\service.log"))
+    End Sub
+End Class
