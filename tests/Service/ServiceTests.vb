@@ -1,3 +1,4 @@
+Imports NPOI.SS.UserModel
 ''' <summary>
 ''' The service's jobs through its own code: Searcher's schedule rule and queue lines, Emailer's
 ''' sends to the real local SMTP server, its failure path with retries, and the service's stop.
@@ -101,5 +102,27 @@ Public Class ServiceTests
         Assert.True(ended)
         Assert.Contains(SelfService.Nosa("lost_temp"), log)
         Assert.True(File.Exists(dataPath & "\service.log"))
+    End Sub
+
+    <Fact>
+    Public Sub ATemplateWhoseToFileIsAWorkbookIsSent()
+        Reset()
+        Dim book As IWorkbook = New NPOI.XSSF.UserModel.XSSFWorkbook
+        Dim sheet As ISheet = book.CreateSheet("Sheet1")
+        Dim rows = {({"Name", "Email Address"}), ({"Jack Smith", "jack@example.com"}), ({"Anna Lee", "anna@example.com"})}
+        For r = 0 To 2
+            Dim row = sheet.CreateRow(r)
+            For c = 0 To 1 : row.CreateCell(c).SetCellValue(rows(r)(c)) : Next
+        Next
+        Dim file As String = Path.Combine(DataDir, "to.xlsx")
+        Using s As New FileStream(file, FileMode.Create) : book.Write(s) : End Using
+        Template("wb", file, True)
+        Dim doc As New Xml.XmlDocument
+        doc.Load(tPath & "wb.amsse")
+        doc.SelectSingleNode("//UseRecFileTo").InnerText = "Y"
+        doc.Save(tPath & "wb.amsse")
+        IO.File.WriteAllText(queueFile, "|wb|2026-12-15 10:00|Y" & vbCrLf)
+        RunEmailer(Function() Received.Count = 2)
+        Assert.Equal({"Anna Lee <anna@example.com>", "Jack Smith <jack@example.com>"}, Received.Select(Function(m) m.To.Mailboxes.Single.Name & " <" & m.To.Mailboxes.Single.Address & ">").OrderBy(Function(x) x))
     End Sub
 End Class
