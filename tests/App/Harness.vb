@@ -18,6 +18,8 @@ Module Harness
     Public DataDir As String
     ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
     Public Shown As New List(Of String)
+    ''' <summary>The button that answers a message box: "No" unless a test asks for another.</summary>
+    Public Reply As String = "No"
     ''' <summary>Dialogs that the UI thread closes as soon as they allow it.</summary>
     Public CloseWhen As Func(Of Form, Boolean) = Function(f) False
 
@@ -96,7 +98,7 @@ Module Harness
             If f.GetType.Name = "MessageBoxForm" Then
                 Shown.Add(String.Join(" ", From fi In f.GetType.GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                            Where fi.FieldType Is GetType(String) Select CStr(fi.GetValue(f))))
-                Dim no As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "No")
+                Dim no As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = Reply)
                 If no IsNot Nothing Then no.PerformClick() Else f.Close()
             ElseIf CloseWhen(f) Then
                 f.Close()

@@ -39,24 +39,12 @@ Public Class MainEventsTests
     ''' harness, whose next tick (which answers No) comes later than this one-off answer.
     ''' </summary>
     Private Shared Sub ClickYes(b As Button)
-        Dim ticked As Boolean = False
-        CloseWhen = Function(f)
-                        ticked = True
-                        Return False
-                    End Function
-        Do Until ticked
-            Application.DoEvents()
-        Loop
-        Dim t As New Timer With {.Interval = 1}
-        AddHandler t.Tick, Sub()
-                               Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
-                               If box Is Nothing Then Return
-                               t.Stop()
-                               box.Controls.OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = "Yes").PerformClick()
-                           End Sub
-        t.Start()
-        b.PerformClick()
-        t.Stop()
+        Reply = "Yes"
+        Try
+            b.PerformClick()
+        Finally
+            Reply = "No"
+        End Try
     End Sub
 
     <Fact>
