@@ -204,27 +204,27 @@ Public Class SMTPEditor
                 With Options.tlvSMTPs.SelectedItems(0)
                     Dim xReturn As XmlNode = QuerySMTP(.SubItems(2).Text)
 
-                    Text = IIf(Options.Tag.ToString = "E", Nosa("edit_smtp") & xReturn.Attributes.Item("email").Value, Nosa("add_smtp")).ToString
+                    Text = IIf(Options.Tag.ToString = "E", Nosa("edit_smtp") & xReturn.Attributes("email").Value, Nosa("add_smtp")).ToString
 
-                    tbServer.Text = xReturn.Attributes.Item("server").Value
-                    tbUser.Text = xReturn.Attributes.Item("user").Value
-                    tbEmail.Text = xReturn.Attributes.Item("email").Value
-                    tbDisp.Text = xReturn.Attributes.Item("dname").Value
+                    tbServer.Text = xReturn.Attributes("server").Value
+                    tbUser.Text = xReturn.Attributes("user").Value
+                    tbEmail.Text = xReturn.Attributes("email").Value
+                    tbDisp.Text = xReturn.Attributes("dname").Value
 
-                    tbSDisp.Text = xReturn.Attributes.Item("sendername").Value
-                    tbSEmail.Text = xReturn.Attributes.Item("senderemail").Value
+                    tbSDisp.Text = xReturn.Attributes("sendername").Value
+                    tbSEmail.Text = xReturn.Attributes("senderemail").Value
 
-                    tbRRDisp.Text = xReturn.Attributes.Item("replyname").Value
-                    tbRREmail.Text = xReturn.Attributes.Item("replyemail").Value
+                    tbRRDisp.Text = xReturn.Attributes("replyname").Value
+                    tbRREmail.Text = xReturn.Attributes("replyemail").Value
 
-                    tbRRRDisp.Text = xReturn.Attributes.Item("receiptname").Value
-                    tbRRREmail.Text = xReturn.Attributes.Item("receiptemail").Value
+                    tbRRRDisp.Text = xReturn.Attributes("receiptname").Value
+                    tbRRREmail.Text = xReturn.Attributes("receiptemail").Value
 
                     tbPasswd.Select()
 
-                    tbPort.Text = xReturn.Attributes.Item("port").Value
+                    tbPort.Text = xReturn.Attributes("port").Value
 
-                    Select Case xReturn.Attributes.Item("protocol").Value
+                    Select Case xReturn.Attributes("protocol").Value
                         Case "N"
                             rbNone.Checked = True
                         Case "S"
@@ -233,9 +233,9 @@ Public Class SMTPEditor
                             rbTLS.Checked = True
                     End Select
 
-                    cbAuth.Checked = xReturn.Attributes.Item("auth").Value = "Y"
+                    cbAuth.Checked = xReturn.Attributes("auth").Value = "Y"
 
-                    tbPasswd.Text = Encoding.UTF8.GetString(Convert.FromBase64String(xReturn.Attributes.Item("passwd").Value))
+                    tbPasswd.Text = Encoding.UTF8.GetString(Convert.FromBase64String(xReturn.Attributes("passwd").Value))
 
                 End With
             Case "AN"
