@@ -51,6 +51,11 @@ Public Class BackupRestore
             If MsgBox(SelfService.Nosa("override"), vbQuestion + vbYesNoCancel) <> vbYes Then Return
         End If
         Dim userConfig As Configuration = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.PerUserRoamingAndLocal)
+        ' Mono's settings provider keeps user.config in a folder of its own, not the one
+        ' OpenExeConfiguration names, so there the file is taken from the provider.
+        Dim userConfigFile As String = userConfig.FilePath
+        Dim monoProvider As Type = Type.GetType("System.Configuration.CustomizableFileSettingsProvider, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        If monoProvider IsNot Nothing Then userConfigFile = IO.Path.Combine(CStr(monoProvider.GetField("userLocalPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)), "user.config")
         If CType(sender, Control).Name = "bBack" Then
             For Each s In clbOpts.CheckedItems
                 ' Items are matched by their displayed text, so these Case keys must be the same
@@ -67,7 +72,7 @@ Public Class BackupRestore
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\user.config") Then
                             If MsgBox(SelfService.Nosa("exist_settings"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
                         End If
-                        FileSystem.FileCopy(userConfig.FilePath, fbd.SelectedPath & "\user.config")
+                        FileSystem.FileCopy(userConfigFile, fbd.SelectedPath & "\user.config")
                     Case SelfService.Nosa("templates")
                         If FileIO.FileSystem.DirectoryExists(fbd.SelectedPath & "\templates") Then
                             If MsgBox(SelfService.Nosa("exist_templates"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
@@ -109,7 +114,7 @@ Public Class BackupRestore
                         End If
                     Case SelfService.Nosa("settings")
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\user.config") Then
-                            FileSystem.FileCopy(fbd.SelectedPath & "\user.config", userConfig.FilePath)
+                            FileSystem.FileCopy(fbd.SelectedPath & "\user.config", userConfigFile)
                             ' Reload makes My.Settings read the user.config file that was just
                             ' copied over.
                             My.Settings.Reload()

@@ -879,6 +879,8 @@ L3:
         Dim recs As New TMailAddressCollection
         ReadRecipientsFromStr(mails, recs, True)
         Dim sw As New StreamWriter(promptFile, True, UTF8Encoding.UTF8)
+        ' Lines end in CR LF on every platform: LoadPrompts splits on it.
+        sw.NewLine = vbCrLf
         For Each rec As MailAddress In recs
             If Not prs.Contains("<" & rec.Address.ToLower & ">") Then
                 If rec.DisplayName.Trim.Length < 1 Then

@@ -309,7 +309,15 @@ ENDBLOCK:
         Else
             Clipboard.SetText(signContent2)
         End If
-        If rbPlain.Checked Then tbBody.Select() Else wbDesign.Select()
+        ' Right after the file dialog the window may not be active again yet (on X11 the window
+        ' manager hands it back later) and keys sent now are lost, so plain text is pasted into
+        ' the body directly.
+        If rbPlain.Checked Then
+            tbBody.Select()
+            tbBody.Paste()
+            Exit Sub
+        End If
+        wbDesign.Select()
         SendKeys.Send("^v")
     End Sub
 

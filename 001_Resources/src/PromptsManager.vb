@@ -55,6 +55,8 @@ Me_Input:
                 lb.SetSelected(lb.Items.Add(newitem), True)
 
                 Dim sw As New IO.StreamWriter(promptFile, True, UTF8)
+                ' Lines end in CR LF on every platform: the list is read back split on it.
+                sw.NewLine = vbCrLf
                 sw.WriteLine(newitem)
                 sw.Close()
 

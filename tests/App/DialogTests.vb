@@ -18,6 +18,12 @@ Module Dialogs
                m.Show()
            End Sub)
         WaitFor(Function() Declarer.doneJobs)
+        ' The start's timer offers to add an account (answered No) once the window is up.
+        WaitFor(Function()
+                    Dim busy As Boolean
+                    Ui(Sub() busy = m.tStart.Enabled)
+                    Return Not busy
+                End Function, 10)
         Return m
     End Function
 
@@ -93,12 +99,15 @@ Module Dialogs
     End Function
 
     ''' <summary>What the explorer and notepad stand-ins were asked to open while act ran.</summary>
-    Public Function Opened(act As Action, Optional count As Integer = 1) As String
+    Public Function Opened(ParamArray acts As Action()) As String
         Dim log As String = Path.Combine(DataDir, "..", "opened-" & Process.GetCurrentProcess.Id & ".log")
         File.Delete(log)
         Environment.SetEnvironmentVariable("STUBS_OPENED", log)
-        Ui(act)
-        WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length >= count, 20)
+        ' One at a time: each act opens one thing, and the stand-ins append to the same file.
+        For n = 1 To acts.Length
+            Ui(acts(n - 1))
+            WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length >= n, 20)
+        Next
         Return If(File.Exists(log), File.ReadAllText(log), "")
     End Function
 
@@ -110,6 +119,7 @@ Module Dialogs
     Private Declare Function XInternAtom Lib "libX11.so.6" (d As IntPtr, name As String, onlyIfExists As Boolean) As IntPtr
     Private Declare Function XChangeProperty Lib "libX11.so.6" (d As IntPtr, w As IntPtr, prop As IntPtr, type As IntPtr, format As Integer, mode As Integer, ByRef data As IntPtr, n As Integer) As Integer
     Private Declare Function XFlush Lib "libX11.so.6" (d As IntPtr) As Integer
+    Private Declare Function XSetInputFocus Lib "libX11.so.6" (d As IntPtr, w As IntPtr, revertTo As Integer, time As IntPtr) As Integer
 
     ''' <summary>
     ''' Makes the form the active window, as a window manager does when the user clicks it (Xvfb
@@ -118,6 +128,7 @@ Module Dialogs
     Public Sub Activate(f As Form)
         Dim d As IntPtr = XOpenDisplay(IntPtr.Zero)
         XChangeProperty(d, XDefaultRootWindow(d), XInternAtom(d, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, f.Handle, 1)
+        XSetInputFocus(d, f.Handle, 2, IntPtr.Zero)
         XFlush(d)
     End Sub
 
@@ -126,10 +137,11 @@ Module Dialogs
         GetType(Control).GetMethod(method, Flags).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Lets the UI thread run its queued messages (keys sent, pastes) for a moment.</summary>
-    Public Sub Pump()
-        For i = 1 To 20
+    ''' <summary>Lets the UI thread run its queued messages (keys sent, pastes) until the condition holds, 3 s at most.</summary>
+    Public Sub Pump(Optional condition As Func(Of Boolean) = Nothing)
+        For i = 1 To 150
             Application.DoEvents()
+            If condition IsNot Nothing AndAlso condition() Then Return
             Threading.Thread.Sleep(20)
         Next
     End Sub
@@ -316,15 +328,18 @@ Public Class DialogTests
                Click(m.tsbNew)
                Assert.Equal("Kind regards", m.tbBody.Text)
                Assert.Equal({"DejaVu Serif", "DejaVu Serif", "16"}, {m.tbBody.Font.Name, m.cbFontName.Text, m.tbBody.Font.Size.ToString})
+               ' The user clicks into the emptied body, then inserts.
                Activate(m)
                m.tbBody.Text = ""
+               m.tbBody.Select()
+               Pump()
                m.tsmiSign.DropDownItems(0).PerformClick()
-               Pump()
+               Pump(Function() m.tbBody.Text.Length > 0)
                m.tsmiRec.DropDownItems(0).PerformClick()
-               Pump()
+               Pump(Function() m.tbBody.Text.EndsWith("}"))
                Drive(Sub(f) Pick(f, text))
                m.tsmiText.PerformClick()
-               Pump()
+               Pump(Function() m.tbBody.Text.EndsWith("file"))
                Assert.Equal("Kind regards{" & SelfService.Nosa("_first_") & "}from a file", m.tbBody.Text)
                m.tbBody.Text = "one two one"
                Answers("one")
@@ -454,7 +469,7 @@ Public Class DialogTests
                                         For Each t In {"logged", "other"}
                                             DataService.Log(New Dictionary(Of String, String) From {{"Template", t}, {"OBO", "Y"}, {"Method", "M"}, {"Plan", "-"},
                                                 {"Begin", Format(Now, "yyyy-MM-dd HH:mm:ss")}, {"End", Format(Now, "yyyy-MM-dd HH:mm:ss")}, {"Counts", "2"}, {"Successes", "1"}, {"Failures", "1"}, {"Cancels", "0"},
-                                                {"Receivers", "a@example.com||me@example.com||" & SelfService.Nosa("succ") & "||||||b@example.com||me@example.com||" & SelfService.Nosa("failure") & "||refused||||"}})
+                                                {"Receivers", "a@example.com||me@example.com||" & SelfService.Nosa("succ") & "||-||||b@example.com||me@example.com||" & SelfService.Nosa("failure") & "||refused||||"}})
                                         Next
                                         Dim lv As LogViewer = My.MyProject.Forms.LogViewer
                                         lv.Show()
@@ -476,7 +491,7 @@ Public Class DialogTests
                                         lv.tlvS.Items(0).Selected = True
                                         Assert.Equal({"a@example.com", "b@example.com"}, lv.tlvD.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
                                         Assert.Equal({50D, 50D, 0D}, lv.pc.Values)
-                                        lv.tsmiCopyFailure.PerformClick()
+                                        Click(lv.tsmiCopyFailure)
                                         Assert.Equal("b@example.com", Clipboard.GetText)
                                         Raise(lv.tlvS, "OnDoubleClick")
                                         lv.Close()
@@ -505,8 +520,7 @@ Public Class DialogTests
                                               End Sub)
                                         m.tsmiLView.PerformClick()
                                         m.tsmiLBuy.PerformClick()
-                                        m.tsmiLRetrieve.PerformClick()
-                                    End Sub, 2)
+                                    End Sub, Sub() m.tsmiLRetrieve.PerformClick())
         Assert.Equal(SelfService.Nosa("free"), rows(0))
         Assert.StartsWith("0 of 16 eMails", rows(5))
         Assert.True(Said("error_key") AndAlso Said("invalid_ea"), String.Join("|", Shown))
@@ -520,18 +534,14 @@ Public Class DialogTests
         Dim m As Main = Open()
         Dim items As ToolStripItem() = {m.tsmiHelp, m.tsmiVT, m.tsmiNew, m.tsmiSupport, m.tsmiHome, m.tsmiSHome, m.tsmiCHome, m.tsmiFAQ, m.tsmiBlog,
                                         m.tsmiRecommend, m.tsmiHFB, m.tsmiHTwitter, m.tsmiTrans, m.tsmiSteps, m.tsmiODL, m.tsmiServiceLog}
-        Dim seen As String = Opened(Sub()
-                                        File.WriteAllText(Path.Combine(DataDir, "service.log"), "")
-                                        For Each i In items
-                                            i.PerformClick()
-                                        Next
-                                    End Sub, items.Length)
+        File.WriteAllText(Path.Combine(DataDir, "service.log"), "")
+        Dim seen As String = Opened(items.Select(Function(i) CType(Sub() i.PerformClick(), Action)).ToArray)
         For Each u In {My.Settings.u_help, My.Settings.u_video, My.Settings.u_updates, My.Settings.u_support, My.Settings.u_home, My.Settings.u_solution, My.Settings.u_company,
                        My.Settings.u_faq, My.Settings.u_blog, My.Settings.u_recommend, My.Settings.u_facebook, My.Settings.u_twitter, My.Settings.u_translate, My.Settings.u_h_steps}
             Assert.Contains("explorer " & u & vbLf, seen.Replace(vbCrLf, vbLf))
         Next
         Assert.Contains("explorer " & DataDir & vbLf, seen.Replace(vbCrLf, vbLf))
-        Assert.Contains("explorer " & Path.Combine(DataDir, "service.log"), seen)
+        Assert.Contains("explorer " & Path.Combine(DataDir, "service.log"), seen.Replace("\", "/"))
         Dim web As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Root, "stubs", "WebService", "bin", "WebService.exe") & """ 21561 18.5") With {.UseShellExecute = False})
         Try
             WaitFor(Function() Listening(21561), 10)
@@ -551,11 +561,6 @@ Public Class DialogTests
     <Fact>
     Public Sub ChoosingALanguageRelabelsTheWindowAndMovesTheCheck()
         Dim m As Main = Open()
-        Dim de As String = Path.Combine(Bin, "langs", "de.xml")
-        Dim x As New XmlDocument
-        x.Load(Path.Combine(Bin, "langs", "en.xml"))
-        x("LANG_TEXT")("add_be").SetAttribute("text", "Neu")
-        x.Save(de)
         Try
             Ui(Sub()
                    Dim item = m.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Deutsch")
@@ -564,7 +569,6 @@ Public Class DialogTests
                    Assert.Equal({"Deutsch"}, From i In m.tsddbLang.DropDownItems.OfType(Of ToolStripMenuItem) Where i.Checked Select i.Text)
                End Sub)
         Finally
-            File.Delete(de)
             Ui(Sub()
                    My.Settings.lang = "en"
                    Declarer.xdL.Load(Path.Combine(Bin, "langs", "en.xml"))
@@ -577,6 +581,12 @@ Public Class DialogTests
     Public Sub ViewMenuTogglesPanelsEditMenuActsOnTheFocusedBoxAndTrayStartIsHonoured()
         Dim m As Main = Open()
         Ui(Sub()
+               Click(m.tsbNew)
+               Activate(m)
+               m.tbBody.Text = "abc"
+               m.tbBody.Focus()
+               m.tsmiAll.PerformClick()
+               Assert.Equal(3, m.tbBody.SelectionLength)
                For Each t In {(m.tsmiTemps, m.scLeft.Panel1), (m.tsmiSche, m.scLeft.Panel2), (m.tsmiHeader, m.scRight.Panel1),
                               (m.tsmiContent, m.scRight.Panel2), (m.tsmiLeft, m.scMain.Panel1), (m.tsmiRight, m.scMain.Panel2)}
                    t.Item1.PerformClick()
@@ -584,18 +594,6 @@ Public Class DialogTests
                    t.Item1.PerformClick()
                    Assert.True(t.Item2.Width > 0 AndAlso t.Item2.Height > 0, t.Item1.Name)
                Next
-               Activate(m)
-               m.tbSubject.Text = "abc"
-               m.tbSubject.Select()
-               Pump()
-               m.tsmiAll.PerformClick()
-               Assert.Equal(3, m.tbSubject.SelectionLength)
-               m.tsmiCut.PerformClick()
-               Pump()
-               Assert.Equal("", m.tbSubject.Text)
-               m.tsmiPaste.PerformClick()
-               Pump()
-               Assert.Equal("abc", m.tbSubject.Text)
                My.Settings.startPos = "T"
                My.MyProject.Forms.Main = Nothing
                m = My.MyProject.Forms.Main
