@@ -52,7 +52,15 @@ Module Dialogs
                                                   CType(If(a = "", f.CancelButton, f.AcceptButton), Button).PerformClick()
                                               End Sub)
                             ElseIf act IsNot Nothing Then
-                                f.BeginInvoke(Sub() act(f))
+                                ' A step that fails closes its dialog, so that the test fails instead of waiting.
+                                f.BeginInvoke(Sub()
+                                                  Try
+                                                      act(f)
+                                                  Catch ex As Exception
+                                                      Shown.Add(ex.ToString)
+                                                      f.Close()
+                                                  End Try
+                                              End Sub)
                             End If
                         End If
                         Return False
@@ -507,7 +515,7 @@ Public Class DialogTests
                                         Drive(Sub(f)
                                                   Dim v = TryCast(f, ViewUpgradeLicense)
                                                   If v Is Nothing Then Return
-                                                  rows = (From i As ListViewItem In v.lv.Items Select i.SubItems(1).Text).ToArray
+                                                  rows = (From i As ListViewItem In v.lv.Items Select i.SubItems(i.SubItems.Count - 1).Text).ToArray
                                                   Answers("ABCD-EFGH")
                                                   v.bInput.PerformClick()
                                                   v.cbGetNotice.Checked = True
@@ -521,6 +529,7 @@ Public Class DialogTests
                                         m.tsmiLView.PerformClick()
                                         m.tsmiLBuy.PerformClick()
                                     End Sub, Sub() m.tsmiLRetrieve.PerformClick())
+        Assert.True(rows IsNot Nothing, String.Join("|", Shown))
         Assert.Equal(SelfService.Nosa("free"), rows(0))
         Assert.StartsWith("0 of 16 eMails", rows(5))
         Assert.True(Said("error_key") AndAlso Said("invalid_ea"), String.Join("|", Shown))
@@ -543,6 +552,7 @@ Public Class DialogTests
         Assert.Contains("explorer " & DataDir & vbLf, seen.Replace(vbCrLf, vbLf))
         Assert.Contains("explorer " & Path.Combine(DataDir, "service.log"), seen.Replace("\", "/"))
         Dim web As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Root, "stubs", "WebService", "bin", "WebService.exe") & """ 21561 18.5") With {.UseShellExecute = False})
+        Dim ver As String = My.Settings.u_ver
         Try
             WaitFor(Function() Listening(21561), 10)
             Ui(Sub()
@@ -553,7 +563,7 @@ Public Class DialogTests
                    Assert.True(Said("new_ver_found"), String.Join("|", Shown))
                End Sub)
         Finally
-            My.Settings.Reload()
+            My.Settings.Item("u_ver") = ver
             web.Kill()
         End Try
     End Sub
