@@ -78,6 +78,7 @@ Module Dialogs
               End Sub)
     End Sub
 
+    ''' <summary>The input boxes that show from now on take these answers in turn.</summary>
     Public Sub Answers(ParamArray a As String())
         Drive(Nothing, a)
     End Sub
@@ -119,15 +120,12 @@ Module Dialogs
         Return If(File.Exists(log), File.ReadAllText(log), "")
     End Function
 
-    Public Function Field(Of T)(o As Object, name As String) As T
-        Return CType(o.GetType.GetField(name, Flags).GetValue(o), T)
-    End Function
     Private Declare Function XOpenDisplay Lib "libX11.so.6" (name As IntPtr) As IntPtr
     Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (d As IntPtr) As IntPtr
     Private Declare Function XInternAtom Lib "libX11.so.6" (d As IntPtr, name As String, onlyIfExists As Boolean) As IntPtr
     Private Declare Function XChangeProperty Lib "libX11.so.6" (d As IntPtr, w As IntPtr, prop As IntPtr, type As IntPtr, format As Integer, mode As Integer, ByRef data As IntPtr, n As Integer) As Integer
-    Private Declare Function XFlush Lib "libX11.so.6" (d As IntPtr) As Integer
     Private Declare Function XSetInputFocus Lib "libX11.so.6" (d As IntPtr, w As IntPtr, revertTo As Integer, time As IntPtr) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (d As IntPtr) As Integer
 
     ''' <summary>
     ''' Makes the form the active window, as a window manager does when the user clicks it (Xvfb
@@ -137,7 +135,7 @@ Module Dialogs
         Dim d As IntPtr = XOpenDisplay(IntPtr.Zero)
         XChangeProperty(d, XDefaultRootWindow(d), XInternAtom(d, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, f.Handle, 1)
         XSetInputFocus(d, f.Handle, 2, IntPtr.Zero)
-        XFlush(d)
+        XCloseDisplay(d)
     End Sub
 
     ''' <summary>Raises a control's event as Windows does, e.g. OnLostFocus when the user clicks elsewhere.</summary>
@@ -145,9 +143,9 @@ Module Dialogs
         GetType(Control).GetMethod(method, Flags).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Lets the UI thread run its queued messages (keys sent, pastes) until the condition holds, 3 s at most.</summary>
+    ''' <summary>Lets the UI thread run its queued messages (keys sent, pastes) until the condition holds, 3 s at most (0.4 s without one).</summary>
     Public Sub Pump(Optional condition As Func(Of Boolean) = Nothing)
-        For i = 1 To 150
+        For i = 1 To If(condition Is Nothing, 20, 150)
             Application.DoEvents()
             If condition IsNot Nothing AndAlso condition() Then Return
             Threading.Thread.Sleep(20)
