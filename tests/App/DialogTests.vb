@@ -10,6 +10,7 @@ Module Dialogs
     ''' <summary>A fresh data folder, the default settings and the main window shown once its start jobs are done.</summary>
     Public Function Open() As Main
         Reset()
+        Reply = "No"
         Dim m As Main = Nothing
         Ui(Sub()
                SelfService.InitSettings()

@@ -22,8 +22,6 @@ Module Harness
     Public Reply As String = "No"
     ''' <summary>Dialogs that the UI thread closes as soon as they allow it.</summary>
     Public CloseWhen As Func(Of Form, Boolean) = Function(f) False
-    ''' <summary>The button that answers message boxes; Reset sets it back to No.</summary>
-    Public Reply As String = "No"
 
     Private ReadOnly _work As New BlockingCollection(Of Action)
     Private _started As Boolean
@@ -116,7 +114,6 @@ Module Harness
         Ui(Sub()
                Shown.Clear()
                CloseWhen = Function(f) False
-               Reply = "No"
                If Directory.Exists(DataDir) Then Directory.Delete(DataDir, True)
                Directory.CreateDirectory(DataDir)
                For Each f In Directory.GetFiles(Path.Combine(MailDir, "new"))
