@@ -156,6 +156,11 @@ CONNECTED:
         Dim serverDateSource As New WebClient
         ' The server date and licence fields are filled before any worker thread starts.
         serverDate = serverDateSource.DownloadString(My.Settings.u_getdate)
+        ' This month's count of sent jobs, which data.db keeps as "yyyyMM|count", holds from the
+        ' first pass on; another month's count is left out.
+        Dim thisMonth As String = Format(CDate(serverDate), "yyyyMM")
+        Dim spent() As String = File.ReadAllText(dataPath & "\data.db").Split("|"c)
+        If spent(0) = thisMonth Then savedSpent = CInt(spent(1))
 
         Me._searcherThread = New Thread(AddressOf Searcher.Start)
         Me._searcherThread.Start()

@@ -64,6 +64,26 @@ Module Harness
         Assert.True(t.Join(10000))
     End Sub
 
+    ''' <summary>
+    ''' Starts the service under mono-service on the data folder, with settings that name English,
+    ''' until the condition holds, then stops it with kill -TERM: it must end.
+    ''' </summary>
+    Public Sub RunService(condition As Func(Of Boolean))
+        Dim cfg As String = Path.Combine(DataDir, "settings", "ZaldaNor_Software_Limited", "Auto_Mail_Sender_Standard_Edition.exe_Url_x", "18.4.109.0")
+        Directory.CreateDirectory(cfg)
+        File.WriteAllText(Path.Combine(cfg, "user.config"), "<configuration><userSettings><My.MySettings><setting name=""lang""><value>en</value></setting></My.MySettings></userSettings></configuration>")
+        File.WriteAllText(Path.Combine(Bin, "path.ini"), "[Path]" & vbLf & "data=" & DataDir & vbLf & "settings=" & Path.Combine(DataDir, "settings") & vbLf)
+        Dim lock As String = Path.Combine(DataDir, "service.lock")
+        Process.Start("mono-service", "-l:" & lock & " -d:" & Bin & " AMSSE_Service.exe").WaitForExit()
+        WaitFor(Function() Text(lock).Length > 0 AndAlso condition())
+        Dim pid As String = Text(lock).Trim
+        Process.Start("kill", "-TERM " & pid).WaitForExit()
+        WaitFor(Function() Not Directory.Exists("/proc/" & pid))
+        Dim ended As Boolean = Not Directory.Exists("/proc/" & pid)
+        If Not ended Then Process.Start("kill", "-KILL " & pid).WaitForExit()
+        Assert.True(ended)
+    End Sub
+
     Public Sub WaitFor(condition As Func(Of Boolean))
         Dim limit As Date = Now.AddSeconds(60)
         Do Until condition() OrElse Now > limit

@@ -84,24 +84,23 @@ Public Class ServiceTests
     <Fact>
     Public Sub TheServiceStartsUnderMonoServiceWorksAndEndsOnStop()
         Reset()
-        Dim cfg As String = Path.Combine(DataDir, "settings", "ZaldaNor_Software_Limited", "Auto_Mail_Sender_Standard_Edition.exe_Url_x", "18.4.109.0")
-        Directory.CreateDirectory(cfg)
-        File.WriteAllText(Path.Combine(cfg, "user.config"), "<configuration><userSettings><My.MySettings><setting name=""lang""><value>en</value></setting></My.MySettings></userSettings></configuration>")
-        File.WriteAllText(Path.Combine(Bin, "path.ini"), "[Path]" & vbLf & "data=" & DataDir & vbLf & "settings=" & Path.Combine(DataDir, "settings") & vbLf)
         ' A job whose template is missing: Emailer logs it as failed and takes it off the queue.
         File.WriteAllText(queueFile, "|gone|2026-12-15 10:00|Y" & vbCrLf)
-        Dim lock As String = Path.Combine(DataDir, "service.lock")
-        Process.Start("mono-service", "-l:" & lock & " -d:" & Bin & " AMSSE_Service.exe").WaitForExit()
-        WaitFor(Function() Text(lock).Length > 0 AndAlso Not Text(queueFile).Contains("|"))
-        Dim log As String = Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml")
-        Dim pid As String = Text(lock).Trim
-        Process.Start("kill", "-TERM " & pid).WaitForExit()
-        WaitFor(Function() Not Directory.Exists("/proc/" & pid))
-        Dim ended As Boolean = Not Directory.Exists("/proc/" & pid)
-        If Not ended Then Process.Start("kill", "-KILL " & pid).WaitForExit()
-        Assert.True(ended)
-        Assert.Contains(SelfService.Nosa("lost_temp"), log)
+        RunService(Function() Not Text(queueFile).Contains("|"))
+        Assert.Contains(SelfService.Nosa("lost_temp"), Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml"))
         Assert.True(File.Exists(dataPath & "\service.log"))
+    End Sub
+
+    <Fact>
+    Public Sub AStartTakesThisMonthsCountFromDataDbAndSendsNothingPastTheFreeQuota()
+        Reset()
+        File.WriteAllText(dataPath & "\data.db", Format(Now, "yyyyMM") & "|16" & vbCrLf)
+        Template("all", "jack@example.com")
+        File.WriteAllText(queueFile, "|all|2026-12-15 10:00|Y" & vbCrLf)
+        RunService(Function() Text(dataPath & "\service.log").Contains(SelfService.Nosa("consumed_all")))
+        Assert.Contains(SelfService.Nosa("consumed_all"), Text(dataPath & "\service.log"))
+        Assert.Contains("|all|", Text(queueFile))
+        Assert.Empty(Received)
     End Sub
 
     <Fact>
