@@ -49,12 +49,22 @@ Partial Public Class Main
         jobs.IsBackground = True
         jobs.Start()
 
-        Dim queueThread As New Thread(AddressOf LoadQueue)
-        queueThread.IsBackground = True
-        queueThread.Start()
         Me.Opacity = 1
         ' Lays the window out once, as the later size changes of a maximised window do.
         ToneInterface()
+    End Sub
+
+    Private _queueThread As Thread
+
+    ''' <summary>
+    ''' Reads the queue list whenever the window shows: LoadQueue's loop ends once it is hidden.
+    ''' </summary>
+    Private Sub Me_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not startPath Like "*Debug" Then On Error Resume Next
+        If Not Me.Visible OrElse (_queueThread IsNot Nothing AndAlso _queueThread.IsAlive) Then Exit Sub
+        _queueThread = New Thread(AddressOf LoadQueue)
+        _queueThread.IsBackground = True
+        _queueThread.Start()
     End Sub
 
     ''' <summary>

@@ -41,7 +41,7 @@ Partial Public Class Main
                     scLeft.SplitterDistance = _left 'MOST IMPORTANT NOT MAIN
                 End If
             Case "tsmiSche"
-                If scLeft.Panel2.Height < 1 Then 'Show
+                If scLeft.SplitterDistance >= scLeft.Height - scLeft.SplitterWidth Then 'Show
                     scLeft.SplitterDistance = _left 'MOST IMPORTANT NOT MAIN
                 Else 'Hide
                     ' Setting the distance to the full height collapses Panel2.
@@ -54,7 +54,7 @@ Partial Public Class Main
                     scRight.SplitterDistance = _right 'MOST IMPORTANT NOT MAIN
                 End If
             Case "tsmiContent"
-                If scRight.Panel2.Width < 1 Then 'Show
+                If scRight.SplitterDistance >= scRight.Width - scRight.SplitterWidth Then 'Show
                     scRight.SplitterDistance = _right 'MOST IMPORTANT NOT MAIN
                 Else 'Hide
                     scRight.SplitterDistance = scRight.Width
@@ -66,7 +66,7 @@ Partial Public Class Main
                     scMain.SplitterDistance = _main 'MOST IMPORTANT NOT MAIN
                 End If
             Case "tsmiRight"
-                If scMain.Panel2.Width < 1 Then 'Show
+                If scMain.SplitterDistance >= scMain.Width - scMain.SplitterWidth Then 'Show
                     scMain.SplitterDistance = _main 'MOST IMPORTANT NOT MAIN
                 Else 'Hide
                     scMain.SplitterDistance = scMain.Width

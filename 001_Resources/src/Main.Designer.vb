@@ -1516,7 +1516,7 @@ Partial Class Main
         Me.tbBCC.Multiline = True
         Me.tbBCC.Name = "tbBCC"
         Me.tbBCC.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.tbBCC.Size = New System.Drawing.Size(119, 22)
+        Me.tbBCC.Size = New System.Drawing.Size(119, 23)
         Me.tbBCC.TabIndex = 1045
         Me.tbBCC.Visible = False
         '
@@ -1601,7 +1601,7 @@ Partial Class Main
         Me.tbCC.Multiline = True
         Me.tbCC.Name = "tbCC"
         Me.tbCC.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.tbCC.Size = New System.Drawing.Size(119, 22)
+        Me.tbCC.Size = New System.Drawing.Size(119, 23)
         Me.tbCC.TabIndex = 1030
         Me.tbCC.Visible = False
         '
@@ -1962,7 +1962,7 @@ Partial Class Main
         Me.tbTo.Multiline = True
         Me.tbTo.Name = "tbTo"
         Me.tbTo.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.tbTo.Size = New System.Drawing.Size(119, 22)
+        Me.tbTo.Size = New System.Drawing.Size(119, 23)
         Me.tbTo.TabIndex = 1015
         Me.tbTo.Visible = False
         '

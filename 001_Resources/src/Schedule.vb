@@ -171,7 +171,7 @@ Public Class Schedule
                 End If
 
                 For Each li As ListViewItem In Main.tlvSche.Items
-                    If li.Text = sche AndAlso li.SubItems(1).Text = backup Then
+                    If li.Text = sche AndAlso li.SubItems(1).Tag = backup Then
                         MsgBox(Nosa("item_exist"), vbInformation)
                         Exit Sub
                     End If

@@ -323,6 +323,20 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub AFirstStartSavesTheDeclaredDefaultsOfTheUserSettings()
+        Ui(Sub()
+               ' No user.config yet, as before a first start; Mono's provider names its folder.
+               Dim provider As Type = GetType(Configuration.ApplicationSettingsBase).Assembly.GetType("System.Configuration.CustomizableFileSettingsProvider")
+               File.Delete(Path.Combine(CStr(provider.GetField("userLocalPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)), "user.config"))
+               My.Settings.Reload()
+               My.Settings.lang = "en"
+               SelfService.UpgradeSettings()
+               My.Settings.Reload()
+               Assert.Equal({"M", "P", "Verdana", "10", "5", "60"}, {My.Settings.startPos, My.Settings.defMailType, My.Settings.defFont, My.Settings.defSize, My.Settings.maxThreads.ToString, My.Settings.failedInterval.ToString})
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewMessageTakesTheDefaultSignatureAndFontAndInsertsAndFinds()
         Dim m As Main = Open()
         Dim text As String = Path.Combine(DataDir, "insert.txt")
@@ -598,10 +612,15 @@ Public Class DialogTests
                Assert.Equal(3, m.tbBody.SelectionLength)
                For Each t In {(m.tsmiTemps, m.scLeft.Panel1), (m.tsmiSche, m.scLeft.Panel2), (m.tsmiHeader, m.scRight.Panel1),
                               (m.tsmiContent, m.scRight.Panel2), (m.tsmiLeft, m.scMain.Panel1), (m.tsmiRight, m.scMain.Panel2)}
+                   ' A panel is hidden when no part of it lies within its splitter once the window
+                   ' has laid itself out.
+                   Dim sc As SplitContainer = CType(t.Item2.Parent, SplitContainer)
                    t.Item1.PerformClick()
-                   Assert.True(t.Item2.Width < 1 OrElse t.Item2.Height < 1, t.Item1.Name)
+                   Pump()
+                   Assert.False(sc.ClientRectangle.IntersectsWith(t.Item2.Bounds), t.Item1.Name)
                    t.Item1.PerformClick()
-                   Assert.True(t.Item2.Width > 0 AndAlso t.Item2.Height > 0, t.Item1.Name)
+                   Pump()
+                   Assert.True(sc.ClientRectangle.IntersectsWith(t.Item2.Bounds), t.Item1.Name)
                Next
                My.Settings.startPos = "T"
                My.MyProject.Forms.Main = Nothing

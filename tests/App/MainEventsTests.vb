@@ -133,14 +133,13 @@ Public Class MainEventsTests
 
                    c("bHelp*").PerformClick()
                    Assert.Contains(SelfService.Nosa("rec_format"), Shown.Last)
-                   ' A double-click toggles the box between 23 and 115 high; from any other height
-                   ' the first one sets 23.
+                   ' A double-click enlarges the box to 115 high, the next one brings it back to 23.
                    Dim heights As New List(Of Integer)
                    For i = 1 To 2
                        Raise(tb, "DoubleClick", EventArgs.Empty)
                        heights.Add(tb.Height)
                    Next
-                   Assert.Contains(115, heights)
+                   Assert.Equal({115, 23}, heights)
                Next
            End Sub)
     End Sub
@@ -174,19 +173,25 @@ Public Class MainEventsTests
         Dim m As Main = Start("|Letter|2030-01-01 08:00|Y" & vbCrLf & "|Letter|2030-01-02 08:00|Y" & vbCrLf & "|Letter|2030-01-03 08:00|N" & vbCrLf)
         Ui(Sub()
                Click(m.tsbNew)
-               CloseWhen = Function(f)
-                               If TypeOf f IsNot Schedule Then Return False
-                               CType(f, Schedule).rbDaily.Checked = True
-                               CType(f, Schedule).bAdd.PerformClick()
-                               CType(f, Schedule).rbHourly.Checked = True
-                               CType(f, Schedule).bAdd.PerformClick()
-                               Return True
-                           End Function
+               Drive(Sub(f)
+                         If TypeOf f IsNot Schedule Then Return
+                         CType(f, Schedule).rbDaily.Checked = True
+                         CType(f, Schedule).bAdd.PerformClick()
+                         CType(f, Schedule).rbHourly.Checked = True
+                         CType(f, Schedule).bAdd.PerformClick()
+                         ' A weekly entry is listed as "Tuesday 10:00" and kept as "2 10:00": the
+                         ' same one again is refused.
+                         CType(f, Schedule).rbWeekly.Checked = True
+                         CType(f, Schedule).bAdd.PerformClick()
+                         CType(f, Schedule).bAdd.PerformClick()
+                         f.Close()
+                     End Sub)
                m.bAddS.PerformClick()
-               Assert.Equal({SelfService.Nosa("daily2"), SelfService.Nosa("hourly2")}, m.tlvSche.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+               Assert.Equal({SelfService.Nosa("daily2"), SelfService.Nosa("hourly2"), SelfService.Nosa("weekly2")}, m.tlvSche.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+               Assert.Contains(SelfService.Nosa("item_exist"), String.Join("|", Shown))
                m.tlvSche.Items(0).Selected = True
                m.bDelS.PerformClick()
-               Assert.Equal(1, m.tlvSche.Items.Count)
+               Assert.Equal(2, m.tlvSche.Items.Count)
                m.bClsS.PerformClick()
                Assert.Equal(0, m.tlvSche.Items.Count)
            End Sub)
@@ -251,12 +256,17 @@ Public Class MainEventsTests
     End Sub
 
     <Fact>
-    Public Sub TheTrayIconBringsTheHiddenWindowBack()
+    Public Sub TheTrayIconBringsTheHiddenWindowBackWithItsQueueListRead()
         Dim m As Main = Start()
+        Ui(Sub() m.Hide())
+        ' The queue list's reading ends at its next round, 16 s on, while the window is hidden.
+        Threading.Thread.Sleep(17000)
+        File.WriteAllText(Path.Combine(DataDir, "queue.txt"), "|Letter|2030-01-01 08:00|Y" & vbCrLf)
         Ui(Sub()
-               m.Hide()
                Raise(m.ni, "Click", EventArgs.Empty)
                Assert.True(m.Visible)
            End Sub)
+        WaitFor(Function() m.tlvQueue.Items.Count = 1, 10)
+        Assert.Equal(1, m.tlvQueue.Items.Count)
     End Sub
 End Class
