@@ -17,8 +17,8 @@ Namespace My
             End Get
         End Property
 
-        ' Mono's provider saves a value never read since it was loaded, such as a declared
-        ' default, as an empty one: each value is read and set again before it is saved.
+        ' Mono's provider saves a declared default that nothing has read yet as an empty value:
+        ' each value is read and set again before it is saved.
         Private Sub MySettings_SettingsSaving(sender As Object, e As Global.System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
             For Each v As Global.System.Configuration.SettingsPropertyValue In PropertyValues
                 v.PropertyValue = v.PropertyValue
