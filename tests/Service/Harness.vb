@@ -66,7 +66,7 @@ Module Harness
 
     ''' <summary>
     ''' Starts the service under mono-service on the data folder, with settings that name English,
-    ''' until the condition holds, then stops it with kill -TERM: it must end.
+    ''' and once the condition holds stops it with kill -TERM: it must end.
     ''' </summary>
     Public Sub RunService(condition As Func(Of Boolean))
         Dim cfg As String = Path.Combine(DataDir, "settings", "ZaldaNor_Software_Limited", "Auto_Mail_Sender_Standard_Edition.exe_Url_x", "18.4.109.0")
