@@ -5,6 +5,7 @@ Public Class About
         ' Errors are skipped unless startPath ends in "Debug", as in every handler of this form.
         If Not startPath Like "*Debug" Then On Error Resume Next
         If My.Settings.u_h_about.Trim.Length > 0 Then SelfService.OpenRes(My.Settings.u_h_about)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested

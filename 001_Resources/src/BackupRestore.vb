@@ -7,6 +7,7 @@ Public Class BackupRestore
         ' carries on; errors are raised only in that path.
         If Not startPath Like "*Debug" Then On Error Resume Next
         SelfService.OpenRes(My.Settings.u_h_backup)
+        e.Cancel = True
     End Sub
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
         If Not startPath Like "*Debug" Then On Error Resume Next
@@ -21,7 +22,8 @@ Public Class BackupRestore
         Next
     End Sub
     Private Sub Buttons_Click(sender As Object, e As EventArgs) Handles bBack.Click, bRestore.Click
-        If Not startPath Like "*Debug" Then On Error Resume Next
+        ' A failed copy ends the backup or restore with its error instead of the success message.
+        If Not startPath Like "*Debug" Then On Error GoTo Failed
         Dim opType As String = "B"
         If CType(sender, Control).Name = "bRestore" Then opType = "R"
         If clbOpts.CheckedItems.Count < 1 Then
@@ -144,6 +146,9 @@ Public Class BackupRestore
                 MsgBox(SelfService.Nosa("no_se_data"), vbInformation)
             End If
         End If
+        Exit Sub
+Failed:
+        MsgBox(SelfService.Nosa("inter_err") & Err.Description, vbExclamation)
     End Sub
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next

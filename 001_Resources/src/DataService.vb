@@ -12,11 +12,17 @@ Imports Ionic.Zip
 
 Module DataService
 
+    ' A value as an XPath string: one that holds a double quote is joined with concat().
+    Private Function XPathText(value As String) As String
+        If InStr(value, """") = 0 Then Return """" & value & """"
+        Return "concat(""" & value.Replace("""", """, '""', """) & """)"
+    End Function
+
     ' 01 Sign
     '  Query
     Public Function QuerySign(name As String) As XmlNode
         Try
-            Return xd.SelectSingleNode("/SE_DATA/Signs/*[@name=""" & name & """]")
+            Return xd.SelectSingleNode("/SE_DATA/Signs/*[@name=" & XPathText(name) & "]")
         Catch ex As Exception
             MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
@@ -26,7 +32,7 @@ Module DataService
     '  Query
     Public Function QuerySMTP(email As String) As XmlNode
         Try
-            Return xd.SelectSingleNode("/SE_DATA/SMTPs/*[@email = """ & email & """]")
+            Return xd.SelectSingleNode("/SE_DATA/SMTPs/*[@email = " & XPathText(email) & "]")
         Catch ex As Exception
             MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
@@ -36,7 +42,7 @@ Module DataService
     '  Query
     Public Function QueryProxy(server As String, port As String, user As String) As XmlNode
         Try
-            Return xd.SelectSingleNode("/SE_DATA/Proxies/*[@server = """ & server & """][@port = """ & port & """][@user = """ & user & """]")
+            Return xd.SelectSingleNode("/SE_DATA/Proxies/*[@server = " & XPathText(server) & "][@port = " & XPathText(port) & "][@user = " & XPathText(user) & "]")
         Catch ex As Exception
             MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
@@ -46,7 +52,7 @@ Module DataService
     '  Query
     Public Function QueryMacro(name As String) As XmlNode
         Try
-            Return xd.SelectSingleNode("/SE_DATA/Macros/*[@name = """ & name & """]")
+            Return xd.SelectSingleNode("/SE_DATA/Macros/*[@name = " & XPathText(name) & "]")
         Catch ex As Exception
             MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
@@ -1297,6 +1303,7 @@ L3:
                                 End If
                             Else
                                 item.SubItems.Add(Nosa("unknown"))
+                                cp = -1
                             End If
                             item.SubItems(6).Tag = "BYNUM" & cp.ToString
 
@@ -1472,7 +1479,7 @@ L3:
             Dim mac As String()
             For Each str As String In Split(data, vbCrLf)
                 mac = Split(str, vbTab)
-                If mac.Length <= 2 OrElse mac(3).Trim <> "U" OrElse mac(1).Trim.Length < 1 Then Continue For
+                If mac.Length <= 3 OrElse mac(3).Trim <> "U" OrElse mac(1).Trim.Length < 1 Then Continue For
                 Select Case mac(0).Trim
                     Case "{My First Name}"
                         QueryMacro("_my_first_").Attributes("text").Value = mac(1).Trim

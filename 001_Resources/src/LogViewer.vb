@@ -428,8 +428,13 @@ Public Class LogViewer
                         strSend &= lvi.Text & ", "
                     End If
                 Next
-                ' This drops the trailing ", ", turning "a@x, b@y, " into "a@x, b@y".
-                If strSend.Length > 0 Then strSend = strSend.Substring(0, strSend.Length - 2)
+                ' With no failure there is nothing to copy. Else this drops the trailing ", ",
+                ' turning "a@x, b@y, " into "a@x, b@y".
+                If strSend.Length < 1 Then
+                    MsgBox(SelfService.Nosa("no_data"), MsgBoxStyle.Information)
+                    Exit Sub
+                End If
+                strSend = strSend.Substring(0, strSend.Length - 2)
                 Clipboard.Clear()
                 Clipboard.SetText(strSend)
                 MsgBox(SelfService.Nosa("copy_failure_succ"), MsgBoxStyle.Information)

@@ -5,6 +5,7 @@ Public Class MacroEditor
         ' Outside a Debug start path, errors are skipped silently; under Debug they surface.
         If Not startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_h_backup)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested

@@ -8,6 +8,7 @@ Public Class MacrosManager
       ' instead.
       If Not startPath Like "*Debug" Then On Error Resume Next
       SelfService.OpenRes(My.Settings.u_h_macro)
+      e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
@@ -37,7 +38,8 @@ Public Class MacrosManager
                 itm.Selected = True
               End If
             Next
-          Else
+          End If
+          If itm Is Nothing Then
             MsgBox(SelfService.Nosa("sel_mac_ed"), MsgBoxStyle.Information)
             Exit Sub
           End If

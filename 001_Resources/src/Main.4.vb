@@ -300,14 +300,10 @@ Partial Public Class Main
         nextbreakindex = result.IndexOf(ControlChars.NewLine)
         midlength = nextindex
         If nextcommaindex > -1 Then
-            If midlength > -1 Then
-                If midlength > nextcommaindex Then midlength = nextcommaindex
-            End If
+            If midlength = -1 OrElse midlength > nextcommaindex Then midlength = nextcommaindex
         End If
         If nextbreakindex > -1 Then
-            If midlength > -1 Then
-                If midlength > nextbreakindex Then midlength = nextbreakindex
-            End If
+            If midlength = -1 OrElse midlength > nextbreakindex Then midlength = nextbreakindex
         End If
         If midlength > -1 Then
             result = result.Substring(0, midlength)

@@ -281,7 +281,7 @@ Partial Public Class Main
         Call LoadTemps()
         ' Needs a selected item in tlvTemps. The file read is tPath plus that item's text plus
         ' ".amsse".
-        If Me.tlvSche.Items.Count > 0 Then Call DataService.LoadTemplate(tPath + Me.tlvTemps.SelectedItems(0).Text + ".amsse")
+        If Me.tlvTemps.SelectedItems.Count > 0 Then Call DataService.LoadTemplate(tPath + Me.tlvTemps.SelectedItems(0).Text + ".amsse")
     End Sub
 
     ''' <summary>

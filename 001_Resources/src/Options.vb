@@ -9,6 +9,7 @@ Public Class Options
         ' on with the next one. The same switch opens every handler of this form.
         If Not startPath Like "*Debug" Then On Error Resume Next
         SelfService.OpenRes(My.Settings.u_h_options)
+        e.Cancel = True
 
     End Sub
 
@@ -661,7 +662,7 @@ Public Class Options
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         tbGetCopy.Enabled = cbGetCopy.Checked
-        If tbGetCopy.Enabled Then tbGetCopy.Select()
+        If tbGetCopy.Enabled AndAlso sender Is cbGetCopy Then tbGetCopy.Select()
 
     End Sub
 

@@ -7,6 +7,7 @@ Public Class PromptsManager
     Private Sub Me_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         If Not startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_h_prompt)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
@@ -78,9 +79,9 @@ Me_Input:
                     ' Walks backwards so RemoveAt does not shift indexes still to be checked.
                     For i As Integer = lb.Items.Count - 1 To 0 Step -1
                         If lb.GetSelected(i) Then
-                            ' Matches the CRLF that WriteLine appends, removing each occurrence of
-                            ' the entry with its line end.
-                            rs = rs.Replace(lb.Items(i).ToString & vbNewLine, "")
+                            ' Matches the whole line, from the line end before it (one is put in
+                            ' front of the first line) to the CRLF that WriteLine appends.
+                            rs = (vbNewLine & rs).Replace(vbNewLine & lb.Items(i).ToString & vbNewLine, vbNewLine).Substring(vbNewLine.Length)
                             lb.Items.RemoveAt(i)
                         End If
                     Next
@@ -154,8 +155,10 @@ Me_Input2:
                 Dim sr As New IO.StreamReader(promptFile, UTF8)
                 tx = sr.ReadToEnd
                 sr.Close()
-                ' Replaces every occurrence of the old text in the file.
-                tx = tx.Replace(lb.SelectedItem.ToString, newitem)
+                ' Replaces every line that holds the old text, whether or not the last line ends
+                ' in CRLF.
+                tx = (vbCrLf & tx & vbCrLf).Replace(vbCrLf & lb.SelectedItem.ToString & vbCrLf, vbCrLf & newitem & vbCrLf)
+                tx = tx.Substring(2, tx.Length - 4)
                 Dim sw As New IO.StreamWriter(promptFile, False, UTF8)
                 sw.Write(tx)
                 sw.Close()

@@ -4,6 +4,7 @@ Public Class ProxyEditor
         ' Debug run they are raised. The same guard opens every handler here.
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_h_proxy)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested

@@ -39,6 +39,7 @@ Public Class RecFileExamples
     Private Sub Me_HelpButtonClicked(sender As Object, e As CancelEventArgs) Handles Me.HelpButtonClicked
         If Not startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_h_sample)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested

@@ -8,6 +8,7 @@ Public Class SMTPEditor
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         OpenRes(My.Settings.u_h_smtp)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested

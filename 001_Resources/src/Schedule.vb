@@ -224,6 +224,7 @@ Public Class Schedule
         End If
 
         OpenRes(My.Settings.u_h_schedule)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
@@ -262,7 +263,6 @@ Public Class Schedule
         cbM.SelectedIndex = 0
 
         cbMonthly.Items.Clear()
-        cbMonthly.Items.Add(Nosa("last_day"))
         For i As Integer = 1 To 31
             cbMonthly.Items.Add(Format(i, "00"))
         Next

@@ -401,8 +401,7 @@ byesomeone:
                     Else
                         If macTo.Contains(macBCC(j)) Then
                             macBCC.RemoveAt(j)
-                        End If
-                        If macCC.Contains(macBCC(j)) Then
+                        ElseIf macCC.Contains(macBCC(j)) Then
                             macBCC.RemoveAt(j)
                         End If
                     End If

@@ -21,6 +21,7 @@ Public Class ViewUpgradeLicense
         ' break on them.
         If Not startPath Like "*Debug" Then On Error Resume Next
         SelfService.OpenRes(My.Settings.u_h_about)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested

@@ -51,6 +51,7 @@ Module Emailer
         ' Each pass ends with a one-minute sleep, whether or not any jobs ran.
         Do
             'Read Queue file
+            lines = Nothing
             If System.IO.File.Exists(queueFile) Then
                 oTempContent = New System.IO.StreamReader(queueFile, System.Text.Encoding.UTF8)
                 contentStr = oTempContent.ReadToEnd.Trim
@@ -141,6 +142,7 @@ lehlu:
                 succeed = 0
                 failed = 0
                 foldersToEmpty = String.Empty
+                Err.Clear()
 
                 'Initialize address list
                 tos = New TMailAddressCollection
@@ -218,8 +220,7 @@ lehlu:
                         If obo Then
                             If everyone.Contains(bccs(r)) = False Then everyone.Add(bccs(r))
                         Else
-                            If tos.Contains(bccs(r)) Then bccs.RemoveAt(r)
-                            If ccs.Contains(bccs(r)) Then bccs.RemoveAt(r)
+                            If tos.Contains(bccs(r)) OrElse ccs.Contains(bccs(r)) Then bccs.RemoveAt(r)
                         End If
                     Next
 
@@ -274,6 +275,9 @@ lehlu:
                                     .SendTime = TDateTime.GetEnglishWeekdayName(Weekday(sendAt)) & ", " & sendAt.Day & " " & TDateTime.GetEnglishMonthName(Month(sendAt)) & " " & Year(sendAt) & " " & Format(sendAt, "HH:mm:ss")
                                 End If
                                 .Body = rt("Content").InnerText.Trim	'获取邮件内容
+                                ' A step of this job that failed, such as a date that cannot be read,
+                                ' fails the job.
+                                If Err.Number <> 0 Then contentStr = Err.Description : GoTo uofo
                                 ' In OBO mode macros are replaced per recipient in SendThread
                                 ' instead.
                                 If obo = False Then MacrosReplace(tmmMain)		'宏替换,如果是obo模式不在这里处理

@@ -808,7 +808,8 @@ Start:
     ''' </summary>
     Public Function NewNow() As Date
         On Error Resume Next
-        Dim t As Date = CDate(Format(Now.Year, "0000") & "-" & Format(Now.Month, "00") & "-" & Format(Now.Day, "00"))
-        Return New Date(t.Year, t.Month, t.Day, Now.Hour, Now.Minute, Now.Second)
+        Dim n As Date = Now
+        Dim t As Date = CDate(Format(n.Year, "0000") & "-" & Format(n.Month, "00") & "-" & Format(n.Day, "00"))
+        Return New Date(t.Year, t.Month, t.Day, n.Hour, n.Minute, n.Second)
     End Function
 End Module

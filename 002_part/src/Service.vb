@@ -15,6 +15,7 @@ Public Class Service
     Dim _emailerThread As Thread
     Dim _spentUpdateThread As Thread
     Dim _syncData As Thread
+    Dim _startupThread As Thread
 
     Public Sub New()
         MyBase.New()
@@ -64,13 +65,13 @@ Public Class Service
         On Error Resume Next
         ' Startup runs on its own thread so OnStart returns quickly to the service controller,
         ' because the settings search below can wait indefinitely.
-        Dim _startupThread As New Thread(AddressOf StartThread)
-        _startupThread.Start()
+        Me._startupThread = New Thread(AddressOf StartThread)
+        Me._startupThread.Start()
     End Sub
 
     Private Sub StartThread()
-        ' Because of On Error Resume Next, a missing settings node or a failed load skips only
-        ' that statement, and startup continues.
+        ' Because of On Error Resume Next, a missing settings node skips only that statement, and
+        ' startup continues.
         On Error Resume Next
 
         startPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
@@ -102,13 +103,18 @@ Public Class Service
                     End If
                 Next
             End If
-            ' No settings file was found yet. Check again every minute, with no limit, until the
-            ' desktop application has created it.
+            ' No settings file was found yet, or it could not be read. Check again every minute,
+            ' with no limit, until the desktop application has written it.
+SETTINGSWAIT:
             Thread.Sleep(60000)
+            If (Thread.CurrentThread.ThreadState And ThreadState.AbortRequested) <> 0 Then Exit Sub ' OnStop's abort, which Mono lets On Error Resume Next take
         Loop
 PATHFOUND:
         Dim doc As New XmlDocument
+        Err.Clear()
         doc.Load(cfgPath)
+        ' A settings file that is locked or malformed is not taken: it is read again a minute later.
+        If Err.Number <> 0 Then GoTo SETTINGSWAIT
 
         Dim lg As String = doc.SelectSingleNode("/configuration/userSettings/My.MySettings/*[@name=""lang""]").Item("value").InnerText
         key = doc.SelectSingleNode("/configuration/userSettings/My.MySettings/*[@name=""key""]").Item("value").InnerText
@@ -154,13 +160,16 @@ CONNECTED:
         General.VerifyKey(key, "AMSSE", lgID, UserName, Email, licType, licExpire, errDesc)
 
         Dim serverDateSource As New WebClient
-        ' The server date and licence fields are filled before any worker thread starts.
+        ' The server date and licence fields are filled before any worker thread starts. Where the
+        ' server does not answer, serverDate stays empty until UpdateSpent fetches it, and Emailer
+        ' sends nothing meanwhile.
         serverDate = serverDateSource.DownloadString(My.Settings.u_getdate)
         ' This month's count of sent jobs, which data.db keeps as "yyyyMM|count", holds from the
         ' first pass on; another month's count is left out.
         Dim thisMonth As String = Format(CDate(serverDate), "yyyyMM")
         Dim spent() As String = File.ReadAllText(dataPath & "\data.db").Split("|"c)
         If spent(0) = thisMonth Then savedSpent = CInt(spent(1))
+        If (Thread.CurrentThread.ThreadState And ThreadState.AbortRequested) <> 0 Then Exit Sub ' OnStop's abort, which Mono lets On Error Resume Next take
 
         Me._searcherThread = New Thread(AddressOf Searcher.Start)
         Me._searcherThread.Start()
@@ -175,8 +184,9 @@ CONNECTED:
     Protected Overrides Sub OnStop()
         ' Add code here to perform any tear-down necessary to stop your service.
         On Error Resume Next
-        ' Each worker is aborted in turn. A failure on one, such as a thread never created, is
-        ' skipped so the rest are still aborted.
+        ' The start-up thread and each worker are aborted in turn. A failure on one, such as a
+        ' thread never created, is skipped so the rest are still aborted.
+        Me._startupThread.Abort()
         Me._searcherThread.Abort()
         Me._emailerThread.Abort()
         Me._spentUpdateThread.Abort()

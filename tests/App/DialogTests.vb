@@ -435,6 +435,23 @@ Public Class DialogTests
                Reply = "No"
                Assert.Equal({"Jack Smyth <jack@example.com>"}, Declarer.prompts.Where(Function(p) p.Length > 0))
                Assert.Equal("Jack Smyth <jack@example.com>", File.ReadAllText(Declarer.promptFile).Trim)
+               ' An entry that ends another one's line is deleted and edited on its own line alone.
+               For Each a In {"Ann Lee <lee@example.com>", "Lee <lee@example.com>"}
+                   Answers(a)
+                   pm.bAdd.PerformClick()
+               Next
+               pm.lb.ClearSelected()
+               pm.lb.SelectedItem = "Lee <lee@example.com>"
+               Reply = "Yes"
+               pm.bDel.PerformClick()
+               Reply = "No"
+               Answers("Lee <lee@example.com>")
+               pm.bAdd.PerformClick()
+               pm.lb.ClearSelected()
+               pm.lb.SelectedItem = "Lee <lee@example.com>"
+               Answers("Leo <lee@example.com>")
+               pm.bEdit.PerformClick()
+               Assert.Equal({"Jack Smyth <jack@example.com>", "Ann Lee <lee@example.com>", "Leo <lee@example.com>"}, File.ReadAllText(Declarer.promptFile).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
                pm.Close()
            End Sub)
     End Sub
@@ -478,6 +495,16 @@ Public Class DialogTests
                Assert.True(File.Exists(Path.Combine(Declarer.tPath, "simple-personalized-template-en.amsse")))
                Assert.True(File.Exists(Path.Combine(Declarer.logPath, Format(Now, "yyyyMM"), Format(Now, "dd") & ".xml")))
                Assert.Equal("DejaVu Serif", My.Settings.defFont)
+               ' A copy that fails ends the restore with its error, not with the success message.
+               Shown.Clear()
+               Using File.Open(Declarer.promptFile, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                   Reply = "Yes"
+                   Drive(Sub(f) Pick(f, folder))
+                   br.bRestore.PerformClick()
+                   Reply = "No"
+               End Using
+               Assert.True(Said("inter_err"))
+               Assert.False(Said("restored_ok"))
                br.Close()
            End Sub)
     End Sub

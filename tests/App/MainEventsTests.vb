@@ -130,6 +130,12 @@ Public Class MainEventsTests
                    If row = "BCC" Then Raise(m.lbFilter, "Click", EventArgs.Empty) Else Raise(tb, "KeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
                    Assert.Equal("bob@example.org, Jack Smith <jack@example.com>", tb.Text)
                    Assert.False(m.lbFilter.Visible)
+                   ' A comma right after the typed word ends the word too.
+                   tb.Text = "ja,bob@example.org"
+                   tb.SelectionStart = 2
+                   Raise(tb, "TextChanged", EventArgs.Empty)
+                   Raise(tb, "KeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+                   Assert.Equal("Jack Smith <jack@example.com>,bob@example.org", tb.Text)
 
                    c("bHelp*").PerformClick()
                    Assert.Contains(SelfService.Nosa("rec_format"), Shown.Last)

@@ -65,13 +65,14 @@ Module Harness
     End Sub
 
     ''' <summary>
-    ''' Starts the service under mono-service on the data folder, with settings that name English,
-    ''' and once the condition holds stops it with kill -TERM: it must end.
+    ''' Starts the service under mono-service on the data folder, with settings that name English
+    ''' (or the given settings file, none where it is empty), and once the condition holds stops it
+    ''' with kill -TERM: it must end.
     ''' </summary>
-    Public Sub RunService(condition As Func(Of Boolean))
+    Public Sub RunService(condition As Func(Of Boolean), Optional settings As String = "<configuration><userSettings><My.MySettings><setting name=""lang""><value>en</value></setting></My.MySettings></userSettings></configuration>")
         Dim cfg As String = Path.Combine(DataDir, "settings", "ZaldaNor_Software_Limited", "Auto_Mail_Sender_Standard_Edition.exe_Url_x", "18.4.109.0")
         Directory.CreateDirectory(cfg)
-        File.WriteAllText(Path.Combine(cfg, "user.config"), "<configuration><userSettings><My.MySettings><setting name=""lang""><value>en</value></setting></My.MySettings></userSettings></configuration>")
+        If settings.Length > 0 Then File.WriteAllText(Path.Combine(cfg, "user.config"), settings)
         File.WriteAllText(Path.Combine(Bin, "path.ini"), "[Path]" & vbLf & "data=" & DataDir & vbLf & "settings=" & Path.Combine(DataDir, "settings") & vbLf)
         Dim lock As String = Path.Combine(DataDir, "service.lock")
         Process.Start("mono-service", "-l:" & lock & " -d:" & Bin & " AMSSE_Service.exe").WaitForExit()

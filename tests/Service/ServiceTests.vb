@@ -70,6 +70,37 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
+    Public Sub AJobIsNotSentAgainWhenTheQueueFileIsGoneOnTheNextPass()
+        Reset()
+        Template("all", "jack@example.com")
+        File.WriteAllText(queueFile, "|all|2026-12-15 10:00|Y" & vbCrLf)
+        Dim t As New Threading.Thread(AddressOf Emailer.Start)
+        t.Start()
+        WaitFor(Function() Received.Count = 1 AndAlso Not Text(queueFile).Contains("|") AndAlso t.ThreadState = Threading.ThreadState.WaitSleepJoin)
+        File.Delete(queueFile)
+        ' The interrupt ends the pass's one-minute sleep: the next pass starts at once.
+        t.Interrupt()
+        Threading.Thread.Sleep(5000)
+        t.Abort()
+        Assert.True(t.Join(10000))
+        Assert.Single(Received)
+    End Sub
+
+    <Fact>
+    Public Sub ATemplateWhoseDateCannotBeReadFailsItsJob()
+        Reset()
+        Template("dated", "jack@example.com")
+        Dim doc As New Xml.XmlDocument
+        doc.Load(tPath & "dated.amsse")
+        doc.SelectSingleNode("//DateTime").InnerText = "not a date"
+        doc.Save(tPath & "dated.amsse")
+        File.WriteAllText(queueFile, "|dated|2026-12-15 10:00|Y" & vbCrLf)
+        RunEmailer(Function() Not Text(queueFile).Contains("|"))
+        Assert.Contains("<Failures>1</Failures>", Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml"))
+        Assert.Empty(Received)
+    End Sub
+
+    <Fact>
     Public Sub WithoutTheServerDateNothingIsSent()
         Reset()
         serverDate = ""
@@ -89,6 +120,19 @@ Public Class ServiceTests
         RunService(Function() Not Text(queueFile).Contains("|"))
         Assert.Contains(SelfService.Nosa("lost_temp"), Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml"))
         Assert.True(File.Exists(dataPath & "\service.log"))
+    End Sub
+
+    <Fact>
+    Public Sub AStopEndsTheServiceWhileItWaitsForItsSettingsAndAMalformedFileIsNotTaken()
+        Reset()
+        Template("all", "jack@example.com")
+        File.WriteAllText(queueFile, "|all|2026-12-15 10:00|Y" & vbCrLf)
+        ' With no settings file yet, the start waits for one.
+        RunService(Function() File.Exists(dataPath & "\service.log"), "")
+        Dim limit As Date = Now.AddSeconds(15)
+        RunService(Function() Now > limit, "<configuration><userSettings>")
+        Assert.Contains("|all|", Text(queueFile))
+        Assert.Empty(Received)
     End Sub
 
     <Fact>
