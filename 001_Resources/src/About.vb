@@ -19,7 +19,7 @@ Public Class About
         LoadLangText()
 
         lName.Text = Declarer.EFN
-        lVersion.Text = SelfService.Nosa("version") & " " & Declarer.MAIN_VER & "." & Declarer.BUILD_VER
+        lVersion.Text = SelfService.GetLangText("version") & " " & Declarer.MAIN_VER & "." & Declarer.BUILD_VER
         lCopyright.Text = "Copyright © " & Declarer.copyright & " " & My.Application.Info.CompanyName
         lLicense.Text = SelfService.GetLicenseText(licType)
         lLicense.Left = lLicType.Left + lLicType.Width + 6
@@ -39,11 +39,11 @@ Public Class About
 
         ' The "about" text ends in a space and is followed by the program name, as in the Help
         ' menu of Main.
-        Me.Text = SelfService.Nosa(Me.AccessibleDescription) & Declarer.EFN
+        Me.Text = SelfService.GetLangText(Me.AccessibleDescription) & Declarer.EFN
 
         For Each cntrl As Control In Me.Controls
             If cntrl.AccessibleDescription IsNot Nothing AndAlso cntrl.AccessibleDescription.Length > 0 Then
-                cntrl.Text = SelfService.Nosa(cntrl.AccessibleDescription)
+                cntrl.Text = SelfService.GetLangText(cntrl.AccessibleDescription)
             End If
         Next
     End Sub

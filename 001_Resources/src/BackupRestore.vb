@@ -27,30 +27,30 @@ Public Class BackupRestore
         Dim opType As String = "B"
         If CType(sender, Control).Name = "bRestore" Then opType = "R"
         If clbOpts.CheckedItems.Count < 1 Then
-            MsgBox(SelfService.Nosa("need_opt"), vbInformation)
+            MsgBox(SelfService.GetLangText("need_opt"), vbInformation)
             Return
         End If
         Dim fbd As New FolderBrowserDialog
-        fbd.Description = IIf(opType = "B", SelfService.Nosa("for_back"), SelfService.Nosa("for_restore"))
+        fbd.Description = IIf(opType = "B", SelfService.GetLangText("for_back"), SelfService.GetLangText("for_restore"))
         fbd.ShowDialog()
         ' SelectedPath stays empty when the dialog is cancelled, because the ShowDialog result is
         ' ignored.
         If fbd.SelectedPath.Length < 1 Then Return
         ' A length of 3 is a drive root such as "C:\", which is refused.
         If fbd.SelectedPath.Length = 3 Then
-            MsgBox(IIf(opType = "B", SelfService.Nosa("back_root"), SelfService.Nosa("restore_root")), vbExclamation)
+            MsgBox(IIf(opType = "B", SelfService.GetLangText("back_root"), SelfService.GetLangText("restore_root")), vbExclamation)
             Return
         End If
         If opType = "B" Then
             Dim fso As New IWshRuntimeLibrary.FileSystemObject
             Dim fldr As IWshRuntimeLibrary.Folder = fso.GetFolder(fbd.SelectedPath)
             If fldr.Drive.DriveType = IWshRuntimeLibrary.DriveTypeConst.CDRom Then
-                MsgBox(SelfService.Nosa("cd"), vbExclamation)
+                MsgBox(SelfService.GetLangText("cd"), vbExclamation)
                 Return
             End If
         Else
             ' Restore asks once before any copying; any answer other than Yes aborts.
-            If MsgBox(SelfService.Nosa("override"), vbQuestion + vbYesNoCancel) <> vbYes Then Return
+            If MsgBox(SelfService.GetLangText("override"), vbQuestion + vbYesNoCancel) <> vbYes Then Return
         End If
         Dim userConfig As Configuration = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.PerUserRoamingAndLocal)
         ' Mono's settings provider keeps user.config in a folder of its own, not the one
@@ -61,46 +61,46 @@ Public Class BackupRestore
         If CType(sender, Control).Name = "bBack" Then
             For Each s In clbOpts.CheckedItems
                 ' Items are matched by their displayed text, so these Case keys must be the same
-                ' Nosa keys LoadLangText uses to fill the list.
+                ' GetLangText keys LoadLangText uses to fill the list.
                 Select Case s.ToString
-                    Case SelfService.Nosa("basic")
+                    Case SelfService.GetLangText("basic")
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\amsse.xml") Then
                             ' No or Cancel skips only this item; the loop continues with the other
                             ' checked items.
-                            If MsgBox(SelfService.Nosa("exist_basic"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
+                            If MsgBox(SelfService.GetLangText("exist_basic"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
                         End If
                         FileSystem.FileCopy(Declarer.dataFile, fbd.SelectedPath & "\amsse.xml")
-                    Case SelfService.Nosa("settings")
+                    Case SelfService.GetLangText("settings")
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\user.config") Then
-                            If MsgBox(SelfService.Nosa("exist_settings"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
+                            If MsgBox(SelfService.GetLangText("exist_settings"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
                         End If
                         FileSystem.FileCopy(userConfigFile, fbd.SelectedPath & "\user.config")
-                    Case SelfService.Nosa("templates")
+                    Case SelfService.GetLangText("templates")
                         If FileIO.FileSystem.DirectoryExists(fbd.SelectedPath & "\templates") Then
-                            If MsgBox(SelfService.Nosa("exist_templates"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
+                            If MsgBox(SelfService.GetLangText("exist_templates"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
                         End If
                         ' Overwrite is True, so same-named files are replaced, but files already
                         ' in the target that are not in the source are kept.
                         FileIO.FileSystem.CopyDirectory(Declarer.tPath, fbd.SelectedPath & "\templates", True)
-                    Case SelfService.Nosa("prompts")
+                    Case SelfService.GetLangText("prompts")
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\prompts.txt") Then
-                            If MsgBox(SelfService.Nosa("exist_prompts"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
+                            If MsgBox(SelfService.GetLangText("exist_prompts"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
                         End If
                         FileSystem.FileCopy(Declarer.promptFile, fbd.SelectedPath & "\prompts.txt")
-                    Case SelfService.Nosa("sent_logs")
+                    Case SelfService.GetLangText("sent_logs")
                         If FileIO.FileSystem.DirectoryExists(fbd.SelectedPath & "\logs") Then
-                            If MsgBox(SelfService.Nosa("exist_log"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
+                            If MsgBox(SelfService.GetLangText("exist_log"), vbQuestion + vbYesNoCancel) <> vbYes Then Continue For
                         End If
                         FileIO.FileSystem.CopyDirectory(Declarer.logPath, fbd.SelectedPath & "\logs", True)
                 End Select
             Next
             ' This message is shown even when every item was skipped at its prompt.
-            MsgBox(SelfService.Nosa("backed_up_ok"), vbInformation)
+            MsgBox(SelfService.GetLangText("backed_up_ok"), vbInformation)
         Else
             Dim isOk As Boolean = False
             For Each s In clbOpts.CheckedItems
                 Select Case s.ToString
-                    Case SelfService.Nosa("basic")
+                    Case SelfService.GetLangText("basic")
                         ' An item whose file is missing from the backup folder is skipped without
                         ' a message; isOk tells whether at least one item was restored.
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\amsse.xml") Then
@@ -114,7 +114,7 @@ Public Class BackupRestore
                             DataService.LoadMacrosMenu("Main")
                             isOk = True
                         End If
-                    Case SelfService.Nosa("settings")
+                    Case SelfService.GetLangText("settings")
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\user.config") Then
                             FileSystem.FileCopy(fbd.SelectedPath & "\user.config", userConfigFile)
                             ' Reload makes My.Settings read the user.config file that was just
@@ -122,18 +122,18 @@ Public Class BackupRestore
                             My.Settings.Reload()
                             isOk = True
                         End If
-                    Case SelfService.Nosa("templates")
+                    Case SelfService.GetLangText("templates")
                         If FileIO.FileSystem.DirectoryExists(fbd.SelectedPath & "\templates") Then
                             FileIO.FileSystem.CopyDirectory(fbd.SelectedPath & "\templates", Declarer.tPath, True)
                             isOk = True
                         End If
-                    Case SelfService.Nosa("prompts")
+                    Case SelfService.GetLangText("prompts")
                         If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\prompts.txt") Then
                             FileSystem.FileCopy(fbd.SelectedPath & "\prompts.txt", Declarer.promptFile)
                             DataService.LoadPrompts()
                             isOk = True
                         End If
-                    Case SelfService.Nosa("sent_logs")
+                    Case SelfService.GetLangText("sent_logs")
                         If FileIO.FileSystem.DirectoryExists(fbd.SelectedPath & "\logs") Then
                             FileIO.FileSystem.CopyDirectory(fbd.SelectedPath & "\logs", Declarer.logPath, True)
                             isOk = True
@@ -141,30 +141,30 @@ Public Class BackupRestore
                 End Select
             Next
             If isOk = True Then
-                MsgBox(SelfService.Nosa("restored_ok"), vbInformation)
+                MsgBox(SelfService.GetLangText("restored_ok"), vbInformation)
             Else
-                MsgBox(SelfService.Nosa("no_se_data"), vbInformation)
+                MsgBox(SelfService.GetLangText("no_se_data"), vbInformation)
             End If
         End If
         Exit Sub
 Failed:
-        MsgBox(SelfService.Nosa("inter_err") & Err.Description, vbExclamation)
+        MsgBox(SelfService.GetLangText("inter_err") & Err.Description, vbExclamation)
     End Sub
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Text = SelfService.Nosa(AccessibleDescription)
+        Text = SelfService.GetLangText(AccessibleDescription)
         For Each ctrl As Control In Controls
             If Not ctrl.AccessibleDescription Is Nothing Then
-                If ctrl.AccessibleDescription.Length > 0 Then ctrl.Text = SelfService.Nosa(ctrl.AccessibleDescription)
+                If ctrl.AccessibleDescription.Length > 0 Then ctrl.Text = SelfService.GetLangText(ctrl.AccessibleDescription)
             End If
         Next
         With clbOpts.Items
             .Clear()
-            .Add(SelfService.Nosa("basic"))
-            .Add(SelfService.Nosa("settings"))
-            .Add(SelfService.Nosa("templates"))
-            .Add(SelfService.Nosa("prompts"))
-            .Add(SelfService.Nosa("sent_logs"))
+            .Add(SelfService.GetLangText("basic"))
+            .Add(SelfService.GetLangText("settings"))
+            .Add(SelfService.GetLangText("templates"))
+            .Add(SelfService.GetLangText("prompts"))
+            .Add(SelfService.GetLangText("sent_logs"))
         End With
         ' bBack auto-sizes to its translated text, so bRestore is moved to sit 9 pixels after it;
         ' for example, Left 9 and Width 143 give 161.

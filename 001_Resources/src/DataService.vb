@@ -24,7 +24,7 @@ Module DataService
         Try
             Return xd.SelectSingleNode("/SE_DATA/Signs/*[@name=" & XPathText(name) & "]")
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Function
 
@@ -34,7 +34,7 @@ Module DataService
         Try
             Return xd.SelectSingleNode("/SE_DATA/SMTPs/*[@email = " & XPathText(email) & "]")
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Function
 
@@ -44,7 +44,7 @@ Module DataService
         Try
             Return xd.SelectSingleNode("/SE_DATA/Proxies/*[@server = " & XPathText(server) & "][@port = " & XPathText(port) & "][@user = " & XPathText(user) & "]")
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Function
 
@@ -54,7 +54,7 @@ Module DataService
         Try
             Return xd.SelectSingleNode("/SE_DATA/Macros/*[@name = " & XPathText(name) & "]")
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Function
 
@@ -65,9 +65,9 @@ Module DataService
             Try
                 If .Items.Count < 1 Then Exit Sub
                 If .SelectedItems.Count > 0 Then
-                    If MsgBox(Nosa("del_mac_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
+                    If MsgBox(GetLangText("del_mac_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
                 Else
-                    MsgBox(Nosa("sel_mac_d"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("sel_mac_d"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
 
@@ -89,7 +89,7 @@ Module DataService
                 If .Items.Count > 0 Then .Items(0).Selected = True
                 LoadMacrosMenu("Main")
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -98,15 +98,15 @@ Module DataService
         With Options.tlvSMTPs
             Try
                 If .Items.Count < 1 Then
-                    MsgBox(Nosa("no_smtp_del"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("no_smtp_del"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 If .SelectedItems.Count < 1 Then
-                    MsgBox(Nosa("sel_smtp_del"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("sel_smtp_del"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
 
-                If MsgBox(Nosa("del_smtp_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
+                If MsgBox(GetLangText("del_smtp_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                     .BeginUpdate()
                     For Each item As ListViewItem In .SelectedItems
                         Dim xe As XmlNode = QuerySMTP(item.SubItems(2).Text)
@@ -130,7 +130,7 @@ Module DataService
                     LoadSMTPsMain()
                 End If
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -139,15 +139,15 @@ Module DataService
         With Options.tlvProxies
             Try
                 If .Items.Count < 1 Then
-                    MsgBox(Nosa("no_proxy_del"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("no_proxy_del"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 If .SelectedItems.Count < 1 Then
-                    MsgBox(Nosa("sel_proxy_del"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("sel_proxy_del"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
 
-                If MsgBox(Nosa("del_proxy_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
+                If MsgBox(GetLangText("del_proxy_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                     .BeginUpdate()
                     For Each item As ListViewItem In .SelectedItems
                         Dim xe As XmlNode = QueryProxy(item.Text, item.SubItems(1).Text, item.SubItems(2).Text)
@@ -169,7 +169,7 @@ Module DataService
                     My.Settings.Save()
                 End If
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -178,15 +178,15 @@ Module DataService
         With Options
             Try
                 If .tlvSigns.Items.Count < 1 Then
-                    MsgBox(Nosa("no_sign_del"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("no_sign_del"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 If .tlvSigns.SelectedItems.Count < 1 Then
-                    MsgBox(Nosa("sel_sign_del"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("sel_sign_del"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
 
-                If MsgBox(Nosa("del_sign_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
+                If MsgBox(GetLangText("del_sign_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                     Dim xe As XmlNode = QuerySign(.tlvSigns.SelectedItems(0).Text)
                     xd("SE_DATA")("Signs").RemoveChild(xe)
                     xd.Save(dataFile)
@@ -209,7 +209,7 @@ Module DataService
                     My.Settings.Save()
                 End If
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -224,41 +224,41 @@ Module DataService
                 For Each xe As XmlElement In xd("SE_DATA")("Macros").ChildNodes
                     macName = xe.GetAttribute("name")
                     If macName Like "_*_" Then
-                        item = .Items.Add(Nosa(macName))
+                        item = .Items.Add(GetLangText(macName))
                         item.Tag = macName
                     Else
                         item = .Items.Add(macName)
                     End If
                     Select Case item.Text
-                        Case Nosa("_long_")
+                        Case GetLangText("_long_")
                             item.SubItems.Add(Format(Now, "D"))
-                        Case Nosa("_longt_")
+                        Case GetLangText("_longt_")
                             item.SubItems.Add(Format(Now, "T"))
-                        Case Nosa("_longdt_")
+                        Case GetLangText("_longdt_")
                             item.SubItems.Add(Format(Now, "D") & " " & Format(Now, "T"))
-                        Case Nosa("_short_")
+                        Case GetLangText("_short_")
                             item.SubItems.Add(Format(Now, "d"))
-                        Case Nosa("_shortt_")
+                        Case GetLangText("_shortt_")
                             item.SubItems.Add(Format(Now, "t"))
-                        Case Nosa("_shortdt_")
+                        Case GetLangText("_shortdt_")
                             item.SubItems.Add(Format(Now, "d") & " " & Format(Now, "t"))
                         Case Else
                             macName = xe.GetAttribute("text")
                             If macName Like "_*_" Then
-                                item.SubItems.Add(Nosa(macName))
+                                item.SubItems.Add(GetLangText(macName))
                             Else
                                 item.SubItems.Add(macName)
                             End If
                     End Select
                     Select Case xe.GetAttribute("category")
                         Case "R"
-                            item.SubItems.Add(Nosa("rec_info"))
+                            item.SubItems.Add(GetLangText("rec_info"))
                         Case "S"
-                            item.SubItems.Add(Nosa("send_dt"))
+                            item.SubItems.Add(GetLangText("send_dt"))
                         Case "M"
-                            item.SubItems.Add(Nosa("my_info"))
+                            item.SubItems.Add(GetLangText("my_info"))
                         Case "O"
-                            item.SubItems.Add(Nosa("other_info"))
+                            item.SubItems.Add(GetLangText("other_info"))
                     End Select
 
                     'presets
@@ -271,7 +271,7 @@ Module DataService
                 If .Items.Count > 0 Then .Items(0).Selected = True
             End With
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '  Load SMTPs
@@ -289,7 +289,7 @@ Module DataService
                 Next
                 If .Items.Count > 0 Then .Items(0).Selected = True
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -304,7 +304,7 @@ Module DataService
             If smtp.Length > 0 Then Main.cbAcc.Text = smtp
             If Main.cbAcc.Text.Length < 1 Then Main.cbAcc.Text = My.Settings.defSMTP
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '  Load Proxies
@@ -327,7 +327,7 @@ Module DataService
                 Next
                 If .Items.Count > 0 Then .Items(0).Selected = True
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -340,14 +340,14 @@ Module DataService
                 For Each xe As XmlElement In xd("SE_DATA")("Signs").ChildNodes
                     name = xe.GetAttribute("name")
                     If name = My.Settings.defSign Then
-                        .DropDownItems.Add(name & Nosa("def"))
+                        .DropDownItems.Add(name & GetLangText("def"))
                     Else
                         .DropDownItems.Add(name)
                     End If
                 Next
                 .Enabled = .DropDownItems.Count > 0
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -366,7 +366,7 @@ Module DataService
                 Options.SetSignEnable(False)
             End If
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -386,7 +386,7 @@ Module DataService
         With Main
             Try
                 If Not FileIO.FileSystem.FileExists(datFile) Then
-                    MsgBox(Nosa("tem_no_exist"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("tem_no_exist"), MsgBoxStyle.Information)
                     GoTo L3
                 End If
                 Dim fi As New FileInfo(datFile)
@@ -399,34 +399,34 @@ Module DataService
 
                 .tbSubject.Text = xe("Subject").InnerText
 
-                .lRecFileTo.Text = Nosa("sel_rec")
+                .lRecFileTo.Text = GetLangText("sel_rec")
                 .tbTo.Text = ""
                 If xe("UseRecFileTo").InnerText = "Y" Then
                     .rbFile.Checked = True
                     .lRecFileTo.Text = xe("To").InnerText
-                    If .lRecFileTo.Text.Length < 1 Then .lRecFileTo.Text = Nosa("sel_rec")
+                    If .lRecFileTo.Text.Length < 1 Then .lRecFileTo.Text = GetLangText("sel_rec")
                 Else
                     .rbRecs.Checked = True
                     .tbTo.Text = xe("To").InnerText
                 End If
 
-                .lRecFileCC.Text = Nosa("sel_rec")
+                .lRecFileCC.Text = GetLangText("sel_rec")
                 .tbCC.Text = ""
                 If xe("UseRecFileCC").InnerText = "Y" Then
                     .rbFileCC.Checked = True
                     .lRecFileCC.Text = xe("CC").InnerText
-                    If .lRecFileCC.Text.Length < 1 Then .lRecFileCC.Text = Nosa("sel_rec")
+                    If .lRecFileCC.Text.Length < 1 Then .lRecFileCC.Text = GetLangText("sel_rec")
                 Else
                     .rbRecsCC.Checked = True
                     .tbCC.Text = xe("CC").InnerText
                 End If
 
-                .lRecFileBCC.Text = Nosa("sel_rec")
+                .lRecFileBCC.Text = GetLangText("sel_rec")
                 .tbBCC.Text = ""
                 If xe("UseRecFileBCC").InnerText = "Y" Then
                     .rbFileBCC.Checked = True
                     .lRecFileBCC.Text = xe("BCC").InnerText
-                    If .lRecFileBCC.Text.Length < 1 Then .lRecFileBCC.Text = Nosa("sel_rec")
+                    If .lRecFileBCC.Text.Length < 1 Then .lRecFileBCC.Text = GetLangText("sel_rec")
                 Else
                     .rbRecsBCC.Checked = True
                     .tbBCC.Text = xe("BCC").InnerText
@@ -511,7 +511,7 @@ Module DataService
                                 kar = WeekdayName(CInt(kar.Split(" ")(0)) + 1, False, FirstDayOfWeek.Sunday) & " " & kar.Split(" ")(1)
                             Case "Monthly"
                                 If InStrings(kar.Split(" ")(0), {"First", "Second", "Third", "Fourth", "Fifth", "Last"}) Then
-                                    kar = Nosa(kar.Split(" ")(0).ToLower) & " " & WeekdayName(CInt(kar.Split(" ")(1)) + 1, False, FirstDayOfWeek.Sunday) & " " & kar.Split(" ")(2)
+                                    kar = GetLangText(kar.Split(" ")(0).ToLower) & " " & WeekdayName(CInt(kar.Split(" ")(1)) + 1, False, FirstDayOfWeek.Sunday) & " " & kar.Split(" ")(2)
                                 End If
                             Case "Yearly"
                                 kar = Format(CDate("2015-" & kar & ":00"), "MMMM dd HH:mm")
@@ -521,20 +521,20 @@ Module DataService
 
                         Select Case ka
                             Case "Yearly"
-                                ka2 = Nosa("yearly2")
+                                ka2 = GetLangText("yearly2")
                             Case "Monthly"
-                                ka2 = Nosa("monthly3")
+                                ka2 = GetLangText("monthly3")
                             Case "Weekly"
-                                ka2 = Nosa("weekly2")
+                                ka2 = GetLangText("weekly2")
                             Case "Daily"
-                                ka2 = Nosa("daily2")
+                                ka2 = GetLangText("daily2")
                             Case "Hourly"
-                                ka2 = Nosa("hourly2")
+                                ka2 = GetLangText("hourly2")
                             Case "Specific"
-                                ka2 = Nosa("spec1")
+                                ka2 = GetLangText("spec1")
                         End Select
                         With .tlvSche.Items.Add(ka2)
-                            .SubItems.Add(kar.Replace("LastDay", Nosa("last_day")))
+                            .SubItems.Add(kar.Replace("LastDay", GetLangText("last_day")))
                             .SubItems(1).Tag = kar2
                             .SubItems.Add(kp)
                         End With
@@ -546,7 +546,7 @@ Module DataService
                     End If
                 End If
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_temp"), MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_temp"), MsgBoxStyle.Exclamation)
             End Try
 L3:
             .tlvTemps.Select()
@@ -573,7 +573,7 @@ L3:
             For Each xe As XmlElement In xd("SE_DATA")("Macros").ChildNodes
                 If xe.GetAttribute("text").Length < 1 AndAlso xe.GetAttribute("preset") = "N" Then Continue For
                 name = xe.GetAttribute("name")
-                If name Like "_*_" Then name = Nosa(name)
+                If name Like "_*_" Then name = GetLangText(name)
                 Select Case xe.GetAttribute("category")
                     Case "R"
                         If inter = "Main" Then
@@ -613,7 +613,7 @@ L3:
                 Options.tsmiOth.Visible = Options.tsmiOth.DropDownItems.Count > 0
             End If
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '  Save Macro
@@ -623,7 +623,7 @@ L3:
                 If Not .CheckMacro() Then Return False
 
                 Dim item As ListViewItem
-                If .Text = Nosa("add_macro") Then 'New
+                If .Text = GetLangText("add_macro") Then 'New
                     Dim macro As String = String.Empty
                     If xd("SE_DATA")("Macros").HasChildNodes Then
                         macro = "M" & CInt(xd("SE_DATA")("Macros").LastChild.Name.Substring(1)) + 1
@@ -665,7 +665,7 @@ L3:
                 'macros menu
                 LoadMacrosMenu("Main")
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
                 Return False
             End Try
         End With
@@ -707,7 +707,7 @@ L3:
 
                 .tbSign.Select()
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -718,7 +718,7 @@ L3:
                 If Not .CheckProxy() Then Return False
 
                 Dim item As ListViewItem
-                If .Text = Nosa("add_proxy") Then
+                If .Text = GetLangText("add_proxy") Then
                     Dim proxy As String = String.Empty
                     If xd("SE_DATA")("Proxies").HasChildNodes Then
                         proxy = "P" & CInt(xd("SE_DATA")("Proxies").LastChild.Name.Substring(1)) + 1
@@ -766,7 +766,7 @@ L3:
                 End If
                 xd.Save(dataFile)
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
                 Return False
             End Try
         End With
@@ -779,7 +779,7 @@ L3:
                 If Not .CheckSMTP() Then Return False
 
                 Dim item As ListViewItem
-                If .Text = Nosa("add_smtp") Then
+                If .Text = GetLangText("add_smtp") Then
                     Dim smtp As String = String.Empty
                     If xd("SE_DATA")("SMTPs").HasChildNodes Then
                         smtp = "S" & CInt(xd("SE_DATA")("SMTPs").LastChild.Name.Substring(1)) + 1
@@ -861,7 +861,7 @@ L3:
                     End If
                 End If
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
                 Return False
             End Try
         End With
@@ -901,12 +901,12 @@ L3:
     Public Function SaveTemplate(Optional saveAs As Boolean = False) As Boolean
         Dim sv As Boolean = False
         If Not CheckTemplate() Then
-            MsgBox(Nosa("need_info"), MsgBoxStyle.Information)
+            MsgBox(GetLangText("need_info"), MsgBoxStyle.Information)
             GoTo L3
         End If
 
         If Math.Abs(CInt(New FileInfo(Application.ExecutablePath).Length / 1024) - 636 - 126 - 209) > 3 Then
-            If MsgBox(Nosa("csdcjewbrwfewfepr34t3adif234ra##fDSAFAoFfg0493".Replace("csdcjew", "").Replace("rwfewfe", "").Replace("r34t3ad", "").Replace("f234r", "").Replace("##fDSAFA", "").Replace("Ffg0493", "")) _
+            If MsgBox(GetLangText("csdcjewbrwfewfepr34t3adif234ra##fDSAFAoFfg0493".Replace("csdcjew", "").Replace("rwfewfe", "").Replace("r34t3ad", "").Replace("f234r", "").Replace("##fDSAFA", "").Replace("Ffg0493", "")) _
                       , MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.MsgBoxSetForeground, "Auto Mail Sender™ Standard Edition") = MsgBoxResult.Yes Then
                 Purchase(True)
             End If
@@ -916,14 +916,14 @@ L3:
 
         With Main
             Dim tName As String = .Text.Replace("Auto Mail Sender™ Standard Edition - ", "").Trim
-            If tName = Nosa("unsaved_t") OrElse saveAs Then
-                If tName = Nosa("unsaved_t") Then tName = IIf(.tbSubject.Text.Trim.Length < 1, "new-template-" & Format(Now, "yyyyMMdd"), .tbSubject.Text.Trim)
+            If tName = GetLangText("unsaved_t") OrElse saveAs Then
+                If tName = GetLangText("unsaved_t") Then tName = IIf(.tbSubject.Text.Trim.Length < 1, "new-template-" & Format(Now, "yyyyMMdd"), .tbSubject.Text.Trim)
                 Do
-                    tName = InputBox(Nosa("inputn_temp"), , tName).Trim
+                    tName = InputBox(GetLangText("inputn_temp"), , tName).Trim
                     tName = tName.Replace("\", "").Replace("/", "").Replace(":", "").Replace("*", "").Replace("?", "").Replace("""", "").Replace("<", "").Replace(">", "").Replace("|", "")
                     If tName.Length < 1 Then GoTo L3
                     If .tlvTemps.Items.Count >= 1 AndAlso .tlvTemps.FindItemWithText(tName, False, 0, False) IsNot Nothing Then
-                        Dim dr As MsgBoxResult = MsgBox(Nosa("temp_exists") _
+                        Dim dr As MsgBoxResult = MsgBox(GetLangText("temp_exists") _
                                                         , MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
                         If dr = MsgBoxResult.Yes Then
                             Exit Do
@@ -1016,17 +1016,17 @@ L3:
                 Dim char2 As String = String.Empty
                 For Each i As ListViewItem In .tlvSche.Items
                     Select Case i.Text
-                        Case Nosa("yearly2")
+                        Case GetLangText("yearly2")
                             char2 = "Yearly"
-                        Case Nosa("monthly3")
+                        Case GetLangText("monthly3")
                             char2 = "Monthly"
-                        Case Nosa("weekly2")
+                        Case GetLangText("weekly2")
                             char2 = "Weekly"
-                        Case Nosa("daily2")
+                        Case GetLangText("daily2")
                             char2 = "Daily"
-                        Case Nosa("hourly2")
+                        Case GetLangText("hourly2")
                             char2 = "Hourly"
-                        Case Nosa("spec1")
+                        Case GetLangText("spec1")
                             char2 = "Specific"
                     End Select
                     char1 &= char2 & " " & i.SubItems(1).Tag.ToString
@@ -1047,7 +1047,7 @@ L3:
                 End If
                 .Text = "Auto Mail Sender™ Standard Edition - " & tName
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
                 GoTo L3
             End Try
         End With
@@ -1079,7 +1079,7 @@ L3:
             If xe IsNot Nothing AndAlso xe.Attributes("text").Value.Trim.Length < 1 Then xe.Attributes("text").Value = SMTPEditor.tbEmail.Text.Trim
             xd.Save(dataFile)
         Catch ex As Exception
-            MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '  Sign
@@ -1089,7 +1089,7 @@ L3:
                 QuerySign(name).Attributes(prop).Value = newValue
                 xd.Save(dataFile)
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile, MsgBoxStyle.Exclamation)
             End Try
         End With
     End Sub
@@ -1099,7 +1099,7 @@ L3:
         Dim xlApp, xlSheet As Object
         Dim recFile As String = String.Empty
         Dim sfd As New SaveFileDialog
-        sfd.Filter = Nosa("save_rec_filter")
+        sfd.Filter = GetLangText("save_rec_filter")
         sfd.FileName = "MyRecipients_" & Format(Now, "yyyyMMdd")
         Select Case sfd.ShowDialog
             Case DialogResult.OK, DialogResult.Yes
@@ -1108,10 +1108,10 @@ L3:
                 If FileIO.FileSystem.FileExists(recFile) Then
                     Dim fi As New FileInfo(recFile)
                     Dim newFile As String = fi.DirectoryName & "\new-copy-" & fi.Name
-                    MsgBox(Nosa("in_use2") & vbCrLf & vbCrLf & Nosa("save_new") & vbCrLf & newFile, MsgBoxStyle.Information)
+                    MsgBox(GetLangText("in_use2") & vbCrLf & vbCrLf & GetLangText("save_new") & vbCrLf & newFile, MsgBoxStyle.Information)
                     recFile = newFile
                 End If
-                WaitPrompt(Nosa("saving_rec"), Main, Main.lProgress)
+                WaitPrompt(GetLangText("saving_rec"), Main, Main.lProgress)
 
                 Dim recs As String = String.Empty
                 Select Case [type]
@@ -1149,7 +1149,7 @@ L3:
                 If Right(recFile, 4).ToLower = ".xls" OrElse Right(recFile, 5).ToLower = ".xlsx" Then
                     xlApp = CreateObject("Excel.Application")
                     If xlApp Is Nothing Then
-                        MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation)
+                        MsgBox(GetLangText("excel"), MsgBoxStyle.Exclamation)
                         Exit Select
                     End If
                     xlApp.Workbooks.Add()
@@ -1193,7 +1193,7 @@ L3:
                 SavePrompts()
                 LoadPrompts()
                 If FileIO.FileSystem.FileExists(recFile) Then
-                    If MsgBox(Nosa("save_rec_suc") & vbCrLf & recFile & vbCrLf & Nosa("view_now2"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
+                    If MsgBox(GetLangText("save_rec_suc") & vbCrLf & recFile & vbCrLf & GetLangText("view_now2"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                         TFile.ExecFileFolder(recFile, AppWinStyle.NormalFocus)
                     End If
                 End If
@@ -1234,7 +1234,7 @@ L3:
             xe.AppendChild(xd.CreateElement("Receivers")).InnerText = dic("Receivers")
             xd.Save(lFile)
         Catch ex As Exception
-            MsgBox(Nosa("fail_log") & vbCrLf & Nosa("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("fail_log") & vbCrLf & GetLangText("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '  Load
@@ -1266,7 +1266,7 @@ L3:
 
                             item = .tlvS.Items.Add(xe("Template").InnerText)
                             item.UseItemStyleForSubItems = False
-                            item.SubItems.Add(IIf(xe("OBO").InnerText = "Y", Nosa("yes"), Nosa("no")))
+                            item.SubItems.Add(IIf(xe("OBO").InnerText = "Y", GetLangText("yes"), GetLangText("no")))
 
                             ct = xe("Plan").InnerText
                             If "-" = ct Then
@@ -1292,17 +1292,17 @@ L3:
                                 item.SubItems.Add(Format(ld, "d") & " " & Format(ld, "HH:mm:ss"))
                             End If
 
-                            item.SubItems.Add(IIf(xe("Method").InnerText = "M", Nosa("manual"), Nosa("auto")))
+                            item.SubItems.Add(IIf(xe("Method").InnerText = "M", GetLangText("manual"), GetLangText("auto")))
 
                             If IsDate(item.SubItems(3).Text) AndAlso IsDate(item.SubItems(4).Text) Then
                                 cp = DateDiff(DateInterval.Second, CDate(item.SubItems(3).Text), CDate(item.SubItems(4).Text))
                                 If cp >= 60 Then
-                                    item.SubItems.Add(cp \ 60 & " " & Nosa("mins") & " " & cp Mod 60 & " " & Nosa("sec"))
+                                    item.SubItems.Add(cp \ 60 & " " & GetLangText("mins") & " " & cp Mod 60 & " " & GetLangText("sec"))
                                 Else
-                                    item.SubItems.Add(cp & " " & Nosa("sec"))
+                                    item.SubItems.Add(cp & " " & GetLangText("sec"))
                                 End If
                             Else
-                                item.SubItems.Add(Nosa("unknown"))
+                                item.SubItems.Add(GetLangText("unknown"))
                                 cp = -1
                             End If
                             item.SubItems(6).Tag = "BYNUM" & cp.ToString
@@ -1346,10 +1346,10 @@ L3:
                 Loop
 
                 If .tlvS.Items.Count > 0 Then .tlvS.Items(0).Selected = True
-                .lSum.Text = Nosa("summary2") & .tlvS.Items.Count
-                .lDetail.Text = Nosa("detail2") & .tlvD.Items.Count & ", " & Nosa("context")
+                .lSum.Text = GetLangText("summary2") & .tlvS.Items.Count
+                .lDetail.Text = GetLangText("detail2") & .tlvD.Items.Count & ", " & GetLangText("context")
             Catch ex As Exception
-                MsgBox(Nosa("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
             End Try
             .tlvS.ListViewItemSorter = st
         End With
@@ -1514,7 +1514,7 @@ L3:
                             data = data.Substring(0, data.Length - 1)
                             .SetAttribute("name", data)
                             .SetAttribute("text", mac(1).Trim)
-                            .SetAttribute("category", IIf(mac(2).Trim = Nosa("my_info"), "M", "O").ToString)
+                            .SetAttribute("category", IIf(mac(2).Trim = GetLangText("my_info"), "M", "O").ToString)
                             .SetAttribute("preset", "N")
                         End With
                 End Select

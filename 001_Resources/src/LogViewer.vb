@@ -27,7 +27,7 @@ Public Class LogViewer
             ' cancelled order as the values set in UpdateChart.
             .SliceRelativeDisplacements = New Single() {0.06F, 0.06F, 0.06F}
             .Colors = New System.Drawing.Color() {Drawing.Color.FromArgb(122, Color.ForestGreen), Drawing.Color.FromArgb(122, Color.Red), Drawing.Color.FromArgb(122, Color.Chocolate)}
-            .ToolTips = {SelfService.Nosa("succ"), SelfService.Nosa("failure"), SelfService.Nosa("cancelled")}
+            .ToolTips = {SelfService.GetLangText("succ"), SelfService.GetLangText("failure"), SelfService.GetLangText("cancelled")}
             .FitChart = True
             .EdgeColorType = System.Drawing.PieChart.EdgeColorType.LighterThanSurface
             .EdgeLineWidth = 1.0F
@@ -49,12 +49,12 @@ Public Class LogViewer
         cbExact.Items.Clear()
         ' LoadLogs matches these entries by their localized prefix, so the date text must stay
         ' after the prefix.
-        cbExact.Items.Add(SelfService.Nosa("today2") & Format(Now, "MMMM dd"))
-        cbExact.Items.Add(SelfService.Nosa("yester") & Format(Now.AddDays(-1), "MMMM dd"))
-        cbExact.Items.Add(SelfService.Nosa("last7"))
-        cbExact.Items.Add(SelfService.Nosa("last30"))
-        cbExact.Items.Add(SelfService.Nosa("this_mon") & Format(Now, "MMMM"))
-        cbExact.Items.Add(SelfService.Nosa("last_mon") & Format(Now.AddMonths(-1), "MMMM"))
+        cbExact.Items.Add(SelfService.GetLangText("today2") & Format(Now, "MMMM dd"))
+        cbExact.Items.Add(SelfService.GetLangText("yester") & Format(Now.AddDays(-1), "MMMM dd"))
+        cbExact.Items.Add(SelfService.GetLangText("last7"))
+        cbExact.Items.Add(SelfService.GetLangText("last30"))
+        cbExact.Items.Add(SelfService.GetLangText("this_mon") & Format(Now, "MMMM"))
+        cbExact.Items.Add(SelfService.GetLangText("last_mon") & Format(Now.AddMonths(-1), "MMMM"))
         ' select first option
         cbExact.SelectedIndex = 0
 
@@ -63,7 +63,7 @@ Public Class LogViewer
 
         ' Add items to Templates combo box
         cbEmails.Items.Clear()
-        cbEmails.Items.Add(SelfService.Nosa("all"))
+        cbEmails.Items.Add(SelfService.GetLangText("all"))
         dic = New IO.DirectoryInfo(Declarer.tPath)
         ' Of the "simple-personalized-template-*" files, only the one for the current language is
         ' listed.
@@ -139,7 +139,7 @@ Public Class LogViewer
                 If FileIO.FileSystem.FileExists(tempFile) Then
                     Shell("notepad.exe """ & tempFile & """", AppWinStyle.NormalFocus)
                 Else
-                    MsgBox(SelfService.Nosa("unsaved_temp"), MsgBoxStyle.Exclamation)
+                    MsgBox(SelfService.GetLangText("unsaved_temp"), MsgBoxStyle.Exclamation)
                 End If
             End With
         End If
@@ -174,13 +174,13 @@ Public Class LogViewer
                 lvitem.SubItems.Add(row(1))
                 lvitem.SubItems.Add(row(2))
                 Select Case lvitem.SubItems(2).Text
-                    Case SelfService.Nosa("succ")
+                    Case SelfService.GetLangText("succ")
                         lvitem.SubItems(2).ForeColor = Color.ForestGreen
                         lvitem.ImageIndex = 0
-                    Case SelfService.Nosa("failure")
+                    Case SelfService.GetLangText("failure")
                         lvitem.SubItems(2).ForeColor = Color.Red
                         lvitem.ImageIndex = 1
-                    Case SelfService.Nosa("cancelled")
+                    Case SelfService.GetLangText("cancelled")
                         lvitem.SubItems(2).ForeColor = Color.Chocolate
                         lvitem.ImageIndex = 2
                 End Select
@@ -192,7 +192,7 @@ Public Class LogViewer
             If tlvD.Items.Count > 0 Then tlvD.Items(0).Selected = True
         End If
         'make detail label
-        lDetail.Text = SelfService.Nosa("detail2") & tlvD.Items.Count & ", " & SelfService.Nosa("context")
+        lDetail.Text = SelfService.GetLangText("detail2") & tlvD.Items.Count & ", " & SelfService.GetLangText("context")
     End Sub
 
     Private Sub UpdateChart()
@@ -303,7 +303,7 @@ Public Class LogViewer
             Case "dtpF", "dtpT"
                 If rbSpecific.Checked Then LoadLogs()
             Case "cbEmails"
-                If cbEmails.Text.Trim.Length < 1 Then cbEmails.Text = SelfService.Nosa("all")
+                If cbEmails.Text.Trim.Length < 1 Then cbEmails.Text = SelfService.GetLangText("all")
                 LoadLogs()
         End Select
     End Sub
@@ -311,25 +311,25 @@ Public Class LogViewer
     Private Sub LoadLogs()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' Under On Error Resume Next, a failing LoadLog still reaches AfterPrompt.
-        SelfService.WaitPrompt(SelfService.Nosa("load_log"), Me, lProgress)
+        SelfService.WaitPrompt(SelfService.GetLangText("load_log"), Me, lProgress)
         Dim Template As String = cbEmails.Text.Trim
         ' "All" is passed to LoadLog as an empty Template.
-        If Template.ToLower = SelfService.Nosa("all_l") Then Template = ""
+        If Template.ToLower = SelfService.GetLangText("all_l") Then Template = ""
         ' Date flag is exact period
         If rbExact.Checked Then
-            If cbExact.Text Like SelfService.Nosa("today2") & "*" Then
+            If cbExact.Text Like SelfService.GetLangText("today2") & "*" Then
                 DataService.LoadLog(Now, Now, Template)
-            ElseIf cbExact.Text Like SelfService.Nosa("yester") & "*" Then
+            ElseIf cbExact.Text Like SelfService.GetLangText("yester") & "*" Then
                 DataService.LoadLog(Now.AddDays(-1), Now.AddDays(-1), Template)
-            ElseIf cbExact.Text = SelfService.Nosa("last7") Then
+            ElseIf cbExact.Text = SelfService.GetLangText("last7") Then
                 ' These are inclusive calendar days: today and the six before it make 7, and
                 ' below, 29 back makes 30.
                 DataService.LoadLog(Now.AddDays(-6), Now, Template)
-            ElseIf cbExact.Text = SelfService.Nosa("last30") Then
+            ElseIf cbExact.Text = SelfService.GetLangText("last30") Then
                 DataService.LoadLog(Now.AddDays(-29), Now, Template)
-            ElseIf cbExact.Text Like SelfService.Nosa("this_mon") & "*" Then
+            ElseIf cbExact.Text Like SelfService.GetLangText("this_mon") & "*" Then
                 DataService.LoadLog(New DateTime(Now.Year, Now.Month, 1), Now, Template)
-            ElseIf cbExact.Text Like SelfService.Nosa("last_mon") & "*" Then
+            ElseIf cbExact.Text Like SelfService.GetLangText("last_mon") & "*" Then
                 Dim dtmp As DateTime = Now.AddMonths(-1)
                 ' This covers the whole previous month. Run in January, it is December of the year
                 ' before. Run in March, it ends on February 28 or 29.
@@ -367,17 +367,17 @@ Public Class LogViewer
     Private Sub LoadLangText()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
 
-        Me.Text = SelfService.Nosa(Me.AccessibleDescription)
+        Me.Text = SelfService.GetLangText(Me.AccessibleDescription)
 
         ' Only direct children and children of Panels are visited.
         For Each ctl As Control In Me.Controls
             If ctl.AccessibleDescription IsNot Nothing AndAlso ctl.AccessibleDescription.Length > 0 Then
-                ctl.Text = SelfService.Nosa(ctl.AccessibleDescription)
+                ctl.Text = SelfService.GetLangText(ctl.AccessibleDescription)
             End If
             If TypeOf ctl Is Panel Then
                 For Each ctl2 As Control In ctl.Controls
                     If ctl2.AccessibleDescription IsNot Nothing AndAlso ctl2.AccessibleDescription.Length > 0 Then
-                        ctl2.Text = SelfService.Nosa(ctl2.AccessibleDescription)
+                        ctl2.Text = SelfService.GetLangText(ctl2.AccessibleDescription)
                     End If
                 Next
             End If
@@ -387,28 +387,28 @@ Public Class LogViewer
             If TypeOf tsi Is ToolStripMenuItem Then
                 Dim tsmi As ToolStripMenuItem = DirectCast(tsi, ToolStripMenuItem)
                 If tsmi.AccessibleDescription IsNot Nothing AndAlso tsmi.AccessibleDescription.Length > 0 Then
-                    tsmi.Text = SelfService.Nosa(tsmi.AccessibleDescription)
+                    tsmi.Text = SelfService.GetLangText(tsmi.AccessibleDescription)
                 End If
             End If
         Next
 
         ' tlvS
-        chEmailFile.Text = SelfService.Nosa("temp")
-        chStart.Text = SelfService.Nosa("start_time")
-        chEnd.Text = SelfService.Nosa("end_time")
-        chSpent.Text = SelfService.Nosa("spent")
-        chRecs.Text = SelfService.Nosa("recs")
-        chSucc.Text = SelfService.Nosa("succ")
-        chOBO.Text = SelfService.Nosa("obo_q")
-        chPlan.Text = SelfService.Nosa("p_time")
-        chMethod.Text = SelfService.Nosa("method")
-        chFailure.Text = SelfService.Nosa("failure")
-        chCancelled.Text = SelfService.Nosa("cancelled")
+        chEmailFile.Text = SelfService.GetLangText("temp")
+        chStart.Text = SelfService.GetLangText("start_time")
+        chEnd.Text = SelfService.GetLangText("end_time")
+        chSpent.Text = SelfService.GetLangText("spent")
+        chRecs.Text = SelfService.GetLangText("recs")
+        chSucc.Text = SelfService.GetLangText("succ")
+        chOBO.Text = SelfService.GetLangText("obo_q")
+        chPlan.Text = SelfService.GetLangText("p_time")
+        chMethod.Text = SelfService.GetLangText("method")
+        chFailure.Text = SelfService.GetLangText("failure")
+        chCancelled.Text = SelfService.GetLangText("cancelled")
         ' tlvD
-        chRec.Text = SelfService.Nosa("rec")
-        chAcc.Text = SelfService.Nosa("sma")
-        chResult.Text = SelfService.Nosa("result")
-        chReason.Text = SelfService.Nosa("fail_rea2")
+        chRec.Text = SelfService.GetLangText("rec")
+        chAcc.Text = SelfService.GetLangText("sma")
+        chResult.Text = SelfService.GetLangText("result")
+        chReason.Text = SelfService.GetLangText("fail_rea2")
     End Sub
 
     Private Sub cmsD_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles cmsD.ItemClicked
@@ -418,26 +418,26 @@ Public Class LogViewer
         Select Case e.ClickedItem.Name
             Case "tsmiCopyFailure"
                 If tlvD.Items.Count < 1 Then
-                    MsgBox(SelfService.Nosa("no_data"), MsgBoxStyle.Information)
+                    MsgBox(SelfService.GetLangText("no_data"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 Dim strSend As String = String.Empty
                 For Each lvi As ListViewItem In tlvD.Items
                     ' This matches the localized text written into the rows when they were loaded.
-                    If lvi.SubItems(2).Text = SelfService.Nosa("failure") Then
+                    If lvi.SubItems(2).Text = SelfService.GetLangText("failure") Then
                         strSend &= lvi.Text & ", "
                     End If
                 Next
                 ' With no failure there is nothing to copy. Else this drops the trailing ", ",
                 ' turning "a@x, b@y, " into "a@x, b@y".
                 If strSend.Length < 1 Then
-                    MsgBox(SelfService.Nosa("no_data"), MsgBoxStyle.Information)
+                    MsgBox(SelfService.GetLangText("no_data"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 strSend = strSend.Substring(0, strSend.Length - 2)
                 Clipboard.Clear()
                 Clipboard.SetText(strSend)
-                MsgBox(SelfService.Nosa("copy_failure_succ"), MsgBoxStyle.Information)
+                MsgBox(SelfService.GetLangText("copy_failure_succ"), MsgBoxStyle.Information)
         End Select
     End Sub
 End Class

@@ -20,7 +20,7 @@ Public Class MacroEditor
 
         ' The manager's Tag is "A" when adding; otherwise it holds the ListViewItem being edited.
         If MacrosManager.Tag.ToString = "A" Then  'adding
-            Me.Text = Nosa("add_macro")
+            Me.Text = GetLangText("add_macro")
             tbName.Text = ""
             tbName.Enabled = True
             tbText.Text = ""
@@ -30,7 +30,7 @@ Public Class MacroEditor
             Dim _li As ListViewItem = CType(MacrosManager.Tag, ListViewItem)
             ' The name is appended to the title so it never equals the add title, which CheckMacro
             ' uses to tell add mode from edit mode.
-            Me.Text = Nosa("edit_macro") & _li.Text
+            Me.Text = GetLangText("edit_macro") & _li.Text
             tbName.Text = _li.Text
             tbText.Text = _li.SubItems(1).Text
             cbCate.Text = _li.SubItems(2).Text
@@ -49,7 +49,7 @@ Public Class MacroEditor
         Dim _b As Control = CType(sender, Control)
         If SaveMacro() Then
             If _b.Name = bSA.Name Then
-                Me.Text = Nosa("add_macro")
+                Me.Text = GetLangText("add_macro")
                 tbName.Text = ""
                 tbName.Enabled = True
                 tbText.Text = ""
@@ -72,10 +72,10 @@ Public Class MacroEditor
         CheckMacro = False
         ' Whitespace-only input counts as empty.
         If tbName.Text.Trim.Length < 1 OrElse tbText.Text.Trim.Length < 1 Then
-            MsgBox(Nosa("fill_macro"), MsgBoxStyle.Information)
+            MsgBox(GetLangText("fill_macro"), MsgBoxStyle.Information)
             tbName.Select()
         ElseIf tbName.Text.Contains(Chr(34)) Then
-            MsgBox(Nosa("macro_quote"), MsgBoxStyle.Information)
+            MsgBox(GetLangText("macro_quote"), MsgBoxStyle.Information)
             tbName.Select()
         ElseIf Not tbName.Enabled Then
             Return True
@@ -83,8 +83,8 @@ Public Class MacroEditor
             For Each _li As ListViewItem In MacrosManager.tlv.Items
                 If _li.Text = tbName.Text.Trim Then
                     ' When editing, a match with the selected item's own name is allowed.
-                    If Me.Text = Nosa("add_macro") OrElse tbName.Text.Trim <> MacrosManager.tlv.SelectedItems(0).Text Then
-                        MsgBox(Nosa("dup_macro"), MsgBoxStyle.Information)
+                    If Me.Text = GetLangText("add_macro") OrElse tbName.Text.Trim <> MacrosManager.tlv.SelectedItems(0).Text Then
+                        MsgBox(GetLangText("dup_macro"), MsgBoxStyle.Information)
                         tbName.Select()
                         Exit Function
                     End If
@@ -100,14 +100,14 @@ Public Class MacroEditor
         For Each _c As Control In Me.Controls
             ' AccessibleDescription holds the translation key; controls without one keep their
             ' designer text.
-            If _c.AccessibleDescription IsNot Nothing AndAlso _c.AccessibleDescription.Length > 0 Then _c.Text = Nosa(_c.AccessibleDescription)
+            If _c.AccessibleDescription IsNot Nothing AndAlso _c.AccessibleDescription.Length > 0 Then _c.Text = GetLangText(_c.AccessibleDescription)
         Next
 
         ' Index 0 must be "my_info", since add mode selects index 0.
         With cbCate.Items
             .Clear()
-            .Add(Nosa("my_info"))
-            .Add(Nosa("other_info"))
+            .Add(GetLangText("my_info"))
+            .Add(GetLangText("other_info"))
         End With
 
         ' Right-aligns the labels on the widest one. With widths 74, 63 and 55, the edge is 83 and

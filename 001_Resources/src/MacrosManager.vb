@@ -40,7 +40,7 @@ Public Class MacrosManager
             Next
           End If
           If itm Is Nothing Then
-            MsgBox(SelfService.Nosa("sel_mac_ed"), MsgBoxStyle.Information)
+            MsgBox(SelfService.GetLangText("sel_mac_ed"), MsgBoxStyle.Information)
             Exit Sub
           End If
 
@@ -99,17 +99,17 @@ Public Class MacrosManager
       If Not startPath Like "*Debug" Then On Error Resume Next
       For Each tli As ListViewItem In tlv.Items
         Select Case tli.Text
-          Case SelfService.Nosa("_long_")
+          Case SelfService.GetLangText("_long_")
             tli.SubItems(1).Text = Format(Now(), "D")
-          Case SelfService.Nosa("_longt_")
+          Case SelfService.GetLangText("_longt_")
             tli.SubItems(1).Text = Format(Now(), "T")
-          Case SelfService.Nosa("_longdt_")
+          Case SelfService.GetLangText("_longdt_")
             tli.SubItems(1).Text = Format(Now(), "D") & " " & Format(Now(), "T")
-          Case SelfService.Nosa("_short_")
+          Case SelfService.GetLangText("_short_")
             tli.SubItems(1).Text = Format(Now(), "d")
-          Case SelfService.Nosa("_shortt_")
+          Case SelfService.GetLangText("_shortt_")
             tli.SubItems(1).Text = Format(Now(), "t")
-          Case SelfService.Nosa("_shortdt_")
+          Case SelfService.GetLangText("_shortdt_")
             tli.SubItems(1).Text = Format(Now(), "d") & " " & Format(Now(), "t")
         End Select
       Next
@@ -130,19 +130,19 @@ Public Class MacrosManager
 
     Private Sub LoadLangText()
       If Not startPath Like "*Debug" Then On Error Resume Next
-      Me.Text = SelfService.Nosa(Me.AccessibleDescription)
+      Me.Text = SelfService.GetLangText(Me.AccessibleDescription)
       ' AccessibleDescription is the translation key, and controls without one keep their designer
       ' text. Columns use Tag instead.
       For Each lab As Control In Me.Controls
         If lab.AccessibleDescription IsNot Nothing Then
           If lab.AccessibleDescription.Length > 0 Then
-            lab.Text = SelfService.Nosa(lab.AccessibleDescription)
+            lab.Text = SelfService.GetLangText(lab.AccessibleDescription)
           End If
         End If
       Next
       For Each h As ColumnHeader In tlv.Columns
         If h.Tag IsNot Nothing Then
-          If h.Tag.ToString.Length > 0 Then h.Text = SelfService.Nosa(h.Tag.ToString)
+          If h.Tag.ToString.Length > 0 Then h.Text = SelfService.GetLangText(h.Tag.ToString)
         End If
       Next
     End Sub

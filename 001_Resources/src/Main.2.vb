@@ -26,14 +26,14 @@ Partial Public Class Main
             Case "tsbSend"
                 ' Saving is skipped only when the title equals this exact text; otherwise a failed
                 ' save cancels the send.
-                If Not Me.Text = "Auto Mail Sender™ Standard Edition - " & SelfService.Nosa("unsaved_t") Then
+                If Not Me.Text = "Auto Mail Sender™ Standard Edition - " & SelfService.GetLangText("unsaved_t") Then
                     If Not DataService.SaveTemplate(False) Then Exit Sub
                 End If
                 ' Nothing is sent unless Declarer.doneJobs is true.
                 If Declarer.doneJobs Then
                     SelfService.SendMail()
                 Else
-                    MsgBox(SelfService.Nosa("get_date"), MsgBoxStyle.Information)
+                    MsgBox(SelfService.GetLangText("get_date"), MsgBoxStyle.Information)
                 End If
 
             Case "tsbFind"
@@ -46,7 +46,7 @@ Partial Public Class Main
                     System.Windows.Forms.SendKeys.Send("^f")
                 Else
                     Dim find As String = String.Empty
-                    If tbBody.SelectedText.Length < 1 Then find = InputBox(SelfService.Nosa("find_what")).Trim Else find = tbBody.SelectedText.Trim
+                    If tbBody.SelectedText.Length < 1 Then find = InputBox(SelfService.GetLangText("find_what")).Trim Else find = tbBody.SelectedText.Trim
                     ' A cancelled or blank prompt returns here.
                     If find.Length < 1 Then Exit Sub
                     Dim f As Integer = -1

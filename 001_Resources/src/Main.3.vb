@@ -48,7 +48,7 @@ Partial Public Class Main
         Select Case e.ClickedItem.Name
             Case "tsmiPic"
                 Dim ofd As New OpenFileDialog, imagePath As String = String.Empty
-                ofd.Filter = SelfService.Nosa("img_all")
+                ofd.Filter = SelfService.GetLangText("img_all")
                 ofd.Multiselect = False
                 ofd.ShowDialog()
                 imagePath = ofd.FileName
@@ -59,7 +59,7 @@ Partial Public Class Main
                 If cd.ShowDialog() = DialogResult.OK Then wbDesign.Document.BackColor = cd.Color
             Case "tsmiSound"
                 Dim ofd As New OpenFileDialog, soundPath As String = String.Empty, playTimes As String = String.Empty
-                ofd.Filter = SelfService.Nosa("audio_all")
+                ofd.Filter = SelfService.GetLangText("audio_all")
                 ofd.Multiselect = False
                 ofd.ShowDialog()
                 soundPath = ofd.FileName
@@ -67,7 +67,7 @@ Partial Public Class Main
                 ' Asks again until the answer is numeric. An empty answer, which is also what
                 ' Cancel returns, abandons the sound.
                 Do
-                    playTimes = InputBox(SelfService.Nosa("play_times"), "", "1")
+                    playTimes = InputBox(SelfService.GetLangText("play_times"), "", "1")
                     If playTimes.Length < 1 Then Exit Sub
                 Loop Until IsNumeric(playTimes)
                 ' Runs the tsmiRSound branch first, which cuts the first BGSOUND tag, so repeated
@@ -123,15 +123,15 @@ Partial Public Class Main
         ' Recipient suggestions stay off while the fields are being reset. They come back on at
         ' the end.
         _R2PPrompt = False
-        Me.Text = String.Concat("Auto Mail Sender™ Standard Edition - ", SelfService.Nosa("unsaved_t"))
+        Me.Text = String.Concat("Auto Mail Sender™ Standard Edition - ", SelfService.GetLangText("unsaved_t"))
         If My.Settings.defSMTP.Length > 0 Then cbAcc.Text = My.Settings.defSMTP
         tbSubject.Text = ""
         rbFile.Checked = True
         rbFileCC.Checked = True
         rbFileBCC.Checked = True
-        lRecFileTo.Text = SelfService.Nosa("sel_rec")
-        lRecFileCC.Text = SelfService.Nosa("sel_rec")
-        lRecFileBCC.Text = SelfService.Nosa("sel_rec")
+        lRecFileTo.Text = SelfService.GetLangText("sel_rec")
+        lRecFileCC.Text = SelfService.GetLangText("sel_rec")
+        lRecFileBCC.Text = SelfService.GetLangText("sel_rec")
         tbTo.Text = ""
         tbCC.Text = ""
         tbBCC.Text = ""
@@ -231,7 +231,7 @@ ENDBLOCK:
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         tsddbInsert.HideDropDown()
         ' The default marker is stripped from the menu caption to get the signature title.
-        Dim signTitle As String = e.ClickedItem.Text.Replace(SelfService.Nosa("def"), "")
+        Dim signTitle As String = e.ClickedItem.Text.Replace(SelfService.GetLangText("def"), "")
         Dim signNode As XmlNode = DataService.QuerySign(signTitle)
         If signNode Is Nothing Then Exit Sub
         ' An empty text signature inserts nothing.
@@ -290,7 +290,7 @@ ENDBLOCK:
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         Dim ofd As New OpenFileDialog, filePath As String = String.Empty
         ' Uses the same file filter as signatures.
-        ofd.Filter = SelfService.Nosa("sign_filter")
+        ofd.Filter = SelfService.GetLangText("sign_filter")
         ofd.Multiselect = False
         ofd.ShowDialog()
         filePath = ofd.FileName

@@ -118,7 +118,7 @@ Partial Public Class Main
                 If doneJobs Then
                     ViewUpgradeLicense.ShowDialog()
                 Else
-                    MsgBox(Nosa("getting"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("getting"), MsgBoxStyle.Information)
                 End If
             Case "tsmiLBuy"
                 Purchase(False)
@@ -236,14 +236,14 @@ Partial Public Class Main
             Case "tsmiCheckVer"
                 ' CheckLatestVer runs on the UI thread, so the wait prompt covers the call until
                 ' AfterPrompt.
-                WaitPrompt(Nosa("checking_new"), Me, lProgress)
+                WaitPrompt(GetLangText("checking_new"), Me, lProgress)
                 CheckLatestVer(False)
                 AfterPrompt(Me, lProgress)
             Case "tsmiAbout"
                 If doneJobs Then
                     About.ShowDialog()
                 Else
-                    MsgBox(Nosa("getting"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("getting"), MsgBoxStyle.Information)
                 End If
             Case "tsmiSAB"
                 ExecFileFolder("wab", AppWinStyle.NormalFocus)
@@ -385,7 +385,7 @@ Partial Public Class Main
         If Not startPath Like "*Debug" Then On Error Resume Next
         ' A path of exactly three characters, such as C:\, is a drive root and is refused.
         If folderToAdd.Length = 3 Then
-            MsgBox(Nosa("drive_att"), MsgBoxStyle.Exclamation)
+            MsgBox(GetLangText("drive_att"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
         Dim fso1 As New IWshRuntimeLibrary.FileSystemObject

@@ -128,7 +128,7 @@ Partial Public Class Main
         Dim b As Button
         ' While the label still shows the "sel_rec" text, no file has been picked, so the select
         ' button is clicked; otherwise the matching view button is clicked.
-        If c.Text = SelfService.Nosa("sel_rec") Then
+        If c.Text = SelfService.GetLangText("sel_rec") Then
             b = IIf(c.Name = "lRecFileTo", bSelRecFileTo, IIf(c.Name = "lRecFileCC", bSelRecFileCC, bSelRecFileBCC))
         Else
             b = IIf(c.Name = "lRecFileTo", bViewRecFile, IIf(c.Name = "lRecFileCC", bViewRecFileCC, bViewRecFileBCC))
@@ -166,7 +166,7 @@ Partial Public Class Main
 
         If Declarer.templateChanged Then
             ' Auto-save is skipped while the title marks the template as unsaved.
-            If Not Me.Text = $"Auto Mail Sender™ Standard Edition - {SelfService.Nosa("unsaved_t")}" Then
+            If Not Me.Text = $"Auto Mail Sender™ Standard Edition - {SelfService.GetLangText("unsaved_t")}" Then
                 DataService.SaveTemplate(False)
             End If
         End If
@@ -219,7 +219,7 @@ Partial Public Class Main
 
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         If cbAcc.Items.Count < 1 Then
-            If MsgBox(SelfService.Nosa("create_smtp"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Yes Then
+            If MsgBox(SelfService.GetLangText("create_smtp"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Yes Then
                 Me.Tag = 0
                 Options.ShowDialog(Me)
             End If

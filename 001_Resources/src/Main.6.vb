@@ -14,7 +14,7 @@ Partial Public Class Main
         ' skipped and the method carries on with the rest of the texts.
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        tsmiAbout.Text = Nosa("about") + "Auto Mail Sender™ Standard Edition"
+        tsmiAbout.Text = GetLangText("about") + "Auto Mail Sender™ Standard Edition"
         Call DataService.LoadSignsMain()
         Call DataService.LoadMacrosMenu("Main")
 
@@ -25,12 +25,12 @@ Partial Public Class Main
                 With CType(i, ToolStripButton)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = GetLangText(.AccessibleDescription)
                         End If
                     End If
                     If .AccessibleName IsNot Nothing Then
                         If .AccessibleName.Length > 0 Then
-                            .ToolTipText = Nosa(.AccessibleName)
+                            .ToolTipText = GetLangText(.AccessibleName)
                         End If
                     End If
                 End With
@@ -39,12 +39,12 @@ Partial Public Class Main
                 With CType(i, ToolStripDropDownButton)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = GetLangText(.AccessibleDescription)
                         End If
                     End If
                     If .AccessibleName IsNot Nothing Then
                         If .AccessibleName.Length > 0 Then
-                            .ToolTipText = Nosa(.AccessibleName)
+                            .ToolTipText = GetLangText(.AccessibleName)
                         End If
                     End If
                     For Each j In .DropDownItems
@@ -52,12 +52,12 @@ Partial Public Class Main
                             With CType(j, ToolStripMenuItem)
                                 If .AccessibleDescription IsNot Nothing Then
                                     If .AccessibleDescription.Length > 0 Then
-                                        .Text = Nosa(.AccessibleDescription)
+                                        .Text = GetLangText(.AccessibleDescription)
                                     End If
                                 End If
                                 If .AccessibleName IsNot Nothing Then
                                     If .AccessibleName.Length > 0 Then
-                                        .ToolTipText = Nosa(.AccessibleName)
+                                        .ToolTipText = GetLangText(.AccessibleName)
                                     End If
                                 End If
                             End With
@@ -70,14 +70,14 @@ Partial Public Class Main
         ' AccessibleDescription.
         For Each i As ToolStripMenuItem In tsmiMacro.DropDownItems
             With i
-                .Text = Nosa(.AccessibleDescription)
+                .Text = GetLangText(.AccessibleDescription)
             End With
         Next
 
-        Me.lTL.Text = Nosa(lTL.AccessibleDescription)
-        Me.tt.SetToolTip(Me.bAdd, Nosa(Me.bAdd.AccessibleName))
-        Me.tt.SetToolTip(Me.bRename, Nosa(Me.bRename.AccessibleName))
-        Me.tt.SetToolTip(Me.bRemove, Nosa(Me.bRemove.AccessibleName))
+        Me.lTL.Text = GetLangText(lTL.AccessibleDescription)
+        Me.tt.SetToolTip(Me.bAdd, GetLangText(Me.bAdd.AccessibleName))
+        Me.tt.SetToolTip(Me.bRename, GetLangText(Me.bRename.AccessibleName))
+        Me.tt.SetToolTip(Me.bRemove, GetLangText(Me.bRemove.AccessibleName))
         ' A new label text can change the label's width, so the buttons are packed again after it.
         ' The first sits 1 px past the label and each next one starts where the previous ends.
         ' Example: lTL.Left 10 and Width 60 put bAdd at 71; with bAdd.Width 24, bRename goes to
@@ -85,16 +85,16 @@ Partial Public Class Main
         Me.bAdd.Left = Me.lTL.Left + Me.lTL.Width + 1
         Me.bRename.Left = Me.bAdd.Left + Me.bAdd.Width
         Me.bRemove.Left = Me.bRename.Left + Me.bRename.Width
-        Me.lSche.Text = Nosa(lSche.AccessibleDescription)
-        Me.tt.SetToolTip(Me.bAddS, Nosa(Me.bAddS.AccessibleName))
-        Me.tt.SetToolTip(Me.bDelS, Nosa(Me.bDelS.AccessibleName))
-        Me.tt.SetToolTip(Me.bClsS, Nosa(Me.bClsS.AccessibleName))
+        Me.lSche.Text = GetLangText(lSche.AccessibleDescription)
+        Me.tt.SetToolTip(Me.bAddS, GetLangText(Me.bAddS.AccessibleName))
+        Me.tt.SetToolTip(Me.bDelS, GetLangText(Me.bDelS.AccessibleName))
+        Me.tt.SetToolTip(Me.bClsS, GetLangText(Me.bClsS.AccessibleName))
         Me.bAddS.Left = Me.lSche.Left + Me.lSche.Width + 1
         Me.bDelS.Left = Me.bAddS.Left + Me.bAddS.Width
         Me.bClsS.Left = Me.bDelS.Left + Me.bDelS.Width
-        Me.lQueue.Text = Nosa(Me.lQueue.AccessibleDescription)
-        Me.tt.SetToolTip(Me.bDelQ, Nosa(Me.bDelQ.AccessibleName))
-        Me.tt.SetToolTip(Me.bClsQ, Nosa(Me.bClsQ.AccessibleName))
+        Me.lQueue.Text = GetLangText(Me.lQueue.AccessibleDescription)
+        Me.tt.SetToolTip(Me.bDelQ, GetLangText(Me.bDelQ.AccessibleName))
+        Me.tt.SetToolTip(Me.bClsQ, GetLangText(Me.bClsQ.AccessibleName))
         Me.bDelQ.Left = Me.lQueue.Left + Me.lQueue.Width + 1
         Me.bClsQ.Left = Me.bDelQ.Left + Me.bDelQ.Width
 
@@ -103,24 +103,24 @@ Partial Public Class Main
         For Each i As Control In Me.pHeader.Controls
             If i.AccessibleDescription IsNot Nothing Then
                 If i.AccessibleDescription.Length > 0 Then
-                    i.Text = Nosa(i.AccessibleDescription)
+                    i.Text = GetLangText(i.AccessibleDescription)
                 End If
             End If
             If i.AccessibleName IsNot Nothing Then
                 If i.AccessibleName.Length > 0 Then
-                    Me.tt.SetToolTip(i, Nosa(i.AccessibleName))
+                    Me.tt.SetToolTip(i, GetLangText(i.AccessibleName))
                 End If
             End If
             If TypeOf i Is Panel Then
                 For Each j In i.Controls
                     If j.AccessibleDescription IsNot Nothing Then
                         If j.AccessibleDescription.Length > 0 Then
-                            j.Text = Nosa(j.AccessibleDescription)
+                            j.Text = GetLangText(j.AccessibleDescription)
                         End If
                     End If
                     If j.AccessibleName IsNot Nothing Then
                         If j.AccessibleName.Length > 0 Then
-                            Me.tt.SetToolTip(j, Nosa(j.AccessibleName))
+                            Me.tt.SetToolTip(j, GetLangText(j.AccessibleName))
                         End If
                     End If
                 Next
@@ -149,15 +149,15 @@ Partial Public Class Main
         Me.rbCustom.Left = Me.rbActual.Left + Me.rbActual.Width + 4
         Me.pAtts.Left = Me.lAtts.Left + Me.lAtts.Width + 1
 
-        Me.tpDesign.Text = Nosa(Me.tpDesign.AccessibleDescription)
-        Me.tpSource.Text = Nosa(Me.tpSource.AccessibleDescription)
-        Me.tpPreview.Text = Nosa(Me.tpPreview.AccessibleDescription)
+        Me.tpDesign.Text = GetLangText(Me.tpDesign.AccessibleDescription)
+        Me.tpSource.Text = GetLangText(Me.tpSource.AccessibleDescription)
+        Me.tpPreview.Text = GetLangText(Me.tpPreview.AccessibleDescription)
 
         ' pColor children get their text only, with no tooltips.
         For Each i As Control In Me.pColor.Controls
             If i.AccessibleDescription IsNot Nothing Then
                 If i.AccessibleDescription.Length > 0 Then
-                    i.Text = Nosa(i.AccessibleDescription)
+                    i.Text = GetLangText(i.AccessibleDescription)
                 End If
             End If
         Next
@@ -165,7 +165,7 @@ Partial Public Class Main
         For Each i As Control In Me.pHTMLToolbar.Controls
             If i.AccessibleName IsNot Nothing Then
                 If i.AccessibleName.Length > 0 Then
-                    Me.tt.SetToolTip(i, Nosa(i.AccessibleName))
+                    Me.tt.SetToolTip(i, GetLangText(i.AccessibleName))
                 End If
             End If
         Next
@@ -176,14 +176,14 @@ Partial Public Class Main
                 With CType(i, ToolStripMenuItem)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = GetLangText(.AccessibleDescription)
                         End If
                     End If
                 End With
             End If
         Next
 
-        chType.Text = Nosa("type")
+        chType.Text = GetLangText("type")
         ' Left at 0 (chType) unless chTime or chRepeat carries a sort arrow. If both carry one,
         ' chRepeat wins with 2. The arrows must be read here, before the new texts below overwrite
         ' them.
@@ -191,13 +191,13 @@ Partial Public Class Main
         If chTime.Text.Contains("▲") OrElse chTime.Text.Contains("▼") Then
             intIndex = 1
         End If
-        chTime.Text = Nosa("time2")
+        chTime.Text = GetLangText("time2")
         If chRepeat.Text.Contains("▲") OrElse chRepeat.Text.Contains("▼") Then
             intIndex = 2
         End If
-        chRepeat.Text = Nosa("repeat")
-        chTemp.Text = Nosa("temp")
-        chSTime.Text = Nosa("sche")
+        chRepeat.Text = GetLangText("repeat")
+        chTemp.Text = GetLangText("temp")
+        chSTime.Text = GetLangText("sche")
         If Me.tlvSche.Sorting = Windows.Forms.SortOrder.Ascending Then
             ' Columns are indexed by position, so tlvSche must keep chType, chTime and chRepeat as
             ' columns 0, 1 and 2. Any Sorting value other than Ascending, None included, gets the
@@ -231,9 +231,9 @@ Partial Public Class Main
             ' Add("-") on a drop-down creates a ToolStripSeparator, not a menu item. That is why
             ' the loops below test TypeOf before casting.
             .DropDownItems.Add("-")
-            ' The click handler finds this entry by comparing with Nosa("free_key") again. The
+            ' The click handler finds this entry by comparing with GetLangText("free_key") again. The
             ' entry's text and that comparison must come from the same language.
-            .DropDownItems.Add(Nosa("free_key"))
+            .DropDownItems.Add(GetLangText("free_key"))
         End With
         Dim intCheck As Boolean
         ' An item is checked only when the saved code and its display name both match. These pairs
@@ -328,10 +328,10 @@ Partial Public Class Main
                 My.Settings.lang = "ja"
             Case "한국어"
                 My.Settings.lang = "ko"
-            ' Nosa is evaluated at click time, in the still-current language, the same way the
+            ' GetLangText is evaluated at click time, in the still-current language, the same way the
             ' menu entry was labelled. This entry opens My.Settings.u_translate and leaves the
             ' language as it was.
-            Case Nosa("free_key")
+            Case GetLangText("free_key")
                 Call OpenRes(My.Settings.u_translate)
         End Select
         ' Saved on every click, even when nothing changed.

@@ -41,12 +41,12 @@ Partial Public Class Main
                 ' The new name is cleaned as SaveTemplate cleans it; a name already listed is
                 ' replaced only on Yes, No asks again.
                 Do
-                    tName = InputBox(SelfService.Nosa("inputn_temp"), , tName).Trim
+                    tName = InputBox(SelfService.GetLangText("inputn_temp"), , tName).Trim
                     tName = tName.Replace("\", "").Replace("/", "").Replace(":", "").Replace("*", "").Replace("?", "").Replace("""", "").Replace("<", "").Replace(">", "").Replace("|", "")
                     If tName.Length < 1 OrElse tName = oldName Then Exit Sub
                     Dim other As ListViewItem = tlvTemps.FindItemWithText(tName, False, 0, False)
                     If other IsNot Nothing AndAlso other.Text.ToLower = tName.ToLower AndAlso other IsNot lvi Then
-                        Select Case MsgBox(SelfService.Nosa("temp_exists"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
+                        Select Case MsgBox(SelfService.GetLangText("temp_exists"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
                             Case MsgBoxResult.Yes
                                 FileIO.FileSystem.DeleteFile(Declarer.tPath & other.Text & ".amsse")
                                 tlvTemps.Items.Remove(other)
@@ -66,7 +66,7 @@ Partial Public Class Main
 
             Case "bRemove"
                 If tlvTemps.SelectedItems.Count < 1 Then Exit Sub
-                If MsgBox(SelfService.Nosa("del_rec_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then Exit Sub
+                If MsgBox(SelfService.GetLangText("del_rec_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Yes Then Exit Sub
                 For Each lvi As ListViewItem In tlvTemps.SelectedItems
                     FileIO.FileSystem.DeleteFile(Declarer.tPath & lvi.Text & ".amsse")
                 Next
@@ -204,15 +204,15 @@ Partial Public Class Main
                 If FileIO.FileSystem.FileExists(l.Text) Then
                     TFile.ExecFileFolder(l.Text, AppWinStyle.NormalFocus)
                 Else
-                    MsgBox(SelfService.Nosa("file_no_exist") & vbCrLf & l.Text, MsgBoxStyle.Information)
+                    MsgBox(SelfService.GetLangText("file_no_exist") & vbCrLf & l.Text, MsgBoxStyle.Information)
                 End If
             Case "bClsFile"
-                If l.Text = SelfService.Nosa("sel_rec") Then Exit Sub
-                l.Text = SelfService.Nosa("sel_rec")
+                If l.Text = SelfService.GetLangText("sel_rec") Then Exit Sub
+                l.Text = SelfService.GetLangText("sel_rec")
                 Declarer.templateChanged = True
             Case "bHelp", "bHelpTime"
                 ' The help is the button's tooltip text.
-                MsgBox(SelfService.Nosa(b.AccessibleName), MsgBoxStyle.Information)
+                MsgBox(SelfService.GetLangText(b.AccessibleName), MsgBoxStyle.Information)
         End Select
     End Sub
 

@@ -39,10 +39,10 @@ Public Class NonOBOProg
             If FileIO.FileSystem.DirectoryExists(lvi.Tag.ToString) Then _folders &= lvi.Tag.ToString & "|"
         Next
 
-        lRecs.Text = SelfService.Nosa("recs") & ": " & (macTo.Count + macCC.Count + macBCC.Count).ToString
-        lAcc.Text = SelfService.Nosa("sma") & ": " & _acc
+        lRecs.Text = SelfService.GetLangText("recs") & ": " & (macTo.Count + macCC.Count + macBCC.Count).ToString
+        lAcc.Text = SelfService.GetLangText("sma") & ": " & _acc
         lProgress.ForeColor = SystemColors.ControlText
-        lProgress.Text = SelfService.Nosa("before_send")
+        lProgress.Text = SelfService.GetLangText("before_send")
         pb.Style = ProgressBarStyle.Marquee
         bClose.Enabled = False
 
@@ -79,19 +79,19 @@ Public Class NonOBOProg
 
         _acc = SelectSMTP(True, selProxy, _acc, "")
         If _acc.Length < 1 Then
-            _reason = SelfService.Nosa("check_smtp_set")
+            _reason = SelfService.GetLangText("check_smtp_set")
             GoTo jobEnd
         End If
         Me.Invoke(New Action(Of String)(AddressOf ShowAccount), _acc)
 
         _smtp = New TSSFL.Net.Mail.SMTP
         If ConnectSMTP(_smtp, _acc, selProxy) = False Then
-            _reason = SelfService.Nosa("not_conn") & IIf(_reason.Length > 0, " " & _reason, "").ToString
+            _reason = SelfService.GetLangText("not_conn") & IIf(_reason.Length > 0, " " & _reason, "").ToString
             GoTo jobEnd
         End If
 
         If SetMailSMTPInfo(tmmMain, _acc) = False Then
-            _reason = SelfService.Nosa("lost1") & _acc
+            _reason = SelfService.GetLangText("lost1") & _acc
             _smtp.Disconnect()
             GoTo jobEnd
         End If
@@ -110,7 +110,7 @@ jobEnd:
 
     Private Sub ShowAccount(ByVal acc As String)
         If Not startPath Like "*Debug" Then On Error Resume Next
-        lAcc.Text = SelfService.Nosa("sma") & ": " & acc
+        lAcc.Text = SelfService.GetLangText("sma") & ": " & acc
     End Sub
 
     ''' <summary>
@@ -140,9 +140,9 @@ jobEnd:
             For Each mac As TSSFL.Net.Mail.TMailAddressCollection In New TSSFL.Net.Mail.TMailAddressCollection() {macTo, macCC, macBCC}
                 For Each addr As System.Net.Mail.MailAddress In mac
                     If _succeed Then
-                        contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & SelfService.Nosa("succ") & "||-||||"
+                        contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & SelfService.GetLangText("succ") & "||-||||"
                     Else
-                        contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & IIf(_acc.Length > 0, _acc, "-").ToString & "||" & SelfService.Nosa("failure") & "||" & IIf(_reason.Length > 0, _reason, "-").ToString & "||||"
+                        contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & IIf(_acc.Length > 0, _acc, "-").ToString & "||" & SelfService.GetLangText("failure") & "||" & IIf(_reason.Length > 0, _reason, "-").ToString & "||||"
                     End If
                 Next
             Next
@@ -167,10 +167,10 @@ jobEnd:
         pb.Value = IIf(_succeed, pb.Maximum, pb.Minimum)
         If _succeed Then
             lProgress.ForeColor = Color.ForestGreen
-            lProgress.Text = SelfService.Nosa("succ")
+            lProgress.Text = SelfService.GetLangText("succ")
         Else
             lProgress.ForeColor = Color.Red
-            lProgress.Text = SelfService.Nosa("failure") & ": " & IIf(_reason.Length > 0, _reason, "-").ToString
+            lProgress.Text = SelfService.GetLangText("failure") & ": " & IIf(_reason.Length > 0, _reason, "-").ToString
         End If
         _done = True
         bClose.Enabled = True
@@ -194,10 +194,10 @@ jobEnd:
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = SelfService.Nosa(Me.AccessibleDescription)
+        Me.Text = SelfService.GetLangText(Me.AccessibleDescription)
         For Each cntrl As Control In Me.Controls
             If cntrl.AccessibleDescription IsNot Nothing AndAlso cntrl.AccessibleDescription.Length > 0 Then
-                cntrl.Text = SelfService.Nosa(cntrl.AccessibleDescription)
+                cntrl.Text = SelfService.GetLangText(cntrl.AccessibleDescription)
             End If
         Next
     End Sub

@@ -49,7 +49,7 @@ Public Class OBOProgress
         _stopped = False
         _succ = 0 : _fail = 0 : _canc = 0
         bPause.Image = My.Resources.Resources.pause48
-        tt.SetToolTip(bPause, SelfService.Nosa("pause"))
+        tt.SetToolTip(bPause, SelfService.GetLangText("pause"))
         bPause.Enabled = True
         bStop.Enabled = True
         bClose.Enabled = False
@@ -123,10 +123,10 @@ Public Class OBOProgress
         _paused = Not _paused
         If _paused Then
             bPause.Image = My.Resources.Resources.continue48
-            tt.SetToolTip(bPause, SelfService.Nosa("cont"))
+            tt.SetToolTip(bPause, SelfService.GetLangText("cont"))
         Else
             bPause.Image = My.Resources.Resources.pause48
-            tt.SetToolTip(bPause, SelfService.Nosa("pause"))
+            tt.SetToolTip(bPause, SelfService.GetLangText("pause"))
         End If
     End Sub
 
@@ -199,17 +199,17 @@ Public Class OBOProgress
         ' Any other working account.
         accForThread = SelectSMTP(False, selProxy, String.Empty, _acc)
         If accForThread.Length < 1 Then
-            MarkAll(no, "-", SelfService.Nosa("no_smtp"))
+            MarkAll(no, "-", SelfService.GetLangText("no_smtp"))
             Exit Sub
         End If
         smtpForThread = New TSSFL.Net.Mail.SMTP
         If ConnectSMTP(smtpForThread, accForThread, selProxy) Then
             If smtpForThread.StartSession = False Then
-                MarkAll(no, accForThread, SelfService.Nosa("not_login"))
+                MarkAll(no, accForThread, SelfService.GetLangText("not_login"))
                 GoTo dia
             End If
         Else
-            MarkAll(no, accForThread, SelfService.Nosa("not_conn"))
+            MarkAll(no, accForThread, SelfService.GetLangText("not_conn"))
             Exit Sub
         End If
 
@@ -226,7 +226,7 @@ kid:
         End With
 
         If SetMailSMTPInfo(tmmForThread, accForThread) = False Then
-            MarkAll(no, accForThread, SelfService.Nosa("lost"))
+            MarkAll(no, accForThread, SelfService.GetLangText("lost"))
             GoTo dia
         End If
 
@@ -248,7 +248,7 @@ kid:
                 System.Threading.Thread.Sleep(200)
             Loop
             If _stopped Then
-                Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), li, _CANCELLED, Nothing, SelfService.Nosa("cancelled"), "")
+                Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), li, _CANCELLED, Nothing, SelfService.GetLangText("cancelled"), "")
                 Continue For
             End If
             first = False
@@ -267,9 +267,9 @@ kid:
 
             ' SendOne writes the SMTP progress into sub-item 5 and the error into sub-item 7.
             If obo.Send(smtpForThread, tmmForThread, li) Then
-                Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), li, _SUCCESS, Nothing, SelfService.Nosa("succ"), "")
+                Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), li, _SUCCESS, Nothing, SelfService.GetLangText("succ"), "")
             Else
-                Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), li, _FAILED, Nothing, SelfService.Nosa("failure"), Nothing)
+                Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), li, _FAILED, Nothing, SelfService.GetLangText("failure"), Nothing)
             End If
         Next
 
@@ -285,7 +285,7 @@ dia:
     Private Sub MarkAll(ByVal sn As Integer, ByVal acc As String, ByVal reason As String)
         If Not startPath Like "*Debug" Then On Error Resume Next
         For Each i As Integer In _tItems(sn)
-            Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), _items(i), _FAILED, acc, SelfService.Nosa("failure"), reason)
+            Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), _items(i), _FAILED, acc, SelfService.GetLangText("failure"), reason)
         Next
     End Sub
 
@@ -329,10 +329,10 @@ dia:
 
     Private Sub UpdateSummary()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        lSummary.Text = SelfService.Nosa("recs") & ": " & _items.Count.ToString & "    " & _
-                        SelfService.Nosa("succ") & ": " & _succ.ToString & "    " & _
-                        SelfService.Nosa("failure") & ": " & _fail.ToString & "    " & _
-                        SelfService.Nosa("cancelled") & ": " & _canc.ToString
+        lSummary.Text = SelfService.GetLangText("recs") & ": " & _items.Count.ToString & "    " & _
+                        SelfService.GetLangText("succ") & ": " & _succ.ToString & "    " & _
+                        SelfService.GetLangText("failure") & ": " & _fail.ToString & "    " & _
+                        SelfService.GetLangText("cancelled") & ": " & _canc.ToString
     End Sub
 
     ''' <summary>
@@ -360,11 +360,11 @@ dia:
                 acc = _items(i).SubItems(3).Text
                 result = _items(i).SubItems(6).Text
                 reason = _items(i).SubItems(7).Text
-                If result = SelfService.Nosa("succ") Then
+                If result = SelfService.GetLangText("succ") Then
                     succeed += 1
-                ElseIf result = SelfService.Nosa("failure") Then
+                ElseIf result = SelfService.GetLangText("failure") Then
                     failed += 1
-                ElseIf result = SelfService.Nosa("cancelled") Then
+                ElseIf result = SelfService.GetLangText("cancelled") Then
                     cancelled += 1
                 End If
                 contentStr &= _recs(i).ToString.Replace(Chr(34), "") & "||" & IIf(acc.Length < 1, "-", acc).ToString & "||" & IIf(result.Length < 1, "-", result).ToString & "||" & IIf(reason.Length < 1, "-", reason).ToString & "||||"
@@ -413,19 +413,19 @@ dia:
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = SelfService.Nosa(Me.AccessibleDescription)
+        Me.Text = SelfService.GetLangText(Me.AccessibleDescription)
         ' AccessibleDescription holds the text key, AccessibleName the tooltip key and a column's
         ' Tag its header key; an empty key keeps the designer text.
         For Each cntrl As Control In Me.Controls
             If cntrl.AccessibleDescription IsNot Nothing AndAlso cntrl.AccessibleDescription.Length > 0 Then
-                cntrl.Text = SelfService.Nosa(cntrl.AccessibleDescription)
+                cntrl.Text = SelfService.GetLangText(cntrl.AccessibleDescription)
             End If
             If cntrl.AccessibleName IsNot Nothing AndAlso cntrl.AccessibleName.Length > 0 Then
-                tt.SetToolTip(cntrl, SelfService.Nosa(cntrl.AccessibleName))
+                tt.SetToolTip(cntrl, SelfService.GetLangText(cntrl.AccessibleName))
             End If
         Next
         For Each ch As ColumnHeader In tlv.Columns
-            If ch.Tag IsNot Nothing AndAlso ch.Tag.ToString.Length > 0 Then ch.Text = SelfService.Nosa(ch.Tag.ToString)
+            If ch.Tag IsNot Nothing AndAlso ch.Tag.ToString.Length > 0 Then ch.Text = SelfService.GetLangText(ch.Tag.ToString)
         Next
     End Sub
 

@@ -241,10 +241,10 @@ Public Class Options
                     If rbText.Checked Then
                         cmsMacros.Show(bSMacro, 0, bSMacro.Height)
                     Else
-                        MsgBox(Nosa("sign_to_text"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("sign_to_text"), MsgBoxStyle.Information)
                     End If
                 Else
-                    MsgBox(Nosa("need_sign"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("need_sign"), MsgBoxStyle.Information)
                 End If
             Case "bSAdd"
                 ' A new signature is refused while the current one is left blank.
@@ -253,15 +253,15 @@ Public Class Options
                 ' Cancel or an empty name leaves without adding. A name with a double quote also
                 ' ends the command. A name matching an existing one, ignoring case, asks again.
                 While True
-                    sig = InputBox(Nosa("input_sign"), , Nosa("my_sign")).Trim
+                    sig = InputBox(GetLangText("input_sign"), , GetLangText("my_sign")).Trim
                     If sig.Length < 1 Then Exit Sub
                     If sig.Contains(Chr(34)) Then
-                        MsgBox(Nosa("sign_quote"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("sign_quote"), MsgBoxStyle.Information)
                         Exit Sub
                     End If
                     For Each lvi As ListViewItem In tlvSigns.Items
                         If lvi.Text.ToLower = sig.ToLower Then
-                            MsgBox(Nosa("sign_exist"), MsgBoxStyle.Information)
+                            MsgBox(GetLangText("sign_exist"), MsgBoxStyle.Information)
                             Continue While
                         End If
                     Next
@@ -271,7 +271,7 @@ Public Class Options
                 LoadSignsMain()
             Case "bSRename"
                 If tlvSigns.Items.Count < 1 Then
-                    MsgBox(Nosa("no_sign_rn"), MsgBoxStyle.Information)
+                    MsgBox(GetLangText("no_sign_rn"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 ' Without a selection the first signature is renamed. It is selected so the
@@ -285,19 +285,19 @@ Public Class Options
                 lvi.Selected = True
                 Dim sig$ = String.Empty
                 While True
-                    sig = InputBox(Nosa("input_sign"), , tlvSigns.SelectedItems(0).Text).Trim
+                    sig = InputBox(GetLangText("input_sign"), , tlvSigns.SelectedItems(0).Text).Trim
                     ' A name that differs only in case from the current one counts as unchanged
                     ' and ends the rename.
                     If sig.Length < 1 OrElse sig.ToLower = tlvSigns.SelectedItems(0).Text.ToLower Then
                         Exit Sub
                     End If
                     If sig.Contains(Chr(34)) Then
-                        MsgBox(Nosa("sign_quote"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("sign_quote"), MsgBoxStyle.Information)
                         Continue While
                     End If
                     For Each sli As ListViewItem In tlvSigns.Items
                         If sli.Text.ToLower = sig.ToLower Then
-                            MsgBox(Nosa("sign_exist"), MsgBoxStyle.Information)
+                            MsgBox(GetLangText("sign_exist"), MsgBoxStyle.Information)
                             Continue While
                         End If
                     Next
@@ -331,7 +331,7 @@ Public Class Options
                 End With
             Case "bSOpen"
                 With New OpenFileDialog
-                    .Filter = Nosa("sign_filter")
+                    .Filter = GetLangText("sign_filter")
                     .Multiselect = False
                     ' The dialog result is not checked. FileName stays empty on cancel, and the
                     ' length test relies on that.
@@ -349,19 +349,19 @@ Public Class Options
                 If FileIO.FileSystem.FileExists(tbFile.Text) Then
                     TSSFL.Utility.TFile.ExecFileFolder(tbFile.Text)
                 Else
-                    MsgBox(Nosa("sign_no_exist") & vbCrLf & tbFile.Text, MsgBoxStyle.Exclamation)
+                    MsgBox(GetLangText("sign_no_exist") & vbCrLf & tbFile.Text, MsgBoxStyle.Exclamation)
                 End If
 
             Case "bTest"
                 If tc.SelectedIndex = 0 Then
                     If tlvSMTPs.Items.Count < 1 Then
-                        MsgBox(Nosa("no_smtp_test"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("no_smtp_test"), MsgBoxStyle.Information)
                         Return
                     End If
                     ' With "use proxy" checked the test goes through the stored default proxy, so
                     ' one must be set first.
                     If cbProxy.Checked AndAlso My.Settings.defProxy.Length < 1 Then
-                        MsgBox(Nosa("need_proxy_test"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("need_proxy_test"), MsgBoxStyle.Information)
                         tc.SelectedIndex = 1
                         Return
                     End If
@@ -378,19 +378,19 @@ Public Class Options
                         lvi = tlvSMTPs.Items(0)
                     End If
                     lvi.Selected = True
-                    WaitPrompt(Nosa("test_smtp"), Me, lProgress)
+                    WaitPrompt(GetLangText("test_smtp"), Me, lProgress)
 
                     If TestSMTP(lvi.SubItems(2).Text, IIf(cbProxy.Checked, My.Settings.defProxy, "").ToString) Then
-                        MsgBox(Nosa("conn_smtp_succ"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("conn_smtp_succ"), MsgBoxStyle.Information)
                     Else
-                        MsgBox(Nosa("conn_smtp_unsu"), MsgBoxStyle.Exclamation)
+                        MsgBox(GetLangText("conn_smtp_unsu"), MsgBoxStyle.Exclamation)
                     End If
                     AfterPrompt(Me, lProgress)
 
                 ElseIf tc.SelectedIndex = 1 Then
 
                     If tlvProxies.Items.Count < 1 Then
-                        MsgBox(Nosa("no_proxy_test"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("no_proxy_test"), MsgBoxStyle.Information)
                         Return
                     End If
                     Dim lvi As ListViewItem
@@ -403,12 +403,12 @@ Public Class Options
                         lvi = tlvProxies.Items(0)
                     End If
                     lvi.Selected = True
-                    WaitPrompt(Nosa("test_proxy"), Me, lProgress)
+                    WaitPrompt(GetLangText("test_proxy"), Me, lProgress)
 
                     If TestProxy(lvi.Text, lvi.SubItems(1).Text, lvi.SubItems(2).Text) Then
-                        MsgBox(Nosa("conn_proxy_succ"), MsgBoxStyle.Information)
+                        MsgBox(GetLangText("conn_proxy_succ"), MsgBoxStyle.Information)
                     Else
-                        MsgBox(Nosa("conn_proxy_unsu"), MsgBoxStyle.Exclamation)
+                        MsgBox(GetLangText("conn_proxy_unsu"), MsgBoxStyle.Exclamation)
                     End If
                     AfterPrompt(Me, lProgress)
 
@@ -418,7 +418,7 @@ Public Class Options
                 If CheckSettings() Then SaveSettings()
             Case "bRestore"
                 ' Only Yes restores; No and Cancel both leave the settings as they are.
-                If MsgBox(Nosa("restore_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
+                If MsgBox(GetLangText("restore_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                     InitSettings()
                     LoadSettings()
                 End If
@@ -451,7 +451,7 @@ Public Class Options
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         If tlvSMTPs.Items.Count < 1 Then
-            MsgBox(IIf(action = "E", Nosa("no_smtp_ed"), Nosa("no_smtp_cp")).ToString, MsgBoxStyle.Information)
+            MsgBox(IIf(action = "E", GetLangText("no_smtp_ed"), GetLangText("no_smtp_cp")).ToString, MsgBoxStyle.Information)
             Exit Sub
         End If
         ' Exactly one item is selected when the editor opens: the first selected one, or the first
@@ -477,7 +477,7 @@ Public Class Options
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         If tlvProxies.Items.Count < 1 Then
-            MsgBox(IIf(action = "E", Nosa("no_proxy_ed"), Nosa("no_proxy_cp")).ToString, MsgBoxStyle.Information)
+            MsgBox(IIf(action = "E", GetLangText("no_proxy_ed"), GetLangText("no_proxy_cp")).ToString, MsgBoxStyle.Information)
             Exit Sub
         End If
         Dim lvi As ListViewItem
@@ -564,7 +564,7 @@ Public Class Options
             ' and file mode needs a file path.
             If (rbText.Checked AndAlso tbSign.Text.Trim.Length < 1) _
                 OrElse (rbFile.Checked AndAlso tbFile.Text.Trim.Length < 1) Then
-                MsgBox(Nosa("input_text"), MsgBoxStyle.Exclamation)
+                MsgBox(GetLangText("input_text"), MsgBoxStyle.Exclamation)
                 If rbText.Checked Then
                     tbSign.Select()
                 Else
@@ -610,7 +610,7 @@ Public Class Options
         Else
             rbFile.Checked = True
             tbFile.Text = IIf(FileIO.FileSystem.FileExists(xn.Attributes("content").Value), _
-                                xn.Attributes("content").Value, Nosa("file_no_exist2")).ToString
+                                xn.Attributes("content").Value, GetLangText("file_no_exist2")).ToString
             tbSign.Text = ""
         End If
 
@@ -676,15 +676,15 @@ Public Class Options
         ' Checks stop at the first failure and switch to the tab holding the offending value. The
         ' function returns True only when all checks pass.
         If cbProxy.Checked AndAlso tlvProxies.Items.Count < 1 Then
-            MsgBox(Nosa("send_via_proxy"), MsgBoxStyle.Information)
+            MsgBox(GetLangText("send_via_proxy"), MsgBoxStyle.Information)
             tc.SelectedIndex = 1
         ElseIf cbGetCopy.Checked Then
             If Not TSSFL.Net.Mail.TMailMessage.CheckEmailAddress(tbGetCopy.Text.Trim) Then
-                MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
+                MsgBox(GetLangText("invalid_ea"), MsgBoxStyle.Information)
                 tc.SelectedIndex = 3
                 tbGetCopy.Select()
             ElseIf tbGetCopy.Text.Trim.ToLower = My.Settings.defSMTP.ToLower Then
-                MsgBox(Nosa("same_ea"), MsgBoxStyle.Information)
+                MsgBox(GetLangText("same_ea"), MsgBoxStyle.Information)
                 tc.SelectedIndex = 3
                 tbGetCopy.Select()
             Else
@@ -774,7 +774,7 @@ Public Class Options
         If cbGetCopy.Checked Then My.Settings.copyEmail = tbGetCopy.Text.Trim
         My.Settings.Save()
 
-        MsgBox(Nosa("save_succ"), MsgBoxStyle.Information)
+        MsgBox(GetLangText("save_succ"), MsgBoxStyle.Information)
 
     End Sub
 
@@ -798,40 +798,40 @@ Public Class Options
 
         ' Translation keys come from AccessibleDescription, column keys from the header Tag, and
         ' button tooltip keys from AccessibleName. A null or empty key keeps the designer text.
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = GetLangText(Me.AccessibleDescription)
 
         ' The walk covers the form's own controls, the tab pages and their controls, and one level
         ' inside group boxes. Anything nested deeper is left untranslated.
         For Each c As Control In Me.Controls
             If c.AccessibleDescription IsNot Nothing Then
-                If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription.Length > 0 Then c.Text = GetLangText(c.AccessibleDescription)
             End If
             If TypeOf c Is TabControl Then
                 For Each tp As TabPage In CType(c, TabControl).TabPages
                     If tp.AccessibleDescription IsNot Nothing Then
-                        If tp.AccessibleDescription.Length > 0 Then tp.Text = Nosa(tp.AccessibleDescription)
+                        If tp.AccessibleDescription.Length > 0 Then tp.Text = GetLangText(tp.AccessibleDescription)
                     End If
                     For Each c2 As Control In tp.Controls
                         If c2.AccessibleDescription IsNot Nothing Then
-                            If c2.AccessibleDescription.Length > 0 Then c2.Text = Nosa(c2.AccessibleDescription)
+                            If c2.AccessibleDescription.Length > 0 Then c2.Text = GetLangText(c2.AccessibleDescription)
                         End If
                         If TypeOf c2 Is TSSFL.UIControl.TListView Then
                             For Each ch As ColumnHeader In CType(c2, TSSFL.UIControl.TListView).Columns
                                 If ch.Tag IsNot Nothing Then
-                                    If ch.Tag.ToString.Length > 0 Then ch.Text = Nosa(ch.Tag.ToString)
+                                    If ch.Tag.ToString.Length > 0 Then ch.Text = GetLangText(ch.Tag.ToString)
                                 End If
                             Next
                         End If
                         If TypeOf c2 Is GroupBox Then
                             For Each c3 As Control In c2.Controls
                                 If c3.AccessibleDescription IsNot Nothing Then
-                                    If c3.AccessibleDescription.Length > 0 Then c3.Text = Nosa(c3.AccessibleDescription)
+                                    If c3.AccessibleDescription.Length > 0 Then c3.Text = GetLangText(c3.AccessibleDescription)
                                 End If
                             Next
                         End If
                         If TypeOf c2 Is Button Then
                             If c2.AccessibleName IsNot Nothing Then
-                                If c2.AccessibleName.ToString.Length > 0 Then tt.SetToolTip(c2, Nosa(c2.AccessibleName.ToString))
+                                If c2.AccessibleName.ToString.Length > 0 Then tt.SetToolTip(c2, GetLangText(c2.AccessibleName.ToString))
                             End If
                         End If
                     Next
@@ -845,7 +845,7 @@ Public Class Options
                 With CType(o, ToolStripMenuItem)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then _
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = GetLangText(.AccessibleDescription)
                     End If
                 End With
             End If
@@ -855,7 +855,7 @@ Public Class Options
                 With CType(o, ToolStripMenuItem)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then _
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = GetLangText(.AccessibleDescription)
                     End If
                 End With
             End If

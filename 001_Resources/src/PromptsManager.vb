@@ -2,7 +2,7 @@ Imports System.Text.Encoding
 
 
 Public Class PromptsManager
-    Dim _noRec As String = Nosa("rec_main")
+    Dim _noRec As String = GetLangText("rec_main")
 
     Private Sub Me_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         If Not startPath Like "*Debug" Then On Error Resume Next
@@ -24,13 +24,13 @@ Public Class PromptsManager
             Case "bAdd"
 
 Me_Input:
-                Dim newitem As String = InputBox(Nosa("valid_rec")).Trim
+                Dim newitem As String = InputBox(GetLangText("valid_rec")).Trim
 
                 If newitem.Length < 1 Then Exit Sub
 
                 Dim ma As Net.Mail.MailAddress = CheckGetRecip(newitem)
                 If ma Is Nothing Then
-                    MsgBox(Nosa("valid_rec"))
+                    MsgBox(GetLangText("valid_rec"))
                     ' Re-prompts until the input parses. Only empty input or Cancel leaves the
                     ' loop.
                     GoTo Me_Input
@@ -43,7 +43,7 @@ Me_Input:
                 ' FindStringExact ignores case, so an entry differing only in letter case counts
                 ' as a duplicate.
                 If lb.FindStringExact(newitem) > -1 Then
-                    MsgBox(Nosa("item_exist"))
+                    MsgBox(GetLangText("item_exist"))
                     GoTo Me_Input
                 End If
 
@@ -66,11 +66,11 @@ Me_Input:
             Case "bDel"
 
                 If lb.Items(0).ToString = _noRec Then
-                    MsgBox(Nosa("rec_del"))
+                    MsgBox(GetLangText("rec_del"))
                     Exit Sub
                 End If
 
-                If MsgBox(Nosa("del_rec_p"), vbQuestion + vbYesNoCancel + vbDefaultButton2) = MsgBoxResult.Yes Then
+                If MsgBox(GetLangText("del_rec_p"), vbQuestion + vbYesNoCancel + vbDefaultButton2) = MsgBoxResult.Yes Then
                     Dim rs As String = String.Empty
                     Dim sr As New IO.StreamReader(promptFile, UTF8)
                     rs = sr.ReadToEnd
@@ -101,12 +101,12 @@ Me_Input:
             Case "bFind"
 
                 If lb.Items(0).ToString = _noRec Then
-                    MsgBox(Nosa("rec_find"))
+                    MsgBox(GetLangText("rec_find"))
                     Exit Sub
                 End If
 
                 ' Case-insensitive substring search that selects every match, not just the first.
-                Dim srch As String = InputBox(Nosa("input_rec")).Trim.ToLower
+                Dim srch As String = InputBox(GetLangText("input_rec")).Trim.ToLower
                 If srch.Length < 1 Then Exit Sub
 
                 Dim c As Integer = lb.Items.Count - 1
@@ -120,22 +120,22 @@ Me_Input:
             Case "bEdit"
 
                 If lb.Items(0).ToString = _noRec Then
-                    MsgBox(Nosa("rec_edit"))
+                    MsgBox(GetLangText("rec_edit"))
                     Exit Sub
                 End If
 
                 If lb.SelectedIndex < 0 Then
-                    MsgBox(Nosa("sel_edit"))
+                    MsgBox(GetLangText("sel_edit"))
                     Exit Sub
                 End If
 
 Me_Input2:
-                Dim newitem As String = InputBox(Nosa("valid_rec"), , lb.SelectedItem.ToString).Trim
+                Dim newitem As String = InputBox(GetLangText("valid_rec"), , lb.SelectedItem.ToString).Trim
                 If newitem.Length < 1 Then Exit Sub
 
                 Dim ma As Net.Mail.MailAddress = CheckGetRecip(newitem)
                 If ma Is Nothing Then
-                    MsgBox(Nosa("valid_rec"))
+                    MsgBox(GetLangText("valid_rec"))
                     GoTo Me_Input2
                 Else
                     newitem = If(ma.DisplayName.Trim.Length < 1, ma.User & " <" & ma.Address & ">", ma.DisplayName & " <" & ma.Address & ">")
@@ -147,7 +147,7 @@ Me_Input2:
                 ' Runs after the unchanged check so the entry being edited is not counted as its
                 ' own duplicate.
                 If lb.FindStringExact(newitem) > -1 Then
-                    MsgBox(Nosa("item_exist"))
+                    MsgBox(GetLangText("item_exist"))
                     GoTo Me_Input2
                 End If
 
@@ -205,11 +205,11 @@ Me_Input2:
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         ' AccessibleDescription holds the text key. Controls without one keep their designer text.
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = GetLangText(Me.AccessibleDescription)
 
         For Each icontrol As Control In Me.Controls
             If icontrol.AccessibleDescription IsNot Nothing AndAlso icontrol.AccessibleDescription.Length > 0 Then
-                icontrol.Text = Nosa(icontrol.AccessibleDescription)
+                icontrol.Text = GetLangText(icontrol.AccessibleDescription)
             End If
         Next
     End Sub

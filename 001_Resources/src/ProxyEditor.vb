@@ -22,7 +22,7 @@ Public Class ProxyEditor
         Select Case DirectCast(sender, Control).Name
             Case "bSA"
                 With Me
-                    .Text = Nosa("add_proxy")
+                    .Text = GetLangText("add_proxy")
                     tbAddr.Text = String.Empty
                     tbPort.Text = "1080"
                     cbProtocol.SelectedIndex = 0
@@ -68,7 +68,7 @@ Public Class ProxyEditor
             End If
         End If
 Err:
-        MsgBox(Nosa("port_err"), vbInformation)
+        MsgBox(GetLangText("port_err"), vbInformation)
         tbPort.Text = "1080"
     End Sub
 
@@ -80,7 +80,7 @@ Err:
             Case "E", "C"
                 With Options.tlvProxies.SelectedItems(0)
                     Dim tmpNode As Xml.XmlNode = QueryProxy(.Text, .SubItems(1).Text, .SubItems(2).Text)
-                    Me.Text = IIf(Options.Tag.ToString = "E", Nosa("edit_proxy") & tmpNode.Attributes("server").Value & ":" & tmpNode.Attributes("port").Value, Nosa("add_proxy")).ToString
+                    Me.Text = IIf(Options.Tag.ToString = "E", GetLangText("edit_proxy") & tmpNode.Attributes("server").Value & ":" & tmpNode.Attributes("port").Value, GetLangText("add_proxy")).ToString
                     tbAddr.Text = tmpNode.Attributes("server").Value
                     tbPort.Text = tmpNode.Attributes("port").Value
                     cbProtocol.SelectedIndex = 0
@@ -92,7 +92,7 @@ Err:
                 End With
             Case "A"
                 With Me
-                    .Text = Nosa("add_proxy")
+                    .Text = GetLangText("add_proxy")
                     tbAddr.Text = String.Empty
                     tbPort.Text = "1080"
                     cbProtocol.SelectedIndex = 0
@@ -125,33 +125,33 @@ Err:
         pP = tbPort.Text
         pU = tbUser.Text.Trim
         If pS.Length = 0 Then
-            MsgBox(Nosa("lost_server"), vbInformation)
+            MsgBox(GetLangText("lost_server"), vbInformation)
             tbAddr.Select()
         ElseIf pP.Length = 0 Then
-            MsgBox(Nosa("lost_port"), vbInformation)
+            MsgBox(GetLangText("lost_port"), vbInformation)
             tbPort.Select()
         ElseIf cbAuth.Checked AndAlso pU.Length = 0 Then
-            MsgBox(Nosa("lost_user"), vbInformation)
+            MsgBox(GetLangText("lost_user"), vbInformation)
             tbUser.Select()
         ElseIf pS.Contains(Chr(34)) Then
-            MsgBox(Nosa("server_quote"), vbInformation)
+            MsgBox(GetLangText("server_quote"), vbInformation)
             tbAddr.Select()
         ElseIf pU.Contains(Chr(34)) Then
-            MsgBox(Nosa("user_quote"), vbInformation)
+            MsgBox(GetLangText("user_quote"), vbInformation)
             tbUser.Select()
         Else
             For Each li As ListViewItem In Options.tlvProxies.Items
                 ' The host is compared without case, while the port and user are compared exactly.
                 If li.Text.ToLower = pS.ToLower AndAlso li.SubItems(1).Text = pP AndAlso li.SubItems(2).Text = pU Then
-                    If Me.Text = Nosa("add_proxy") Then
-                        MsgBox(Nosa("dup_proxy"), vbInformation)
+                    If Me.Text = GetLangText("add_proxy") Then
+                        MsgBox(GetLangText("dup_proxy"), vbInformation)
                         tbAddr.Select()
                         Exit Function
                     Else
                         ' When editing, a match is allowed only if it is the selected row itself.
                         With Options.tlvProxies.SelectedItems(0)
                             If (pS & pP).ToLower & pU <> (.Text & .SubItems(1).Text).ToLower & .SubItems(2).Text Then
-                                MsgBox(Nosa("dup_proxy"), vbInformation)
+                                MsgBox(GetLangText("dup_proxy"), vbInformation)
                                 tbAddr.Select()
                                 Exit Function
                             End If
@@ -170,7 +170,7 @@ Err:
         ' A non-empty AccessibleDescription is used as the key for the control's translated text.
         For Each ctl As Control In Controls
             If ctl.AccessibleDescription IsNot Nothing Then
-                If ctl.AccessibleDescription.Length > 0 Then ctl.Text = Nosa(ctl.AccessibleDescription)
+                If ctl.AccessibleDescription.Length > 0 Then ctl.Text = GetLangText(ctl.AccessibleDescription)
             End If
         Next
 

@@ -50,12 +50,12 @@ Public Class RecFileExamples
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = GetLangText(Me.AccessibleDescription)
 
         ' Only direct children are visited; each AccessibleDescription is the language key, and
         ' controls without one, like PictureBox1, keep their designer text.
         For Each lab As Control In Me.Controls
-            If lab.AccessibleDescription IsNot Nothing AndAlso lab.AccessibleDescription.Length > 0 Then lab.Text = Nosa(lab.AccessibleDescription)
+            If lab.AccessibleDescription IsNot Nothing AndAlso lab.AccessibleDescription.Length > 0 Then lab.Text = GetLangText(lab.AccessibleDescription)
         Next
     End Sub
 

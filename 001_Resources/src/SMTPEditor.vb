@@ -24,7 +24,7 @@ Public Class SMTPEditor
 
         Select Case CType(sender, Control).Name
             Case "bSA" 'Save and Add
-                Text = Nosa("add_smtp")
+                Text = GetLangText("add_smtp")
                 tbServer.Text = ""
                 tbPort.Text = "25"
                 rbNone.Checked = True
@@ -35,7 +35,7 @@ Public Class SMTPEditor
                 tbSEmail.Text = tbUser.Text
                 tbRREmail.Text = tbUser.Text
                 tbRRREmail.Text = tbUser.Text
-                tbDisp.Text = Nosa("your_name")
+                tbDisp.Text = GetLangText("your_name")
                 tbSDisp.Text = tbDisp.Text
                 tbRRDisp.Text = tbDisp.Text
                 tbRRRDisp.Text = tbDisp.Text
@@ -78,7 +78,7 @@ Public Class SMTPEditor
 
                 If tbPort.Text.Length > 5 OrElse Not IsNumeric(tbPort.Text) OrElse
                     CInt(tbPort.Text) < 1 OrElse CInt(tbPort.Text) > 65535 OrElse tbPort.Text.IndexOf(".") > -1 OrElse tbPort.Text.IndexOf(" ") > -1 Then
-                    MsgBox(Nosa("port_err"), vbInformation)
+                    MsgBox(GetLangText("port_err"), vbInformation)
 
                     tbPort.Text = "25"
                 End If
@@ -119,47 +119,47 @@ Public Class SMTPEditor
         sRRREmail = tbRRREmail.Text.Trim
 
         If sServer.Length = 0 Then
-            MsgBox(Nosa("lost_server"), vbInformation)
+            MsgBox(GetLangText("lost_server"), vbInformation)
 
             tbServer.Select()
             Return bReturn
         ElseIf sPort.Length = 0 Then
-            MsgBox(Nosa("lost_port"), vbInformation)
+            MsgBox(GetLangText("lost_port"), vbInformation)
 
             tbPort.Select()
             Return bReturn
         ElseIf cbAuth.Checked AndAlso sUser.Length = 0 Then
-            MsgBox(Nosa("lost_user"), vbInformation)
+            MsgBox(GetLangText("lost_user"), vbInformation)
 
             tbUser.Select()
             Return bReturn
         ElseIf sEmail.Length = 0 Then
-            MsgBox(Nosa("lost_email"), vbInformation)
+            MsgBox(GetLangText("lost_email"), vbInformation)
 
             tbEmail.Select()
             Return bReturn
         ElseIf Not TMailMessage.CheckEmailAddress(sEmail) Then
-            MsgBox(Nosa("invalid_ea"), vbInformation)
+            MsgBox(GetLangText("invalid_ea"), vbInformation)
 
             tbEmail.Select()
             Return bReturn
         Else
             If sSEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(sSEmail) Then
-                MsgBox(Nosa("invalid_ea"), vbInformation)
+                MsgBox(GetLangText("invalid_ea"), vbInformation)
 
                 tbSEmail.Select()
                 Return bReturn
             End If
 
             If sRREmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(sRREmail) Then
-                MsgBox(Nosa("invalid_ea"), vbInformation)
+                MsgBox(GetLangText("invalid_ea"), vbInformation)
 
                 tbRREmail.Select()
                 Return bReturn
             End If
 
             If sRRREmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(sRRREmail) Then
-                MsgBox(Nosa("invalid_ea"), vbInformation)
+                MsgBox(GetLangText("invalid_ea"), vbInformation)
 
                 tbRRREmail.Select()
                 Return bReturn
@@ -167,13 +167,13 @@ Public Class SMTPEditor
 
             For Each lvwItem As ListViewItem In Options.tlvSMTPs.Items
                 If lvwItem.SubItems(2).Text.ToLower = sEmail.ToLower Then
-                    If Text = Nosa("add_smtp") Then
-                        MsgBox(Nosa("dup_smtp"), vbInformation)
+                    If Text = GetLangText("add_smtp") Then
+                        MsgBox(GetLangText("dup_smtp"), vbInformation)
 
                         tbEmail.Select()
                         Return bReturn
                     ElseIf sEmail.ToLower <> Options.tlvSMTPs.SelectedItems(0).SubItems(2).Text.ToLower Then
-                        MsgBox(Nosa("dup_smtp"), vbInformation)
+                        MsgBox(GetLangText("dup_smtp"), vbInformation)
 
                         tbEmail.Select()
                         Return bReturn
@@ -205,7 +205,7 @@ Public Class SMTPEditor
                 With Options.tlvSMTPs.SelectedItems(0)
                     Dim xReturn As XmlNode = QuerySMTP(.SubItems(2).Text)
 
-                    Text = IIf(Options.Tag.ToString = "E", Nosa("edit_smtp") & xReturn.Attributes("email").Value, Nosa("add_smtp")).ToString
+                    Text = IIf(Options.Tag.ToString = "E", GetLangText("edit_smtp") & xReturn.Attributes("email").Value, GetLangText("add_smtp")).ToString
 
                     tbServer.Text = xReturn.Attributes("server").Value
                     tbUser.Text = xReturn.Attributes("user").Value
@@ -266,11 +266,11 @@ Public Class SMTPEditor
                 tbRREmail.Text = tbUser.Text
                 tbRRREmail.Text = tbUser.Text
 
-                Text = Nosa("add_smtp")
+                Text = GetLangText("add_smtp")
                 cbAuth.Checked = True
 
                 tbPasswd.Text = ""
-                tbDisp.Text = Nosa("your_name")
+                tbDisp.Text = GetLangText("your_name")
                 tbSDisp.Text = tbDisp.Text
                 tbRRDisp.Text = tbDisp.Text
                 tbRRRDisp.Text = tbDisp.Text
@@ -283,13 +283,13 @@ Public Class SMTPEditor
 
         For Each ctlx As Control In Controls
             If ctlx.AccessibleDescription IsNot Nothing Then
-                If ctlx.AccessibleDescription.Length > 0 Then ctlx.Text = Nosa(ctlx.AccessibleDescription)
+                If ctlx.AccessibleDescription.Length > 0 Then ctlx.Text = GetLangText(ctlx.AccessibleDescription)
             End If
 
             If TypeOf (ctlx) Is GroupBox Then
                 For Each ctlx2 As Control In ctlx.Controls
                     If ctlx2.AccessibleDescription IsNot Nothing Then
-                        If ctlx2.AccessibleDescription.Length > 0 Then ctlx2.Text = Nosa(ctlx2.AccessibleDescription)
+                        If ctlx2.AccessibleDescription.Length > 0 Then ctlx2.Text = GetLangText(ctlx2.AccessibleDescription)
                     End If
                 Next
             End If

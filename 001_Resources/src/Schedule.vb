@@ -119,17 +119,17 @@ Public Class Schedule
                 Select Case True
                     Case rbYearly.Checked
                         type = "Yearly"
-                        sche = Nosa("yearly2")
+                        sche = GetLangText("yearly2")
                         backup = Format(dtpYD.Value, "MM-dd") & " " & Format(dtpYT.Value, "HH:mm")
                     Case rbMonthly.Checked
                         type = "Monthly"
-                        sche = Nosa("monthly3")
+                        sche = GetLangText("monthly3")
                         ' The localized "last day" text is stored as the token LastDay, and the
                         ' display line turns it back.
-                        backup = cbMonthly.Text.Replace(Nosa("last_day"), "LastDay") & " " & Format(dtpMT.Value, "HH:mm")
+                        backup = cbMonthly.Text.Replace(GetLangText("last_day"), "LastDay") & " " & Format(dtpMT.Value, "HH:mm")
                     Case rbMonthly2.Checked
                         type = "Monthly"
-                        sche = Nosa("monthly3")
+                        sche = GetLangText("monthly3")
                         ' These indexes must follow the order of the items added to cbM in
                         ' LoadLangText.
                         Select Case cbM.SelectedIndex
@@ -145,24 +145,24 @@ Public Class Schedule
                         backup = n & " " & cbM2.SelectedIndex & " " & Format(dtpMT2.Value, "HH:mm")
                     Case rbWeekly.Checked
                         type = "Weekly"
-                        sche = Nosa("weekly2")
+                        sche = GetLangText("weekly2")
                         backup = cbWeekday.SelectedIndex & " " & Format(dtpW.Value, "HH:mm")
                     Case rbDaily.Checked
                         type = "Daily"
-                        sche = Nosa("daily2")
+                        sche = GetLangText("daily2")
                         backup = Format(dtpD.Value, "HH:mm")
                     Case rbHourly.Checked
                         type = "Hourly"
-                        sche = Nosa("hourly2")
+                        sche = GetLangText("hourly2")
                         backup = Format(nudHourly.Value, "00")
                     Case rbSpec.Checked
                         ' A one-off time already in the past is refused before anything is added.
                         If dtpS.Value < Now Then
-                            MsgBox(Nosa("past_time"), MsgBoxStyle.Information)
+                            MsgBox(GetLangText("past_time"), MsgBoxStyle.Information)
                             Exit Sub
                         End If
                         type = "Specific"
-                        sche = Nosa("spec1")
+                        sche = GetLangText("spec1")
                         backup = Format(dtpS.Value, "yyyy-MM-dd HH:mm")
                 End Select
                 If cbRepeat.Checked = True Then
@@ -172,7 +172,7 @@ Public Class Schedule
 
                 For Each li As ListViewItem In Main.tlvSche.Items
                     If li.Text = sche AndAlso li.SubItems(1).Tag = backup Then
-                        MsgBox(Nosa("item_exist"), vbInformation)
+                        MsgBox(GetLangText("item_exist"), vbInformation)
                         Exit Sub
                     End If
                 Next
@@ -185,7 +185,7 @@ Public Class Schedule
                         backup = WeekdayName(CInt(backup.Split(" "c)(0)) + 1) & " " & backup.Split(" "c)(1)
                     Case "Monthly"
                         If InStrings(backup.Split(" "c)(0), "First", "Second", "Third", "Fourth", "Fifth", "Last") Then
-                            backup = Nosa(backup.Split(" "c)(0).ToLower) & " " & WeekdayName(CInt(backup.Split(" "c)(1)) + 1) & " " & backup.Split(" "c)(2)
+                            backup = GetLangText(backup.Split(" "c)(0).ToLower) & " " & WeekdayName(CInt(backup.Split(" "c)(1)) + 1) & " " & backup.Split(" "c)(2)
                         End If
                     Case "Yearly"
                         ' The year 2015 only makes the MM-dd HH:mm text parseable, and the format
@@ -198,7 +198,7 @@ Public Class Schedule
                 End Select
 
                 Dim li1 = Main.tlvSche.Items.Add(sche)
-                li1.SubItems.Add(backup.Replace("LastDay", Nosa("last_day")))
+                li1.SubItems.Add(backup.Replace("LastDay", GetLangText("last_day")))
                 li1.SubItems(1).Tag = t
                 li1.SubItems.Add(repeat)
 
@@ -206,7 +206,7 @@ Public Class Schedule
 
                 ' Only a template with a real title is saved at once. An unsaved one is just
                 ' flagged as changed.
-                If Main.Text <> "Auto Mail Sender™ Standard Edition - " & Nosa("unsaved_t") Then
+                If Main.Text <> "Auto Mail Sender™ Standard Edition - " & GetLangText("unsaved_t") Then
                     SaveTemplate(False)
                 Else
                     templateChanged = True
@@ -244,29 +244,29 @@ Public Class Schedule
         End If
 
         ' Controls with no AccessibleDescription keep their designer text.
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = GetLangText(Me.AccessibleDescription)
         For Each c As Control In Me.Controls
             If c.AccessibleDescription IsNot Nothing Then
-                If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription.Length > 0 Then c.Text = GetLangText(c.AccessibleDescription)
             End If
         Next
 
-        tt.SetToolTip(bSet, Nosa(bSet.AccessibleName))
+        tt.SetToolTip(bSet, GetLangText(bSet.AccessibleName))
 
         cbM.Items.Clear()
-        cbM.Items.Add(Nosa("first"))
-        cbM.Items.Add(Nosa("second"))
-        cbM.Items.Add(Nosa("third"))
-        cbM.Items.Add(Nosa("fourth"))
-        cbM.Items.Add(Nosa("fifth"))
-        cbM.Items.Add(Nosa("last"))
+        cbM.Items.Add(GetLangText("first"))
+        cbM.Items.Add(GetLangText("second"))
+        cbM.Items.Add(GetLangText("third"))
+        cbM.Items.Add(GetLangText("fourth"))
+        cbM.Items.Add(GetLangText("fifth"))
+        cbM.Items.Add(GetLangText("last"))
         cbM.SelectedIndex = 0
 
         cbMonthly.Items.Clear()
         For i As Integer = 1 To 31
             cbMonthly.Items.Add(Format(i, "00"))
         Next
-        cbMonthly.Items.Add(Nosa("last_day"))
+        cbMonthly.Items.Add(GetLangText("last_day"))
 
         Dim iw As Integer = rbYearly.Width
         If rbMonthly.Width > iw Then iw = rbMonthly.Width

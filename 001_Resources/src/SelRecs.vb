@@ -29,20 +29,20 @@ Public Class SelRecs
                 End With
             Case ("bClear")
                 lb.Items.Clear()
-                lCount.Text = Nosa("sum2") & 0
+                lCount.Text = GetLangText("sum2") & 0
                 lb.Select()
             Case ("bDel")
                 ' Walking backwards keeps the indices still to be visited valid after RemoveAt.
                 For i As Integer = lb.Items.Count - 1 To 0 Step -1
                     If lb.GetSelected(i) Then lb.Items.RemoveAt(i)
                 Next
-                lCount.Text = Nosa("sum2") & lb.Items.Count
+                lCount.Text = GetLangText("sum2") & lb.Items.Count
                 lb.Select()
             Case ("bOpen")
                 Dim emlFile As String = SelRecFile()
                 If emlFile.Length > 0 Then
                     Dim tmpAddr As String = String.Empty
-                    WaitPrompt(Nosa("imping"),
+                    WaitPrompt(GetLangText("imping"),
                     Me, lProgress)
                     Dim adr As New TMailAddressCollection
                     Dim res As String =
@@ -66,7 +66,7 @@ Public Class SelRecs
                         Next
                     End If
                     AfterPrompt(Me, lProgress)
-                    lCount.Text = Nosa("sum2") & lb.Items.Count
+                    lCount.Text = GetLangText("sum2") & lb.Items.Count
                     lb.Select()
                 End If
         End Select
@@ -77,7 +77,7 @@ Public Class SelRecs
         If Not startPath Like "*Debug" Then On Error Resume Next
         LoadLangText()
         lb.Items.Clear
-        lCount.Text = Nosa("sum2") & 0
+        lCount.Text = GetLangText("sum2") & 0
     End Sub
 
     Private Sub Me_KeyUp(sender As Object, e As KeyEventArgs) _
@@ -94,7 +94,7 @@ Public Class SelRecs
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Text = Nosa(AccessibleDescription)
+        Text = GetLangText(AccessibleDescription)
 
         'In modo tale da non avere dopo di 'Open...' spazio eccedente
         bOpen.AutoSize = False :  bDel.AutoSize = False :  bClear.AutoSize = False
@@ -104,11 +104,11 @@ Public Class SelRecs
         For Each cnt As Control In Controls
             If Not cnt.AccessibleDescription Is Nothing Then
                 If cnt.AccessibleDescription.Length > 0 Then _
-                cnt.Text = Nosa(cnt.AccessibleDescription)
+                cnt.Text = GetLangText(cnt.AccessibleDescription)
             End If
             If Not cnt.AccessibleName Is Nothing Then
                 If cnt.AccessibleName.Length > 0 Then _
-                tt.SetToolTip(cnt, Nosa(cnt.AccessibleName))
+                tt.SetToolTip(cnt, GetLangText(cnt.AccessibleName))
             End If
         Next
         bOpen.AutoSize = True : bDel.AutoSize = True : bClear.AutoSize = True

@@ -107,7 +107,7 @@ speedit:
         If My.Settings.showExample = True Then
             If RecFileExamples.ShowDialog() <> DialogResult.OK Then Return ""
         End If
-        OpenFileDialog1.Filter = Nosa("ams_filter")
+        OpenFileDialog1.Filter = GetLangText("ams_filter")
 
         OpenFileDialog1.Multiselect = False
         OpenFileDialog1.ShowDialog()
@@ -256,19 +256,19 @@ byesomeone:
         Dim licType As String = String.Empty
         Select Case licenseType
             Case "F"
-                licType = Nosa("free")
+                licType = GetLangText("free")
                 Return licType
             Case "P"
-                licType = Nosa("p")
+                licType = GetLangText("p")
                 Return licType
             Case "B"
-                licType = Nosa("b")
+                licType = GetLangText("b")
                 Return licType
             Case "E"
-                licType = Nosa("e")
+                licType = GetLangText("e")
                 Return licType
             Case Else
-                licType = Nosa("free")
+                licType = GetLangText("free")
                 Return licType
         End Select
     End Function
@@ -277,43 +277,43 @@ byesomeone:
         Dim licOffer As String = String.Empty
         Select Case licenseType
             Case "F"
-                licOffer = Nosa("offer_f")
+                licOffer = GetLangText("offer_f")
                 Return licOffer
             Case "P"
-                licOffer = Nosa("offer_p")
+                licOffer = GetLangText("offer_p")
                 Return licOffer
             Case "B"
-                licOffer = Nosa("offer_b")
+                licOffer = GetLangText("offer_b")
                 Return licOffer
             Case "E"
-                licOffer = Nosa("offer_e")
+                licOffer = GetLangText("offer_e")
                 Return licOffer
             Case Else
-                licOffer = Nosa("offer_f")
+                licOffer = GetLangText("offer_f")
                 Return licOffer
         End Select
     End Function
     Public Sub SendMail()
         If startPath Like "*Debug" = False Then On Error Resume Next
-        WaitPrompt(Nosa("before_send"), Main, Main.lProgress)
+        WaitPrompt(GetLangText("before_send"), Main, Main.lProgress)
         If serverDate.Length = 10 Then
             If Math.Abs(DateDiff(DateInterval.Day, CDate(serverDate), Now)) > 2 Then
-                MsgBox(Nosa("invalid_date"), MsgBoxStyle.Information)
+                MsgBox(GetLangText("invalid_date"), MsgBoxStyle.Information)
                 GoTo sendEND
             End If
         Else
-            MsgBox(Nosa("server_date"), MsgBoxStyle.Information)
+            MsgBox(GetLangText("server_date"), MsgBoxStyle.Information)
             GoTo sendEND
         End If
         With Main
             If .cbAcc.Text.Length < 1 Then
-                MsgBox(Nosa("no_smtp_send"), MsgBoxStyle.Information)
+                MsgBox(GetLangText("no_smtp_send"), MsgBoxStyle.Information)
                 Main.Tag = 0
                 Options.ShowDialog()
                 GoTo sendEND
             End If
             If .tbSubject.Text.Trim.Length < 1 Then
-                MsgBox(Nosa("no_subject"), MsgBoxStyle.Information)
+                MsgBox(GetLangText("no_subject"), MsgBoxStyle.Information)
                 .tbSubject.Select()
                 GoTo sendEND
             End If
@@ -325,7 +325,7 @@ byesomeone:
             macCC = New TSSFL.Net.Mail.TMailAddressCollection
             macBCC = New TSSFL.Net.Mail.TMailAddressCollection
             If .rbFile.Checked = True Then
-                If .lRecFileTo.Text <> Nosa("sel_rec") Then
+                If .lRecFileTo.Text <> GetLangText("sel_rec") Then
                     errtxt = ReadRecipientsFromFile(.lRecFileTo.Text, False, macTo)
                 End If
             Else
@@ -350,7 +350,7 @@ byesomeone:
 
             errtxt = String.Empty
             If .rbFileCC.Checked = True Then
-                If .lRecFileCC.Text <> Nosa("sel_rec") Then
+                If .lRecFileCC.Text <> GetLangText("sel_rec") Then
                     errtxt = ReadRecipientsFromFile(.lRecFileCC.Text, False, macCC)
                 End If
             Else
@@ -379,7 +379,7 @@ byesomeone:
 
             errtxt = String.Empty
             If .rbFileBCC.Checked = True Then
-                If .lRecFileBCC.Text <> Nosa("sel_rec") Then
+                If .lRecFileBCC.Text <> GetLangText("sel_rec") Then
                     errtxt = ReadRecipientsFromFile(.lRecFileBCC.Text, False, macBCC)
                 End If
             Else
@@ -409,7 +409,7 @@ byesomeone:
             End If
             If (.cbOBO.Checked = True AndAlso macAll.Count < 1) OrElse _
                 (macTo.Count + macCC.Count + macBCC.Count < 1) Then
-                MsgBox(Nosa("no_valid_rec"), MsgBoxStyle.Information)
+                MsgBox(GetLangText("no_valid_rec"), MsgBoxStyle.Information)
                 If .rbRecs.Checked Then .tbTo.Select()
                 GoTo sendEND
             End If
@@ -418,11 +418,11 @@ byesomeone:
                     If .cbOBO.Checked = True Then
                         macAll.Add(New System.Net.Mail.MailAddress( _
                                    My.Settings.copyEmail, _
-                                   Nosa("me")))
+                                   GetLangText("me")))
                     Else
                         macCC.Add(New System.Net.Mail.MailAddress( _
                                   My.Settings.copyEmail, _
-                                  Nosa("me")))
+                                  GetLangText("me")))
                     End If
                 End If
             End If
@@ -432,20 +432,20 @@ byesomeone:
         If My.Settings.useProxy = True Then
             selProxy = SelectProxy()
             If selProxy.Length < 1 Then
-                MsgBox(Nosa("no_proxy"), MsgBoxStyle.Information)
+                MsgBox(GetLangText("no_proxy"), MsgBoxStyle.Information)
                 Main.Tag = 1
                 Options.ShowDialog()
                 GoTo sendEND
             End If
         End If
         If licType = "F" Then
-            If MsgBox(Nosa("free_balan") & (16 - savedSpent).ToString() & vbCrLf & vbCrLf & Nosa("upg_lic"), _
+            If MsgBox(GetLangText("free_balan") & (16 - savedSpent).ToString() & vbCrLf & vbCrLf & GetLangText("upg_lic"), _
                 MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
                 Purchase()
             End If
         Else
             If Math.Abs(CInt(((New FileInfo(Application.ExecutablePath)).Length / 1024)) - 193 - 33 - 745) > 3 Then
-                If MsgBox(Nosa("$%^&bUIOPpyuimi34567abnm,.o`1234".Replace("$%^&", "").Replace("UIOP", "").Replace("yuim", "").Replace("34567", "").Replace("bnm,.", "").Replace("`1234", "")), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore, "Auto Mail Sender™ Standard Edition") = MsgBoxResult.Yes Then
+                If MsgBox(GetLangText("$%^&bUIOPpyuimi34567abnm,.o`1234".Replace("$%^&", "").Replace("UIOP", "").Replace("yuim", "").Replace("34567", "").Replace("bnm,.", "").Replace("`1234", "")), MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore, "Auto Mail Sender™ Standard Edition") = MsgBoxResult.Yes Then
                     Purchase(True)
                 End If
                 End
@@ -454,7 +454,7 @@ byesomeone:
         End If
         If licType <> "F" Then
             If DateDiff(DateInterval.Day, CDate(serverDate), CDate(licExpire)) <= 0 Then
-                If MsgBox(Nosa("lic_expi") & vbCrLf & vbCrLf & Nosa("renew_lic"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+                If MsgBox(GetLangText("lic_expi") & vbCrLf & vbCrLf & GetLangText("renew_lic"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
                     Purchase()
                     GoTo sendEND
                 Else
@@ -476,7 +476,7 @@ byesomeone:
 
         If licType <> "E" Then
             If totalSent >= sentLimit Then
-                If MsgBox(Nosa("consumed_all") & vbCrLf & Nosa("upg_lic"), _
+                If MsgBox(GetLangText("consumed_all") & vbCrLf & GetLangText("upg_lic"), _
                     MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
                     Purchase()
                     GoTo sendEND
@@ -621,14 +621,14 @@ sendEND:
 
 
 
-                .Body = .Body.Replace("{" & Nosa("_first_") & "}", firstname)
-                .Subject = .Subject.Replace("{" & Nosa("_first_") & "}", firstname)
-                .Body = .Body.Replace("{" & Nosa("_last_") & "}", lastname)
-                .Subject = .Subject.Replace("{" & Nosa("_last_") & "}", lastname)
-                .Body = .Body.Replace("{" & Nosa("_full_") & "}", fullname)
-                .Subject = .Subject.Replace("{" & Nosa("_full_") & "}", fullname)
-                .Body = .Body.Replace("{" & Nosa("_email_") & "}", eMail)
-                .Subject = .Subject.Replace("{" & Nosa("_email_") & "}", eMail)
+                .Body = .Body.Replace("{" & GetLangText("_first_") & "}", firstname)
+                .Subject = .Subject.Replace("{" & GetLangText("_first_") & "}", firstname)
+                .Body = .Body.Replace("{" & GetLangText("_last_") & "}", lastname)
+                .Subject = .Subject.Replace("{" & GetLangText("_last_") & "}", lastname)
+                .Body = .Body.Replace("{" & GetLangText("_full_") & "}", fullname)
+                .Subject = .Subject.Replace("{" & GetLangText("_full_") & "}", fullname)
+                .Body = .Body.Replace("{" & GetLangText("_email_") & "}", eMail)
+                .Subject = .Subject.Replace("{" & GetLangText("_email_") & "}", eMail)
             End If
 
             .Body = .Body.Replace("{Long Date}", Format(Now, "D"))
@@ -660,25 +660,25 @@ sendEND:
             .Subject = .Subject.Replace("{Short date time}", Format(Now, "d") & " " & Format(Now, "t"))
 
 
-            .Body = .Body.Replace("{" & Nosa("_long_") & "}", Format(Now, "D"))
-            .Body = .Body.Replace("{" & Nosa("_short_") & "}", Format(Now, "d"))
-            .Body = .Body.Replace("{" & Nosa("_longt_") & "}", Format(Now, "T"))
-            .Body = .Body.Replace("{" & Nosa("_shortt_") & "}", Format(Now, "t"))
-            .Body = .Body.Replace("{" & Nosa("_longdt_") & "}", Format(Now, "D") & " " & Format(Now, "T"))
-            .Body = .Body.Replace("{" & Nosa("_shortdt_") & "}", Format(Now, "d") & " " & Format(Now, "t"))
+            .Body = .Body.Replace("{" & GetLangText("_long_") & "}", Format(Now, "D"))
+            .Body = .Body.Replace("{" & GetLangText("_short_") & "}", Format(Now, "d"))
+            .Body = .Body.Replace("{" & GetLangText("_longt_") & "}", Format(Now, "T"))
+            .Body = .Body.Replace("{" & GetLangText("_shortt_") & "}", Format(Now, "t"))
+            .Body = .Body.Replace("{" & GetLangText("_longdt_") & "}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Body = .Body.Replace("{" & GetLangText("_shortdt_") & "}", Format(Now, "d") & " " & Format(Now, "t"))
 
-            .Subject = .Subject.Replace("{" & Nosa("_long_") & "}", Format(Now, "D"))
-            .Subject = .Subject.Replace("{" & Nosa("_short_") & "}", Format(Now, "d"))
-            .Subject = .Subject.Replace("{" & Nosa("_longt_") & "}", Format(Now, "T"))
-            .Subject = .Subject.Replace("{" & Nosa("_shortt_") & "}", Format(Now, "t"))
-            .Subject = .Subject.Replace("{" & Nosa("_longdt_") & "}", Format(Now, "D") & " " & Format(Now, "T"))
-            .Subject = .Subject.Replace("{" & Nosa("_shortdt_") & "}", Format(Now, "d") & " " & Format(Now, "t"))
+            .Subject = .Subject.Replace("{" & GetLangText("_long_") & "}", Format(Now, "D"))
+            .Subject = .Subject.Replace("{" & GetLangText("_short_") & "}", Format(Now, "d"))
+            .Subject = .Subject.Replace("{" & GetLangText("_longt_") & "}", Format(Now, "T"))
+            .Subject = .Subject.Replace("{" & GetLangText("_shortt_") & "}", Format(Now, "t"))
+            .Subject = .Subject.Replace("{" & GetLangText("_longdt_") & "}", Format(Now, "D") & " " & Format(Now, "T"))
+            .Subject = .Subject.Replace("{" & GetLangText("_shortdt_") & "}", Format(Now, "d") & " " & Format(Now, "t"))
             Dim presetVar As String = String.Empty
             For Each x As Xml.XmlElement In xd("SE_DATA")("Macros").ChildNodes
                 If x.GetAttribute("preset") = "N" Then
                     presetVar = x.GetAttribute("name")
                     If presetVar Like "_*_" Then
-                        presetVar = Nosa(presetVar)
+                        presetVar = GetLangText(presetVar)
                     End If
                     .Body = .Body.Replace("{" & presetVar & "}", x.GetAttribute("text"))
                     .Subject = .Subject.Replace("{" & presetVar & "}", x.GetAttribute("text"))
@@ -694,7 +694,7 @@ sendEND:
             latestVer = wbC.DownloadString(My.Settings.u_ver)
             If latestVer.Length > 2 AndAlso latestVer.Length < 10 Then
                 If latestVer <> "18.4" Then
-                    If MsgBox(Nosa("new_ver_found"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or _
+                    If MsgBox(GetLangText("new_ver_found"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or _
                               MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
                         OpenRes(My.Settings.u_updates)
                         OpenRes(My.Settings.u_installer)
@@ -702,13 +702,13 @@ sendEND:
                         Application.Exit()
                     End If
                 Else
-                    If silent = False Then MsgBox(Nosa("no_new_ver"), MsgBoxStyle.Information)
+                    If silent = False Then MsgBox(GetLangText("no_new_ver"), MsgBoxStyle.Information)
                 End If
             Else
-                If silent = False Then MsgBox(Nosa("internet_err"), MsgBoxStyle.Exclamation)
+                If silent = False Then MsgBox(GetLangText("internet_err"), MsgBoxStyle.Exclamation)
             End If
         Catch ex As Exception
-            If silent = False Then MsgBox(Nosa("internet_err"), MsgBoxStyle.Exclamation)
+            If silent = False Then MsgBox(GetLangText("internet_err"), MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Public Function SelectProxy() As String
@@ -748,7 +748,7 @@ sendEND:
         On Error Resume Next
         Dim reetxt As String = String.Empty
         If FileIO.FileSystem.FileExists(fn) = False Then
-            reetxt = Nosa("file_no_exist") & vbCrLf & fn : GoTo reciEnd
+            reetxt = GetLangText("file_no_exist") & vbCrLf & fn : GoTo reciEnd
         End If
         Dim txtTParse As FileIO.TextFieldParser
         Dim Fields() As String
@@ -763,12 +763,12 @@ sendEND:
 
             xlA = CreateObject("Excel.Application")
             If xlA Is Nothing Then
-                reetxt = Nosa("excel") : GoTo reciEnd
+                reetxt = GetLangText("excel") : GoTo reciEnd
             End If
 
             xlWB = xlA.Workbooks.Open(fn, , True)
             If xlWB Is Nothing Then
-                reetxt = Nosa("invalid_pass") : GoTo excelEnd
+                reetxt = GetLangText("invalid_pass") : GoTo excelEnd
             End If
 
             Dim sheetCount As Integer = xlWB.Worksheets.Count
@@ -857,7 +857,7 @@ sendEND:
                                         End If
                                     Else
                                         If pass = False Then
-                                            reetxt = Nosa("found_invalid") & vbCrLf & fn & ":" & cell
+                                            reetxt = GetLangText("found_invalid") & vbCrLf & fn & ":" & cell
                                             GoTo excelEnd
                                         End If
                                     End If
@@ -885,7 +885,7 @@ excelEnd:
                     delimA = "{tab}"
                 Else
                     Do
-                        delimA = InputBox(Nosa("separator"), , "{Tab}")
+                        delimA = InputBox(GetLangText("separator"), , "{Tab}")
                     Loop While delimA.Length < 1
                 End If
                 If delimA.ToLower = "{tab}" Then
@@ -927,7 +927,7 @@ readnormf:
                                 End If
                             Else
                                 If pass = False Then
-                                    reetxt = Nosa("found_invalid") & vbCrLf & fn & ":" & frstfield
+                                    reetxt = GetLangText("found_invalid") & vbCrLf & fn & ":" & frstfield
                                     Exit Do
                                 Else
                                     GoTo contWhi
@@ -950,7 +950,7 @@ readnormf:
                                 End If
                             Else
                                 If pass = False Then
-                                    reetxt = Nosa("found_invalid") & vbCrLf & fn & ":" & frstfield
+                                    reetxt = GetLangText("found_invalid") & vbCrLf & fn & ":" & frstfield
                                     Exit Do
                                 End If
                             End If
@@ -980,7 +980,7 @@ reciEnd:
 
         Dim rA() As String = pR.Split(",")
         If pR.Length < 1 Then
-            reetxt = Nosa("input_rece")
+            reetxt = GetLangText("input_rece")
             GoTo proRecEnd
         End If
         For Each rA0 As String In rA
@@ -989,7 +989,7 @@ reciEnd:
                 retmr = CheckGetRecip(pR)
                 If retmr Is Nothing Then
                     If pass = False Then
-                        reetxt = Nosa("invalid_rec") & pR
+                        reetxt = GetLangText("invalid_rec") & pR
                         Exit For
                     Else
                         Continue For
@@ -1089,7 +1089,7 @@ smtpconEND:
         Else
             If CheckTemplate() = False Then GoTo quit
         End If
-        Select Case MsgBox(Nosa("save_temp_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore)
+        Select Case MsgBox(GetLangText("save_temp_p"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore)
             Case MsgBoxResult.Yes
                 If DataService.SaveTemplate(False) = False Then result = True
             Case MsgBoxResult.Cancel
@@ -1252,15 +1252,15 @@ setSender:
             Return False
         End Try
     End Function
-    Public Function Nosa(ByVal entry As String) As String
+    Public Function GetLangText(ByVal entry As String) As String
         If startPath Like "*Debug" = False Then On Error Resume Next
-        Dim etry As String
+        Dim text As String
         If xeL(entry.ToLower) IsNot Nothing Then
-            etry = xeL(entry.ToLower).GetAttribute("text")
+            text = xeL(entry.ToLower).GetAttribute("text")
         Else
-            etry = entry
+            text = entry
         End If
-        Return etry
+        Return text
     End Function
     Public Sub GetOrUpdateFreeSpent(Optional ByVal update As Boolean = False)
         If startPath Like "*Debug" = False Then On Error Resume Next

@@ -4,7 +4,7 @@ Public Class SendOne
     Private Sub SMTP_ErrorOccurred(desc As String) Handles _smtp.ErrorOccurred
         On Error Resume Next
         ' A row whose column 6 holds the "succ" text keeps it; later errors are not written.
-        If _l.SubItems(6).Text <> SelfService.Nosa("succ") Then
+        If _l.SubItems(6).Text <> SelfService.GetLangText("succ") Then
             _l.SubItems(7).Text = desc
         End If
 

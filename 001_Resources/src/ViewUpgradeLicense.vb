@@ -44,7 +44,7 @@ Public Class ViewUpgradeLicense
         With lv.Items
             .Item(0).SubItems(1).Text = GetLicenseText(licType)
             If licType = "F" Then
-                .Item(1).SubItems(1).Text = Nosa("anybody")
+                .Item(1).SubItems(1).Text = GetLangText("anybody")
             Else
                 .Item(1).SubItems(1).Text = IIf(licCompany.Length < 1, licUser, licUser & "@" & licCompany).ToString
                 ' With no user but a company, the text comes out as "@X". This strips it to "X".
@@ -61,25 +61,25 @@ Public Class ViewUpgradeLicense
                 ' The first four characters are compared as text. This works for four-digit years,
                 ' e.g. "2069" > "2068".
                 If licExpire.Substring(0, 4) > "2068" Then
-                    .Item(2).SubItems(1).Text = Nosa("lifetime") : .Item(2).SubItems(1).ForeColor = Color.Green
+                    .Item(2).SubItems(1).Text = GetLangText("lifetime") : .Item(2).SubItems(1).ForeColor = Color.Green
                 Else
                     ' Counts from serverDate, not the local clock.
                     Dim daysLeft As Long = DateDiff(DateInterval.Day, CDate(serverDate), CDate(licExpire))
                     If daysLeft <= 0 Then
-                        .Item(2).SubItems(1).Text = Format(CDate(licExpire), "Long Date") & Nosa("expired2")
+                        .Item(2).SubItems(1).Text = Format(CDate(licExpire), "Long Date") & GetLangText("expired2")
                     Else
-                        .Item(2).SubItems(1).Text = Format(CDate(licExpire), "Long Date") & Nosa("days_left2") & daysLeft
+                        .Item(2).SubItems(1).Text = Format(CDate(licExpire), "Long Date") & GetLangText("days_left2") & daysLeft
                     End If
                     ' Zero or fewer days also counts, so expired dates turn red too.
                     If daysLeft <= 6 Then .Item(2).SubItems(1).ForeColor = Color.Red
                 End If
             Else ' UNKNOWN
-                If licType = "F" Then .Item(2).SubItems(1).Text = Nosa("free4") : .Item(2).SubItems(1).ForeColor = Color.Green Else .Item(2).SubItems(1).Text = Nosa("unknown") : .Item(2).SubItems(1).ForeColor = Color.Red
+                If licType = "F" Then .Item(2).SubItems(1).Text = GetLangText("free4") : .Item(2).SubItems(1).ForeColor = Color.Green Else .Item(2).SubItems(1).Text = GetLangText("unknown") : .Item(2).SubItems(1).ForeColor = Color.Red
             End If
             .Item(4).SubItems(1).Text = GetLicenseOffer(licType)
 
             If licType = "E" Then
-                .Item(5).SubItems(1).Text = Nosa("enter_unlim") : .Item(5).SubItems(1).ForeColor = Color.Green
+                .Item(5).SubItems(1).Text = GetLangText("enter_unlim") : .Item(5).SubItems(1).ForeColor = Color.Green
             Else
                 Dim quota As Integer, eMailsSpent As Integer
                 Select Case licType
@@ -98,13 +98,13 @@ Public Class ViewUpgradeLicense
 
     Private Sub bInput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bInput.Click
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim li As String = InputBox(Nosa("input_key_prompt")).Trim
+        Dim li As String = InputBox(GetLangText("input_key_prompt")).Trim
         If li.Length < 1 Then Exit Sub
         If Not VerifyKey(li, "AMSSE", licCompany, licUser, licEmail, licType, licExpire, "") Then
-            MsgBox(Nosa("error_key"), MsgBoxStyle.Exclamation) : Exit Sub
+            MsgBox(GetLangText("error_key"), MsgBoxStyle.Exclamation) : Exit Sub
         Else
             My.Settings.key = li : My.Settings.Save() : UpdateSpent() : LoadLicense()
-            MsgBox(Nosa("congratulation"), MsgBoxStyle.Information)
+            MsgBox(GetLangText("congratulation"), MsgBoxStyle.Information)
         End If
     End Sub
 
@@ -120,14 +120,14 @@ Public Class ViewUpgradeLicense
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Text = Nosa(AccessibleDescription)
+        Text = GetLangText(AccessibleDescription)
         For Each cntrl As Control In Controls
             If cntrl.AccessibleDescription IsNot Nothing Then
-                If cntrl.AccessibleDescription.Length > 0 Then cntrl.Text = Nosa(cntrl.AccessibleDescription)
+                If cntrl.AccessibleDescription.Length > 0 Then cntrl.Text = GetLangText(cntrl.AccessibleDescription)
             End If
         Next
         For Each x As ListViewItem In lv.Items
-            If x.Tag IsNot Nothing Then If x.Tag.ToString.Length > 0 Then x.Text = Nosa(x.Tag.ToString)
+            If x.Tag IsNot Nothing Then If x.Tag.ToString.Length > 0 Then x.Text = GetLangText(x.Tag.ToString)
         Next
         ' These labels AutoSize, so their width changes with the language. Controls are chained
         ' 9px apart. Since lv starts at x=9, the text box ends at lv's right edge.
@@ -151,7 +151,7 @@ Public Class ViewUpgradeLicense
         ' address is invalid.
         If cbGetNotice.Checked Then
             If Not TMailMessage.CheckEmailAddress(tbEmail.Text.Trim) Then
-                MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information) : tbEmail.Select() : e.Cancel = True : Exit Sub
+                MsgBox(GetLangText("invalid_ea"), MsgBoxStyle.Information) : tbEmail.Select() : e.Cancel = True : Exit Sub
             End If
         End If
         My.Settings.expirationNotice = cbGetNotice.Checked

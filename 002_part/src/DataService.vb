@@ -11,7 +11,7 @@ Module DataService
         Try
             Return xd.SelectSingleNode("/SE_DATA/SMTPs/*[@email = """ & email & """]")
         Catch ex As Exception
-            WriteLog(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile)
+            WriteLog(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile)
         End Try
     End Function
 
@@ -21,7 +21,7 @@ Module DataService
         Try
             Return xd.SelectSingleNode("/SE_DATA/Proxies/*[@server = """ & server & """][@port = """ & port & """][@user = """ & user & """]")
         Catch ex As Exception
-            WriteLog(Nosa("inter_err") & ex.Message & vbCrLf & Nosa("check_data") & dataFile)
+            WriteLog(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_data") & dataFile)
         End Try
     End Function
 
@@ -57,7 +57,7 @@ Module DataService
             xe.AppendChild(xd.CreateElement("Receivers")).InnerText = dic("Receivers")
             xd.Save(lFile)
         Catch ex As Exception
-            WriteLog(Nosa("fail_log") & vbCrLf & Nosa("inter_err") & ex.Message)
+            WriteLog(GetLangText("fail_log") & vbCrLf & GetLangText("inter_err") & ex.Message)
         End Try
     End Sub
 End Module

@@ -77,12 +77,12 @@ Module Emailer
                 ' NewNow in either direction. Otherwise nothing in the queue is processed this
                 ' pass.
                 If Math.Abs(DateDiff(DateInterval.Day, CDate(serverDate), NewNow)) > 2 Then
-                    WriteLog(Nosa("invalid_date"))
+                    WriteLog(GetLangText("invalid_date"))
                 Else
                     GoTo lehlu
                 End If
             Else
-                WriteLog(Nosa("server_date"))
+                WriteLog(GetLangText("server_date"))
             End If
             GoTo enod
 
@@ -93,7 +93,7 @@ lehlu:
             If useProxy Then
                 selProxy = SelectProxy()
                 If selProxy.Length < 1 Then
-                    WriteLog(Nosa("no_proxy"))
+                    WriteLog(GetLangText("no_proxy"))
 
                     GoTo enod
                 End If
@@ -104,7 +104,7 @@ lehlu:
             ' pass.
             If licType <> "F" Then	'比对有效期
                 If DateDiff(DateInterval.Day, CDate(serverDate), CDate(licExpire)) <= 0 Then
-                    WriteLog(Nosa("lic_expi"))
+                    WriteLog(GetLangText("lic_expi"))
 
                     GoTo enod
                 End If
@@ -124,7 +124,7 @@ lehlu:
             ' before the first job.
             If licType <> "E" Then		'对比授权信息，判断耗尽
                 If spent >= target Then
-                    WriteLog(Nosa("consumed_all"))
+                    WriteLog(GetLangText("consumed_all"))
 
                     GoTo enod
                 End If
@@ -152,7 +152,7 @@ lehlu:
 
                 'Check & Read Template file
                 If IO.File.Exists(tPath & Match.Split("|")(1) & ".amsse") = False Then
-                    contentStr = Nosa("lost_temp")
+                    contentStr = GetLangText("lost_temp")
                 Else
                     doc.Load(tPath & Match.Split("|")(1) & ".amsse")
                     rt = doc("SE_TEMP")
@@ -166,7 +166,7 @@ lehlu:
                     ' placeholder. The readers return error text, and anything longer than one
                     ' character sends the job to the failure log.
                     If rt("UseRecFileTo").InnerText.Trim = "Y" Then
-                        If rt("To").InnerText.Trim <> Nosa("sel_rec") Then
+                        If rt("To").InnerText.Trim <> GetLangText("sel_rec") Then
                             contentStr = ReadRecipientsFromFile(rt("To").InnerText.Trim, True, tos)
                         End If
                     Else
@@ -184,7 +184,7 @@ lehlu:
                     'Read CC 
                     contentStr = ""
                     If rt("UseRecFileCC").InnerText.Trim = "Y" Then
-                        If rt("CC").InnerText.Trim <> Nosa("sel_rec") Then
+                        If rt("CC").InnerText.Trim <> GetLangText("sel_rec") Then
                             contentStr = ReadRecipientsFromFile(rt("CC").InnerText.Trim, True, ccs)
                         End If
                     Else
@@ -207,7 +207,7 @@ lehlu:
                     'Read BCC 
                     contentStr = ""
                     If rt("UseRecFileBCC").InnerText.Trim = "Y" Then
-                        If rt("BCC").InnerText.Trim <> Nosa("sel_rec") Then
+                        If rt("BCC").InnerText.Trim <> GetLangText("sel_rec") Then
                             contentStr = ReadRecipientsFromFile(rt("BCC").InnerText.Trim, True, bccs)
                         End If
                     Else
@@ -228,13 +228,13 @@ lehlu:
                     ' empty) OrElse (To, CC and BCC are all empty). In OBO mode To, CC and BCC
                     ' also feed everyone, so a failure in either part means no usable recipient.
                     If obo AndAlso everyone.Count < 1 OrElse tos.Count + ccs.Count + bccs.Count < 1 Then
-                        contentStr = Nosa("no_valid_rec")
+                        contentStr = GetLangText("no_valid_rec")
 
                     Else	'有效的收件人
 
                         subject = rt("Subject").InnerText.Trim
                         If subject.Length < 1 Then
-                            contentStr = Nosa("no_subject2")
+                            contentStr = GetLangText("no_subject2")
 
                         Else
                             ' The copy to self is added only for a valid address. In OBO mode it
@@ -242,9 +242,9 @@ lehlu:
                             If getCopy Then
                                 If TMailMessage.CheckEmailAddress(copyEmail) Then
                                     If obo Then
-                                        everyone.Add(New Net.Mail.MailAddress(copyEmail, Nosa("me")))
+                                        everyone.Add(New Net.Mail.MailAddress(copyEmail, GetLangText("me")))
                                     Else
-                                        ccs.Add(New Net.Mail.MailAddress(copyEmail, Nosa("me")))
+                                        ccs.Add(New Net.Mail.MailAddress(copyEmail, GetLangText("me")))
                                     End If
                                 End If
                             End If
@@ -365,9 +365,9 @@ uiu:
                                     .Add("End", Format(NewNow, "yyyy-MM-dd HH:mm:ss"))
                                     .Add("Counts", everyone.Count.ToString)
                                     For Each rec As Receiver In _recs
-                                        If rec.Result = Nosa("succ") Then
+                                        If rec.Result = GetLangText("succ") Then
                                             succeed += 1
-                                        ElseIf rec.Result = Nosa("failure") Then
+                                        ElseIf rec.Result = GetLangText("failure") Then
                                             failed += 1
                                         End If
                                         ' Each receiver entry is address (with quotes removed),
@@ -392,19 +392,19 @@ uiu:
                                 ' removed, so it is tried again a minute later.
                                 _acc = SelectSMTP(True, selProxy, _acc, "")
                                 If _acc.Length < 1 Then
-                                    WriteLog("unsent_mail" & vbCrLf & Nosa("check_smtp_set"))
+                                    WriteLog("unsent_mail" & vbCrLf & GetLangText("check_smtp_set"))
 
                                     Exit For
                                 End If
                                 _smtp = New SMTP
                                 If ConnectSMTP(_smtp, _acc, selProxy) = False Then
-                                    WriteLog(Nosa("not_conn"))
+                                    WriteLog(GetLangText("not_conn"))
 
                                     Exit For
                                 End If
 
                                 If SetMailSMTPInfo(tmmMain, _acc) = False Then
-                                    WriteLog(Nosa("lost1") & _acc)
+                                    WriteLog(GetLangText("lost1") & _acc)
 
                                     Exit For
                                 End If
@@ -437,9 +437,9 @@ uiu:
                                     bccs.CopyTo(devR, tos.Count + ccs.Count)
                                     For Each addr As Net.Mail.MailAddress In devR
                                         If succeedCount Then
-                                            contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & Nosa("succ") & "||-||||"
+                                            contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & GetLangText("succ") & "||-||||"
                                         Else
-                                            contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & Nosa("failure") & "||" & IIf(_reason.Length > 0, _reason, "-").ToString & "||||"
+                                            contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & GetLangText("failure") & "||" & IIf(_reason.Length > 0, _reason, "-").ToString & "||||"
                                         End If
                                     Next
                                     contentStr = Left(contentStr, contentStr.Length - 4)
@@ -548,7 +548,7 @@ uofo:
                     .Add("Successes", "0")
                     .Add("Failures", IIf(obo, everyone.Count, tos.Count + ccs.Count + bccs.Count).ToString)
                     .Add("Cancels", "0")
-                    .Add("Receivers", "-||-||" & Nosa("failure") & "||" & contentStr)
+                    .Add("Receivers", "-||-||" & GetLangText("failure") & "||" & contentStr)
                 End With
                 Log(rests)
 ' The processed line is removed from the queue. Writes wait, polling every second, while
@@ -615,8 +615,8 @@ enod:
         If accForThread.Length < 1 Then
             For Each item As Integer In _tItems(sn)
                 _recs(item).Account = "-"
-                _recs(item).Result = Nosa("failure")
-                _recs(item).Reason = Nosa("no_smtp")
+                _recs(item).Result = GetLangText("failure")
+                _recs(item).Reason = GetLangText("no_smtp")
             Next
             GoTo mrid
         End If
@@ -624,16 +624,16 @@ enod:
             If smtpForThread.StartSession = False Then
                 For Each item As Integer In _tItems(sn)
                     _recs(item).Account = accForThread
-                    _recs(item).Result = Nosa("failure")
-                    _recs(item).Reason = Nosa("not_login")
+                    _recs(item).Result = GetLangText("failure")
+                    _recs(item).Reason = GetLangText("not_login")
                 Next
                 GoTo dia
             End If
         Else
             For Each item As Integer In _tItems(sn)
                 _recs(item).Account = accForThread
-                _recs(item).Result = Nosa("failure")
-                _recs(item).Reason = Nosa("not_conn")
+                _recs(item).Result = GetLangText("failure")
+                _recs(item).Reason = GetLangText("not_conn")
             Next
             GoTo mrid
         End If
@@ -654,8 +654,8 @@ kid:
         If SetMailSMTPInfo(tmmForThread, accForThread) = False Then
             For Each item As Integer In _tItems(sn)
                 _recs(item).Account = accForThread
-                _recs(item).Result = Nosa("failure")
-                _recs(item).Reason = Nosa("lost")
+                _recs(item).Result = GetLangText("failure")
+                _recs(item).Reason = GetLangText("lost")
             Next
             GoTo dia
         End If
@@ -679,10 +679,10 @@ kid:
             Dim obo As SendOne
             obo = New SendOne()
             If obo.Send(smtpForThread, tmmForThread, _recs(i)) Then
-                _recs(i).Result = Nosa("succ")
+                _recs(i).Result = GetLangText("succ")
                 _recs(i).Reason = ""
             Else
-                _recs(i).Result = Nosa("failure")
+                _recs(i).Result = GetLangText("failure")
             End If
             ' The pause of oboInterval seconds follows every message, including the last one.
             System.Threading.Thread.Sleep(oboInterval * 1000)

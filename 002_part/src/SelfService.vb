@@ -133,7 +133,7 @@ Finish:
             If .IsBodyHtml = True Then .Body = .Body.Replace(vbNewLine, "")
             If tempRece IsNot Nothing Then
                 ' Each field has three spellings: two literal forms and one looked up through
-                ' Nosa. String.Replace is case-sensitive, so any other capitalisation is left
+                ' GetLangText. String.Replace is case-sensitive, so any other capitalisation is left
                 ' untouched.
                 .Body = .Body.Replace("{First Name of the Recipient}", firstName)
                 .Subject = .Subject.Replace("{First Name of the Recipient}", firstName)
@@ -153,14 +153,14 @@ Finish:
                 .Body = .Body.Replace("{eMail address of recipient}", email)
                 .Subject = .Subject.Replace("{eMail address of recipient}", email)
 
-                .Body = .Body.Replace("{" & Nosa("_first_") & "}", firstName)
-                .Subject = .Subject.Replace("{" & Nosa("_first_") & "}", firstName)
-                .Body = .Body.Replace("{" & Nosa("_last_") & "}", lastName)
-                .Subject = .Subject.Replace("{" & Nosa("_last_") & "}", lastName)
-                .Body = .Body.Replace("{" & Nosa("_full_") & "}", fullName)
-                .Subject = .Subject.Replace("{" & Nosa("_full_") & "}", fullName)
-                .Body = .Body.Replace("{" & Nosa("_email_") & "}", email)
-                .Subject = .Subject.Replace("{" & Nosa("_email_") & "}", email)
+                .Body = .Body.Replace("{" & GetLangText("_first_") & "}", firstName)
+                .Subject = .Subject.Replace("{" & GetLangText("_first_") & "}", firstName)
+                .Body = .Body.Replace("{" & GetLangText("_last_") & "}", lastName)
+                .Subject = .Subject.Replace("{" & GetLangText("_last_") & "}", lastName)
+                .Body = .Body.Replace("{" & GetLangText("_full_") & "}", fullName)
+                .Subject = .Subject.Replace("{" & GetLangText("_full_") & "}", fullName)
+                .Body = .Body.Replace("{" & GetLangText("_email_") & "}", email)
+                .Subject = .Subject.Replace("{" & GetLangText("_email_") & "}", email)
             End If
 
             .Body = .Body.Replace("{Long Date}", Format(NewNow, "D"))
@@ -191,28 +191,28 @@ Finish:
             .Subject = .Subject.Replace("{Long date time}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
             .Subject = .Subject.Replace("{Short date time}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
 
-            .Body = .Body.Replace("{" & Nosa("_long_") & "}", Format(NewNow, "D"))
-            .Body = .Body.Replace("{" & Nosa("_short_") & "}", Format(NewNow, "d"))
-            .Body = .Body.Replace("{" & Nosa("_longt_") & "}", Format(NewNow, "T"))
-            .Body = .Body.Replace("{" & Nosa("_shortt_") & "}", Format(NewNow, "t"))
-            .Body = .Body.Replace("{" & Nosa("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
-            .Body = .Body.Replace("{" & Nosa("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
-            .Subject = .Subject.Replace("{" & Nosa("_long_") & "}", Format(NewNow, "D"))
-            .Subject = .Subject.Replace("{" & Nosa("_short_") & "}", Format(NewNow, "d"))
-            .Subject = .Subject.Replace("{" & Nosa("_longt_") & "}", Format(NewNow, "T"))
-            .Subject = .Subject.Replace("{" & Nosa("_shortt_") & "}", Format(NewNow, "t"))
-            .Subject = .Subject.Replace("{" & Nosa("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
-            .Subject = .Subject.Replace("{" & Nosa("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
+            .Body = .Body.Replace("{" & GetLangText("_long_") & "}", Format(NewNow, "D"))
+            .Body = .Body.Replace("{" & GetLangText("_short_") & "}", Format(NewNow, "d"))
+            .Body = .Body.Replace("{" & GetLangText("_longt_") & "}", Format(NewNow, "T"))
+            .Body = .Body.Replace("{" & GetLangText("_shortt_") & "}", Format(NewNow, "t"))
+            .Body = .Body.Replace("{" & GetLangText("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
+            .Body = .Body.Replace("{" & GetLangText("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
+            .Subject = .Subject.Replace("{" & GetLangText("_long_") & "}", Format(NewNow, "D"))
+            .Subject = .Subject.Replace("{" & GetLangText("_short_") & "}", Format(NewNow, "d"))
+            .Subject = .Subject.Replace("{" & GetLangText("_longt_") & "}", Format(NewNow, "T"))
+            .Subject = .Subject.Replace("{" & GetLangText("_shortt_") & "}", Format(NewNow, "t"))
+            .Subject = .Subject.Replace("{" & GetLangText("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
+            .Subject = .Subject.Replace("{" & GetLangText("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
 
             Dim macName As String = String.Empty
             ' Custom macros come from the data file, and entries marked as presets are skipped
-            ' here. Names that start and end with "_" are translated through Nosa first. Custom
+            ' here. Names that start and end with "_" are translated through GetLangText first. Custom
             ' macros run after the built-in tokens, so a custom macro with a built-in name never
             ' sees that token.
             For Each el As Xml.XmlElement In xd.Item("SE_DATA").Item("Macros").ChildNodes
                 If el.GetAttribute("preset") = "N" Then
                     macName = el.GetAttribute("name")
-                    If macName Like "_*_" Then macName = Nosa(macName)
+                    If macName Like "_*_" Then macName = GetLangText(macName)
                     .Body = .Body.Replace("{" & macName & "}", el.GetAttribute("text"))
                     .Subject = .Subject.Replace("{" & macName & "}", el.GetAttribute("text"))
                 End If
@@ -256,7 +256,7 @@ Finish:
         On Error Resume Next
         ReadRecipientsFromFile = String.Empty
         If FileIO.FileSystem.FileExists(fn) = False Then
-            ReadRecipientsFromFile = Nosa("file_no_exist") & vbNewLine & fn
+            ReadRecipientsFromFile = GetLangText("file_no_exist") & vbNewLine & fn
             Exit Function
         End If
         Dim xla, xlw, xls As Object
@@ -270,12 +270,12 @@ Finish:
         If Right(fn, 4).ToLower = ".xls" OrElse Right(fn, 5).ToLower = ".xlsx" Then
             xla = CreateObject("Excel.Application")
             If xla Is Nothing Then
-                ReadRecipientsFromFile = Nosa("excel")
+                ReadRecipientsFromFile = GetLangText("excel")
                 Exit Function
             End If
             xlw = xla.Workbooks.Open(fn, , True)
             If xlw Is Nothing Then
-                ReadRecipientsFromFile = Nosa("invalid_pass")
+                ReadRecipientsFromFile = GetLangText("invalid_pass")
             Else
                 sheetCount = xlw.Worksheets.Count
                 For sheet As Integer = 1 To sheetCount
@@ -356,7 +356,7 @@ Finish:
                                         If mac.Contains(tempMal) = False Then mac.Add(tempMal)
                                     Else
                                         If pass = False Then
-                                            ReadRecipientsFromFile = Nosa("found_invalid") & vbNewLine & fn & ":" & cellCnt
+                                            ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellCnt
                                             GoTo close_excel
                                         End If
                                     End If
@@ -388,7 +388,7 @@ close_excel:
                     delim = "{tab}"
                 Else
                     Do
-                        delim = InputBox(Nosa("separator"), , "{Tab}")
+                        delim = InputBox(GetLangText("separator"), , "{Tab}")
                     Loop While delim.Length < 1
                 End If
                 If delim.ToLower = "{tab}" Then
@@ -420,7 +420,7 @@ close_excel:
                             If mac.Contains(tempMal) = False Then mac.Add(tempMal)
                         Else
                             If pass = False Then
-                                ReadRecipientsFromFile = Nosa("found_invalid") & vbNewLine & fn & ":" & cellCnt
+                                ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellCnt
                                 Exit Do
                             End If
                         End If
@@ -438,7 +438,7 @@ close_excel:
                             If mac.Contains(tempMal) = False Then mac.Add(tempMal)
                         Else
                             If pass = False Then
-                                ReadRecipientsFromFile = Nosa("found_invalid") & vbNewLine & fn & ":" & cellCnt
+                                ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellCnt
                                 Exit Do
                             End If
                         End If
@@ -470,7 +470,7 @@ continue_do:
         If Right(recStr, 1) = "," Then recStr = recStr.Substring(0, recStr.Length - 1)
         Dim recArray() As String = recStr.Split(",")
         If recStr.Length < 1 Then
-            ReadRecipientsFromStr = Nosa("input_rece")
+            ReadRecipientsFromStr = GetLangText("input_rece")
         Else
             For Each recStr In recArray
                 recStr = recStr.Trim
@@ -478,7 +478,7 @@ continue_do:
                     tempRec = CheckGetRecip(recStr)
                     If tempRec Is Nothing Then
                         If pass = False Then
-                            ReadRecipientsFromStr = Nosa("invalid_rec") & recStr
+                            ReadRecipientsFromStr = GetLangText("invalid_rec") & recStr
                             Exit For
                         Else
                             Continue For
@@ -609,7 +609,7 @@ Start:
             xd.Load(dataFile)
         Else
             ' A missing data file logs the problem and ends the whole process.
-            WriteLog(Nosa("database_lost") & vbNewLine & dataFile & vbNewLine & Nosa("stop_execution"))
+            WriteLog(GetLangText("database_lost") & vbNewLine & dataFile & vbNewLine & GetLangText("stop_execution"))
             End
         End If
         Dim maxR As String = String.Empty, maxT As String = String.Empty, xCR As String = String.Empty, xCT As String = String.Empty
@@ -784,12 +784,12 @@ Start:
     ''' attribute. If there is no such element it returns the entry itself, so an untranslated key
     ''' shows as-is.
     ''' </summary>
-    Function Nosa(ByVal entry As String) As String
+    Function GetLangText(ByVal entry As String) As String
         On Error Resume Next
         If xeL.Item(entry.ToLower) IsNot Nothing Then
-            Nosa = xeL.Item(entry.ToLower).GetAttribute("text")
+            GetLangText = xeL.Item(entry.ToLower).GetAttribute("text")
         Else
-            Nosa = entry
+            GetLangText = entry
         End If
     End Function
 

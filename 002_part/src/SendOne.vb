@@ -8,7 +8,7 @@ Public Class SendOne
         On Error Resume Next
         ' The error text is stored as the reason only while this receiver is not marked
         ' successful.
-        If _r.Result <> Nosa("succ") Then _r.Reason = desc
+        If _r.Result <> GetLangText("succ") Then _r.Reason = desc
     End Sub
 
     Public Function Send(ByRef smt As SMTP, ByRef tmm As TMailMessage, ByRef r As Receiver) As Boolean

@@ -142,7 +142,7 @@ PATHFOUND:
             xd.Load(dataFile)
         Else
             ' Without the mailing database, End stops the whole process, including every thread.
-            WriteLog(Nosa("database_lost") & vbNewLine & dataFile & vbNewLine & Nosa("stop_execution"))
+            WriteLog(GetLangText("database_lost") & vbNewLine & dataFile & vbNewLine & GetLangText("stop_execution"))
             End
         End If
 
@@ -153,7 +153,7 @@ PATHFOUND:
             Thread.Sleep(60000)
         Next
 
-        WriteLog(Nosa("internet_err"))
+        WriteLog(GetLangText("internet_err"))
 CONNECTED:
 
         Dim lgID As String = "", UserName As String = "", Email As String = "", errDesc As String = ""

@@ -105,7 +105,7 @@ Module Dialogs
 
     ''' <summary>Whether a message box showed the text of the language key since the last Shown.Clear.</summary>
     Public Function Said(key As String) As Boolean
-        Return Shown.Any(Function(s) s.Contains(SelfService.Nosa(key)))
+        Return Shown.Any(Function(s) s.Contains(SelfService.GetLangText(key)))
     End Function
 
     ''' <summary>What the explorer and notepad stand-ins were asked to open while act ran.</summary>
@@ -156,7 +156,7 @@ Module Dialogs
     ''' <summary>Adds an account for the local server as the SMTP editor saves it.</summary>
     Public Sub Account()
         With My.MyProject.Forms.SMTPEditor
-            .Text = SelfService.Nosa("add_smtp")
+            .Text = SelfService.GetLangText("add_smtp")
             .tbServer.Text = "127.0.0.1" : .tbPort.Text = SmtpPort.ToString : .rbNone.Checked = True
             .cbAuth.Checked = False : .tbEmail.Text = "me@example.com" : .tbDisp.Text = "Me"
         End With
@@ -276,7 +276,7 @@ Public Class DialogTests
                                           o.bSMacro.PerformClick()
                                           o.tsmiRec.DropDownItems(0).PerformClick()
                                           Raise(o.tbSign, "OnLostFocus")
-                                          Assert.Equal("Regards, {" & SelfService.Nosa("_first_") & "}", DataService.QuerySign("Home").Attributes("content").Value)
+                                          Assert.Equal("Regards, {" & SelfService.GetLangText("_first_") & "}", DataService.QuerySign("Home").Attributes("content").Value)
                                           Answers("Other")
                                           o.bSAdd.PerformClick()
                                           o.rbFile.Checked = True
@@ -361,7 +361,7 @@ Public Class DialogTests
                Drive(Sub(f) Pick(f, text))
                m.tsmiText.PerformClick()
                Pump(Function() m.tbBody.Text.EndsWith("file"))
-               Assert.Equal("Kind regards{" & SelfService.Nosa("_first_") & "}from a file", m.tbBody.Text)
+               Assert.Equal("Kind regards{" & SelfService.GetLangText("_first_") & "}from a file", m.tbBody.Text)
                m.tbBody.Text = "one two one"
                Answers("one")
                Click(m.tsbFind)
@@ -378,7 +378,7 @@ Public Class DialogTests
                Dim mm As MacrosManager = My.MyProject.Forms.MacrosManager
                mm.Show()
                Application.DoEvents()
-               SelectRow(mm.tlv, SelfService.Nosa("_first_"))
+               SelectRow(mm.tlv, SelfService.GetLangText("_first_"))
                Assert.Equal(Drawing.Color.Gray, mm.tlv.SelectedItems(0).ForeColor)
                Assert.False(mm.bEdit.Enabled OrElse mm.bDel.Enabled)
                Save(Of MacroEditor)(Sub(e)
@@ -393,13 +393,13 @@ Public Class DialogTests
                Assert.DoesNotContain("Greeting", Names(m.tsmiOth))
                ' A preset of the user's own details keeps its name; once it has a text it is offered.
                Dim locked As Boolean
-               SelectRow(mm.tlv, SelfService.Nosa("_my_first_"))
+               SelectRow(mm.tlv, SelfService.GetLangText("_my_first_"))
                Save(Of MacroEditor)(Sub(e)
                                         locked = Not e.tbName.Enabled : e.tbText.Text = "Jack"
                                     End Sub)
                mm.bEdit.PerformClick()
                Assert.True(locked)
-               Assert.Contains(SelfService.Nosa("_my_first_"), Names(m.tsmiMy))
+               Assert.Contains(SelfService.GetLangText("_my_first_"), Names(m.tsmiMy))
                Reply = "Yes"
                SelectRow(mm.tlv, "Hi")
                mm.bDel.PerformClick()
@@ -517,7 +517,7 @@ Public Class DialogTests
                                         For Each t In {"logged", "other"}
                                             DataService.Log(New Dictionary(Of String, String) From {{"Template", t}, {"OBO", "Y"}, {"Method", "M"}, {"Plan", "-"},
                                                 {"Begin", Format(Now, "yyyy-MM-dd HH:mm:ss")}, {"End", Format(Now, "yyyy-MM-dd HH:mm:ss")}, {"Counts", "2"}, {"Successes", "1"}, {"Failures", "1"}, {"Cancels", "0"},
-                                                {"Receivers", "a@example.com||me@example.com||" & SelfService.Nosa("succ") & "||-||||b@example.com||me@example.com||" & SelfService.Nosa("failure") & "||refused||||"}})
+                                                {"Receivers", "a@example.com||me@example.com||" & SelfService.GetLangText("succ") & "||-||||b@example.com||me@example.com||" & SelfService.GetLangText("failure") & "||refused||||"}})
                                         Next
                                         Dim lv As LogViewer = My.MyProject.Forms.LogViewer
                                         lv.Show()
@@ -570,7 +570,7 @@ Public Class DialogTests
                                         m.tsmiLBuy.PerformClick()
                                     End Sub, Sub() m.tsmiLRetrieve.PerformClick())
         Assert.True(rows IsNot Nothing, String.Join("|", Shown))
-        Assert.Equal(SelfService.Nosa("free"), rows(0))
+        Assert.Equal(SelfService.GetLangText("free"), rows(0))
         Assert.StartsWith("0 of 16 eMails", rows(5))
         Assert.True(Said("error_key") AndAlso Said("invalid_ea"), String.Join("|", Shown))
         Assert.Equal({"True", "10", "me@example.com"}, {My.Settings.expirationNotice.ToString, My.Settings.noticeAdvance.ToString, My.Settings.noticeEmail})

@@ -54,9 +54,9 @@ Public Class MainEventsTests
         Ui(Sub()
                m.tbSubject.Text = "changed"
                m.bAdd.PerformClick()
-               Assert.Contains(SelfService.Nosa("save_temp_p"), String.Join("|", Shown))
+               Assert.Contains(SelfService.GetLangText("save_temp_p"), String.Join("|", Shown))
                Assert.Equal("", m.tbSubject.Text)
-               Assert.EndsWith(SelfService.Nosa("unsaved_t"), m.Text)
+               Assert.EndsWith(SelfService.GetLangText("unsaved_t"), m.Text)
 
                Dim old As String = m.tlvTemps.Items(0).Text
                m.tlvTemps.Items(0).Selected = True
@@ -100,7 +100,7 @@ Public Class MainEventsTests
                    Assert.Contains("explorer " & recs, File.ReadAllText(opened))
                    File.Delete(opened)
                    c("bClsFile*").PerformClick()
-                   Assert.Equal(SelfService.Nosa("sel_rec"), l.Text)
+                   Assert.Equal(SelfService.GetLangText("sel_rec"), l.Text)
 
                    c("rbRecs+").Checked = True
                    Assert.True(tb.Visible AndAlso Not l.Visible)
@@ -138,7 +138,7 @@ Public Class MainEventsTests
                    Assert.Equal("Jack Smith <jack@example.com>,bob@example.org", tb.Text)
 
                    c("bHelp*").PerformClick()
-                   Assert.Contains(SelfService.Nosa("rec_format"), Shown.Last)
+                   Assert.Contains(SelfService.GetLangText("rec_format"), Shown.Last)
                    ' A double-click enlarges the box to 115 high, the next one brings it back to 23.
                    Dim heights As New List(Of Integer)
                    For i = 1 To 2
@@ -193,8 +193,8 @@ Public Class MainEventsTests
                          f.Close()
                      End Sub)
                m.bAddS.PerformClick()
-               Assert.Equal({SelfService.Nosa("daily2"), SelfService.Nosa("hourly2"), SelfService.Nosa("weekly2")}, m.tlvSche.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
-               Assert.Contains(SelfService.Nosa("item_exist"), String.Join("|", Shown))
+               Assert.Equal({SelfService.GetLangText("daily2"), SelfService.GetLangText("hourly2"), SelfService.GetLangText("weekly2")}, m.tlvSche.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+               Assert.Contains(SelfService.GetLangText("item_exist"), String.Join("|", Shown))
                m.tlvSche.Items(0).Selected = True
                m.bDelS.PerformClick()
                Assert.Equal(2, m.tlvSche.Items.Count)

@@ -49,7 +49,7 @@ Public Class RecipientFileTests
                m = My.MyProject.Forms.Main
                m.Show()
                With My.MyProject.Forms.SMTPEditor
-                   .Text = SelfService.Nosa("add_smtp")
+                   .Text = SelfService.GetLangText("add_smtp")
                    .tbServer.Text = "127.0.0.1"
                    .tbPort.Text = SmtpPort.ToString
                    .rbNone.Checked = True

@@ -14,7 +14,7 @@ Public Class SendTests
                m = My.MyProject.Forms.Main
                m.Show()
                With My.MyProject.Forms.SMTPEditor
-                   .Text = SelfService.Nosa("add_smtp")
+                   .Text = SelfService.GetLangText("add_smtp")
                    .tbServer.Text = "127.0.0.1"
                    .tbPort.Text = If(port = 0, SmtpPort, port).ToString
                    .rbNone.Checked = True
@@ -85,7 +85,7 @@ Public Class SendTests
         ' With two recipients in one message no first name is put in.
         Assert.Equal("Hello {First Name of the Recipient}", mail.Subject)
         Assert.Equal({"file.txt", "folder.zip"}, mail.Attachments.Select(Function(a) a.ContentDisposition.FileName))
-        Assert.Contains(SelfService.Nosa("free_balan"), String.Join("|", Shown))
+        Assert.Contains(SelfService.GetLangText("free_balan"), String.Join("|", Shown))
     End Sub
 
     <Fact>
@@ -108,7 +108,7 @@ Public Class SendTests
     Public Sub AnEmptySubjectSendsNothing()
         Dim m As Main = Start()
         Send(m, "jack@example.com", subject:="")
-        Assert.Contains(SelfService.Nosa("no_subject"), String.Join("|", Shown))
+        Assert.Contains(SelfService.GetLangText("no_subject"), String.Join("|", Shown))
         Assert.Empty(Received)
     End Sub
 
@@ -117,7 +117,7 @@ Public Class SendTests
         Dim m As Main = Start()
         Declarer.serverDate = ""
         Send(m, "jack@example.com")
-        Assert.Contains(SelfService.Nosa("server_date"), String.Join("|", Shown))
+        Assert.Contains(SelfService.GetLangText("server_date"), String.Join("|", Shown))
         Assert.Empty(Received)
     End Sub
 

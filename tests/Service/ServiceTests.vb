@@ -106,8 +106,8 @@ Public Class ServiceTests
         serverDate = ""
         Template("all", "jack@example.com")
         File.WriteAllText(queueFile, "|all|2026-12-15 10:00|Y" & vbCrLf)
-        RunEmailer(Function() Text(dataPath & "\service.log").Contains(SelfService.Nosa("server_date")))
-        Assert.Contains(SelfService.Nosa("server_date"), Text(dataPath & "\service.log"))
+        RunEmailer(Function() Text(dataPath & "\service.log").Contains(SelfService.GetLangText("server_date")))
+        Assert.Contains(SelfService.GetLangText("server_date"), Text(dataPath & "\service.log"))
         Assert.Contains("|all|", Text(queueFile))
         Assert.Empty(Received)
     End Sub
@@ -118,7 +118,7 @@ Public Class ServiceTests
         ' A job whose template is missing: Emailer logs it as failed and takes it off the queue.
         File.WriteAllText(queueFile, "|gone|2026-12-15 10:00|Y" & vbCrLf)
         RunService(Function() Not Text(queueFile).Contains("|"))
-        Assert.Contains(SelfService.Nosa("lost_temp"), Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml"))
+        Assert.Contains(SelfService.GetLangText("lost_temp"), Text(logPath & Format(Now, "yyyyMM") & "\" & Format(Now, "dd") & ".xml"))
         Assert.True(File.Exists(dataPath & "\service.log"))
     End Sub
 
@@ -141,8 +141,8 @@ Public Class ServiceTests
         File.WriteAllText(dataPath & "\data.db", Format(Now, "yyyyMM") & "|16" & vbCrLf)
         Template("all", "jack@example.com")
         File.WriteAllText(queueFile, "|all|2026-12-15 10:00|Y" & vbCrLf)
-        RunService(Function() Text(dataPath & "\service.log").Contains(SelfService.Nosa("consumed_all")))
-        Assert.Contains(SelfService.Nosa("consumed_all"), Text(dataPath & "\service.log"))
+        RunService(Function() Text(dataPath & "\service.log").Contains(SelfService.GetLangText("consumed_all")))
+        Assert.Contains(SelfService.GetLangText("consumed_all"), Text(dataPath & "\service.log"))
         Assert.Contains("|all|", Text(queueFile))
         Assert.Empty(Received)
     End Sub
