@@ -1,4 +1,4 @@
-' The About dialog (Main.4.vb, tsmiAbout).
+' The About dialog (Main.DropDowns.vb, tsmiAbout).
 Public Class About
 
     Private Sub Me_HelpButtonClicked(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
