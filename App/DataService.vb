@@ -387,14 +387,14 @@ Module DataService
             Try
                 If Not FileIO.FileSystem.FileExists(datFile) Then
                     MsgBox(GetLangText("tem_no_exist"), MsgBoxStyle.Information)
-                    GoTo L3
+                    GoTo done
                 End If
                 Dim fi As New FileInfo(datFile)
                 Main.Text = "Auto Mail Sender™ Standard Edition - " & fi.Name.Replace(fi.Extension, "")
 
-                Dim xd As New XmlDocument
-                xd.Load(datFile)
-                Dim xe As XmlElement = xd("SE_TEMP")
+                Dim xdTemp As New XmlDocument
+                xdTemp.Load(datFile)
+                Dim xe As XmlElement = xdTemp("SE_TEMP")
                 .cbAcc.Text = xe("Account").InnerText
 
                 .tbSubject.Text = xe("Subject").InnerText
@@ -486,57 +486,57 @@ Module DataService
 
                 .cbOBO.Checked = xe("OBO").InnerText = "Y"
 
-                Dim kar As String = String.Empty
-                Dim ka As String = String.Empty
-                Dim kp As String = String.Empty
-                Dim kar2 As String = String.Empty
-                Dim ka2 As String = String.Empty
+                Dim whenText As String = String.Empty
+                Dim kind As String = String.Empty
+                Dim repeat As String = String.Empty
+                Dim whenKept As String = String.Empty
+                Dim kindText As String = String.Empty
                 .tlvSche.Items.Clear()
                 If xe("Schedule").InnerText.Trim.Length >= 3 Then
-                    For Each fb As String In xe("Schedule").InnerText.Trim.Split("|")
-                        kp = String.Empty
-                        ka = fb.Split(" ")(0)
-                        fb = fb.Substring(ka.Length + 1)
-                        If fb.IndexOf("*") > -1 Then
-                            kar = fb.Split("*")(0)
-                            kp = fb.Split("*")(1)
-                            kp = kp.Replace(" ", " * ")
+                    For Each entry As String In xe("Schedule").InnerText.Trim.Split("|")
+                        repeat = String.Empty
+                        kind = entry.Split(" ")(0)
+                        entry = entry.Substring(kind.Length + 1)
+                        If entry.IndexOf("*") > -1 Then
+                            whenText = entry.Split("*")(0)
+                            repeat = entry.Split("*")(1)
+                            repeat = repeat.Replace(" ", " * ")
                         Else
-                            kar = fb
+                            whenText = entry
                         End If
-                        kar2 = kar
+                        whenKept = whenText
 
-                        Select Case ka
+                        Select Case kind
                             Case "Weekly"
-                                kar = WeekdayName(CInt(kar.Split(" ")(0)) + 1, False, FirstDayOfWeek.Sunday) & " " & kar.Split(" ")(1)
+                                whenText = WeekdayName(CInt(whenText.Split(" ")(0)) + 1, False, FirstDayOfWeek.Sunday) & " " & whenText.Split(" ")(1)
                             Case "Monthly"
-                                If InStrings(kar.Split(" ")(0), {"First", "Second", "Third", "Fourth", "Fifth", "Last"}) Then
-                                    kar = GetLangText(kar.Split(" ")(0).ToLower) & " " & WeekdayName(CInt(kar.Split(" ")(1)) + 1, False, FirstDayOfWeek.Sunday) & " " & kar.Split(" ")(2)
+                                If InStrings(whenText.Split(" ")(0), {"First", "Second", "Third", "Fourth", "Fifth", "Last"}) Then
+                                    whenText = GetLangText(whenText.Split(" ")(0).ToLower) & " " & WeekdayName(CInt(whenText.Split(" ")(1)) + 1, False, FirstDayOfWeek.Sunday) & " " & whenText.Split(" ")(2)
                                 End If
                             Case "Yearly"
-                                kar = Format(CDate("2015-" & kar & ":00"), "MMMM dd HH:mm")
+                                whenText = Format(CDate("2015-" & whenText & ":00"), "MMMM dd HH:mm")
                             Case "Specific"
-                                kar = Format(CDate(kar & ":00"), "d") & " " & kar.Substring(kar.Length - 5)
+                                whenText = Format(CDate(whenText & ":00"), "d") & " " & whenText.Substring(whenText.Length - 5)
                         End Select
 
-                        Select Case ka
+                        Select Case kind
                             Case "Yearly"
-                                ka2 = GetLangText("yearly2")
+                                kindText = GetLangText("yearly2")
                             Case "Monthly"
-                                ka2 = GetLangText("monthly3")
+                                kindText = GetLangText("monthly3")
                             Case "Weekly"
-                                ka2 = GetLangText("weekly2")
+                                kindText = GetLangText("weekly2")
                             Case "Daily"
-                                ka2 = GetLangText("daily2")
+                                kindText = GetLangText("daily2")
                             Case "Hourly"
-                                ka2 = GetLangText("hourly2")
+                                kindText = GetLangText("hourly2")
                             Case "Specific"
-                                ka2 = GetLangText("spec1")
+                                kindText = GetLangText("spec1")
                         End Select
-                        With .tlvSche.Items.Add(ka2)
-                            .SubItems.Add(kar.Replace("LastDay", GetLangText("last_day")))
-                            .SubItems(1).Tag = kar2
-                            .SubItems.Add(kp)
+                        With .tlvSche.Items.Add(kindText)
+                            .SubItems.Add(whenText.Replace("LastDay", GetLangText("last_day")))
+                            .SubItems(1).Tag = whenKept
+                            .SubItems.Add(repeat)
                         End With
                     Next
 
@@ -548,13 +548,13 @@ Module DataService
             Catch ex As Exception
                 MsgBox(GetLangText("inter_err") & ex.Message & vbCrLf & GetLangText("check_temp"), MsgBoxStyle.Exclamation)
             End Try
-L3:
+done:
             .tlvTemps.Select()
         End With
     End Sub
     '  Macros Menu
-    Public Sub LoadMacrosMenu(inter As String)
-        If inter = "Opt" Then
+    Public Sub LoadMacrosMenu(targetForm As String)
+        If targetForm = "Opt" Then
             With Options
                 For Each tsmi As ToolStripMenuItem In .cmsMacros.Items
                     tsmi.DropDownItems.Clear()
@@ -576,32 +576,32 @@ L3:
                 If name Like "_*_" Then name = GetLangText(name)
                 Select Case xe.GetAttribute("category")
                     Case "R"
-                        If inter = "Main" Then
+                        If targetForm = "Main" Then
                             Main.tsmiRec.DropDownItems.Add(name)
                         Else
                             Options.tsmiRec.DropDownItems.Add(name)
                         End If
                     Case "S"
-                        If inter = "Main" Then
+                        If targetForm = "Main" Then
                             Main.tsmiSend.DropDownItems.Add(name)
                         Else
                             Options.tsmiSend.DropDownItems.Add(name)
                         End If
                     Case "M"
-                        If inter = "Main" Then
+                        If targetForm = "Main" Then
                             Main.tsmiMy.DropDownItems.Add(name)
                         Else
                             Options.tsmiMy.DropDownItems.Add(name)
                         End If
                     Case "O"
-                        If inter = "Main" Then
+                        If targetForm = "Main" Then
                             Main.tsmiOth.DropDownItems.Add(name)
                         Else
                             Options.tsmiOth.DropDownItems.Add(name)
                         End If
                 End Select
             Next
-            If inter = "Main" Then
+            If targetForm = "Main" Then
                 Main.tsmiRec.Visible = Main.tsmiRec.DropDownItems.Count > 0
                 Main.tsmiSend.Visible = Main.tsmiSend.DropDownItems.Count > 0
                 Main.tsmiMy.Visible = Main.tsmiMy.DropDownItems.Count > 0
@@ -1210,29 +1210,28 @@ L3:
         If Not Directory.Exists(lPath) Then Directory.CreateDirectory(lPath)
 
         Try
-            Dim xd As New XmlDocument
+            Dim logDoc As New XmlDocument
             Dim xe As XmlNode
             If FileIO.FileSystem.FileExists(lFile) Then
-                xd.Load(lFile)
-                Dim log As String = String.Empty
-                log = "L" & CInt(xd("SE_LOG").LastChild.Name.Substring(1)) + 1
-                xe = xd("SE_LOG").AppendChild(xd.CreateElement(log))
+                logDoc.Load(lFile)
+                Dim logName As String = "L" & CInt(logDoc("SE_LOG").LastChild.Name.Substring(1)) + 1
+                xe = logDoc("SE_LOG").AppendChild(logDoc.CreateElement(logName))
             Else
-                xd.LoadXml("<?xml version=""1.0"" encoding=""utf-8""?><SE_LOG><L1></L1></SE_LOG>")
-                xe = xd("SE_LOG")("L1")
+                logDoc.LoadXml("<?xml version=""1.0"" encoding=""utf-8""?><SE_LOG><L1></L1></SE_LOG>")
+                xe = logDoc("SE_LOG")("L1")
             End If
-            xe.AppendChild(xd.CreateElement("Template")).InnerText = dic("Template")
-            xe.AppendChild(xd.CreateElement("OBO")).InnerText = dic("OBO")
-            xe.AppendChild(xd.CreateElement("Method")).InnerText = dic("Method")
-            xe.AppendChild(xd.CreateElement("Plan")).InnerText = dic("Plan")
-            xe.AppendChild(xd.CreateElement("Begin")).InnerText = dic("Begin")
-            xe.AppendChild(xd.CreateElement("End")).InnerText = dic("End")
-            xe.AppendChild(xd.CreateElement("Counts")).InnerText = dic("Counts")
-            xe.AppendChild(xd.CreateElement("Successes")).InnerText = dic("Successes")
-            xe.AppendChild(xd.CreateElement("Failures")).InnerText = dic("Failures")
-            xe.AppendChild(xd.CreateElement("Cancels")).InnerText = dic("Cancels")
-            xe.AppendChild(xd.CreateElement("Receivers")).InnerText = dic("Receivers")
-            xd.Save(lFile)
+            xe.AppendChild(logDoc.CreateElement("Template")).InnerText = dic("Template")
+            xe.AppendChild(logDoc.CreateElement("OBO")).InnerText = dic("OBO")
+            xe.AppendChild(logDoc.CreateElement("Method")).InnerText = dic("Method")
+            xe.AppendChild(logDoc.CreateElement("Plan")).InnerText = dic("Plan")
+            xe.AppendChild(logDoc.CreateElement("Begin")).InnerText = dic("Begin")
+            xe.AppendChild(logDoc.CreateElement("End")).InnerText = dic("End")
+            xe.AppendChild(logDoc.CreateElement("Counts")).InnerText = dic("Counts")
+            xe.AppendChild(logDoc.CreateElement("Successes")).InnerText = dic("Successes")
+            xe.AppendChild(logDoc.CreateElement("Failures")).InnerText = dic("Failures")
+            xe.AppendChild(logDoc.CreateElement("Cancels")).InnerText = dic("Cancels")
+            xe.AppendChild(logDoc.CreateElement("Receivers")).InnerText = dic("Receivers")
+            logDoc.Save(lFile)
         Catch ex As Exception
             MsgBox(GetLangText("fail_log") & vbCrLf & GetLangText("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -1241,17 +1240,17 @@ L3:
     Public Sub LoadLog(began As Date, ended As Date, Optional tempName As String = "")
         Dim d As Date
         Dim ld As Date
-        Dim ct As String = String.Empty
+        Dim stamp As String = String.Empty
         Dim item As ListViewItem
-        Dim xd As New XmlDocument
+        Dim logDoc As New XmlDocument
         Dim lFile As String = String.Empty
-        Dim cp As Integer
+        Dim seconds As Integer
         Dim total As Integer
         Dim success As Integer
         Dim failure As Integer
         Dim cancel As Integer
         With LogViewer
-            Dim st As IComparer = .tlvS.ListViewItemSorter
+            Dim savedSorter As IComparer = .tlvS.ListViewItemSorter
             Try
                 .tlvS.Items.Clear()
                 .tlvD.Items.Clear()
@@ -1260,52 +1259,52 @@ L3:
                 Do Until CInt(Format(d, "yyyyMMdd")) > CInt(Format(ended, "yyyyMMdd"))
                     lFile = logPath & Format(d, "yyyyMM") & "\" & Format(d, "dd") & ".xml"
                     If FileIO.FileSystem.FileExists(lFile) Then
-                        xd.Load(lFile)
-                        For Each xe As XmlNode In xd("SE_LOG").ChildNodes
+                        logDoc.Load(lFile)
+                        For Each xe As XmlNode In logDoc("SE_LOG").ChildNodes
                             If tempName.Length > 0 AndAlso xe("Template").InnerText.ToLower Like "*" & tempName.ToLower & "*" = False Then Continue For
 
                             item = .tlvS.Items.Add(xe("Template").InnerText)
                             item.UseItemStyleForSubItems = False
                             item.SubItems.Add(IIf(xe("OBO").InnerText = "Y", GetLangText("yes"), GetLangText("no")))
 
-                            ct = xe("Plan").InnerText
-                            If "-" = ct Then
-                                item.SubItems.Add(ct)
+                            stamp = xe("Plan").InnerText
+                            If "-" = stamp Then
+                                item.SubItems.Add(stamp)
                             Else
-                                ld = CDate(ct)
+                                ld = CDate(stamp)
                                 item.SubItems.Add(Format(ld, "d") & " " & Format(ld, "HH:mm:ss"))
                             End If
 
-                            ct = xe("Begin").InnerText
-                            If "-" = ct Then
-                                item.SubItems.Add(ct)
+                            stamp = xe("Begin").InnerText
+                            If "-" = stamp Then
+                                item.SubItems.Add(stamp)
                             Else
-                                ld = CDate(ct)
+                                ld = CDate(stamp)
                                 item.SubItems.Add(Format(ld, "d") & " " & Format(ld, "HH:mm:ss"))
                             End If
 
-                            ct = xe("End").InnerText
-                            If "-" = ct Then
-                                item.SubItems.Add(ct)
+                            stamp = xe("End").InnerText
+                            If "-" = stamp Then
+                                item.SubItems.Add(stamp)
                             Else
-                                ld = CDate(ct)
+                                ld = CDate(stamp)
                                 item.SubItems.Add(Format(ld, "d") & " " & Format(ld, "HH:mm:ss"))
                             End If
 
                             item.SubItems.Add(IIf(xe("Method").InnerText = "M", GetLangText("manual"), GetLangText("auto")))
 
                             If IsDate(item.SubItems(3).Text) AndAlso IsDate(item.SubItems(4).Text) Then
-                                cp = DateDiff(DateInterval.Second, CDate(item.SubItems(3).Text), CDate(item.SubItems(4).Text))
-                                If cp >= 60 Then
-                                    item.SubItems.Add(cp \ 60 & " " & GetLangText("mins") & " " & cp Mod 60 & " " & GetLangText("sec"))
+                                seconds = DateDiff(DateInterval.Second, CDate(item.SubItems(3).Text), CDate(item.SubItems(4).Text))
+                                If seconds >= 60 Then
+                                    item.SubItems.Add(seconds \ 60 & " " & GetLangText("mins") & " " & seconds Mod 60 & " " & GetLangText("sec"))
                                 Else
-                                    item.SubItems.Add(cp & " " & GetLangText("sec"))
+                                    item.SubItems.Add(seconds & " " & GetLangText("sec"))
                                 End If
                             Else
                                 item.SubItems.Add(GetLangText("unknown"))
-                                cp = -1
+                                seconds = -1
                             End If
-                            item.SubItems(6).Tag = "BYNUM" & cp.ToString
+                            item.SubItems(6).Tag = "BYNUM" & seconds.ToString
 
                             total = CInt(xe("Counts").InnerText)
                             success = CInt(xe("Successes").InnerText)
@@ -1351,7 +1350,7 @@ L3:
             Catch ex As Exception
                 MsgBox(GetLangText("inter_err") & ex.Message, MsgBoxStyle.Exclamation)
             End Try
-            .tlvS.ListViewItemSorter = st
+            .tlvS.ListViewItemSorter = savedSorter
         End With
     End Sub
 
@@ -1399,21 +1398,21 @@ L3:
                     End If
                     xd("SE_DATA")("SMTPs").AppendChild(xd.CreateElement(smtp))
                     With xd("SE_DATA")("SMTPs")(smtp)
-                        Dim cc As String() = Split(str, vbTab)
-                        .SetAttribute("server", cc(0).Trim)
-                        .SetAttribute("port", cc(1).Trim)
-                        .SetAttribute("protocol", cc(2).Trim)
-                        .SetAttribute("auth", cc(3).Trim)
-                        .SetAttribute("user", cc(4).Trim)
-                        .SetAttribute("passwd", Convert.ToBase64String(Encoding.UTF8.GetBytes(cc(5))))
-                        .SetAttribute("dname", cc(6).Trim)
-                        .SetAttribute("email", cc(7).Trim)
-                        .SetAttribute("receiptname", cc(8).Trim)
-                        .SetAttribute("receiptemail", cc(9).Trim)
-                        .SetAttribute("sendername", cc(6).Trim)
-                        .SetAttribute("senderemail", cc(7).Trim)
-                        .SetAttribute("replyname", cc(6))
-                        .SetAttribute("replyemail", cc(7).Trim)
+                        Dim fields As String() = Split(str, vbTab)
+                        .SetAttribute("server", fields(0).Trim)
+                        .SetAttribute("port", fields(1).Trim)
+                        .SetAttribute("protocol", fields(2).Trim)
+                        .SetAttribute("auth", fields(3).Trim)
+                        .SetAttribute("user", fields(4).Trim)
+                        .SetAttribute("passwd", Convert.ToBase64String(Encoding.UTF8.GetBytes(fields(5))))
+                        .SetAttribute("dname", fields(6).Trim)
+                        .SetAttribute("email", fields(7).Trim)
+                        .SetAttribute("receiptname", fields(8).Trim)
+                        .SetAttribute("receiptemail", fields(9).Trim)
+                        .SetAttribute("sendername", fields(6).Trim)
+                        .SetAttribute("senderemail", fields(7).Trim)
+                        .SetAttribute("replyname", fields(6))
+                        .SetAttribute("replyemail", fields(7).Trim)
                     End With
                     xd.Save(dataFile)
                 End If
@@ -1434,13 +1433,13 @@ L3:
                     End If
                     xd("SE_DATA")("Proxies").AppendChild(xd.CreateElement(proxy))
                     With xd("SE_DATA")("Proxies")(proxy)
-                        Dim cc As String() = Split(str, vbTab)
-                        .SetAttribute("server", cc(1).Trim)
-                        .SetAttribute("port", cc(2).Trim)
-                        .SetAttribute("protocol", IIf(cc(0).Trim = "Socks5", "s5", "").ToString)
-                        .SetAttribute("auth", cc(3).Trim)
-                        .SetAttribute("user", cc(4).Trim)
-                        .SetAttribute("passwd", Convert.ToBase64String(Encoding.UTF8.GetBytes(cc(5))))
+                        Dim fields As String() = Split(str, vbTab)
+                        .SetAttribute("server", fields(1).Trim)
+                        .SetAttribute("port", fields(2).Trim)
+                        .SetAttribute("protocol", IIf(fields(0).Trim = "Socks5", "s5", "").ToString)
+                        .SetAttribute("auth", fields(3).Trim)
+                        .SetAttribute("user", fields(4).Trim)
+                        .SetAttribute("passwd", Convert.ToBase64String(Encoding.UTF8.GetBytes(fields(5))))
                     End With
                     xd.Save(dataFile)
                 End If
@@ -1476,31 +1475,31 @@ L3:
             Dim sr As New StreamReader(oldPath & "macros.dll", UTF8Encoding.Default)
             data = sr.ReadToEnd
             sr.Close()
-            Dim mac As String()
+            Dim fields As String()
             For Each str As String In Split(data, vbCrLf)
-                mac = Split(str, vbTab)
-                If mac.Length <= 3 OrElse mac(3).Trim <> "U" OrElse mac(1).Trim.Length < 1 Then Continue For
-                Select Case mac(0).Trim
+                fields = Split(str, vbTab)
+                If fields.Length <= 3 OrElse fields(3).Trim <> "U" OrElse fields(1).Trim.Length < 1 Then Continue For
+                Select Case fields(0).Trim
                     Case "{My First Name}"
-                        QueryMacro("_my_first_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_my_first_").Attributes("text").Value = fields(1).Trim
                     Case "{My Last Name}"
-                        QueryMacro("_my_last_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_my_last_").Attributes("text").Value = fields(1).Trim
                     Case "{My Full Name}"
-                        QueryMacro("_my_full_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_my_full_").Attributes("text").Value = fields(1).Trim
                     Case "{My Email Address}"
-                        QueryMacro("_my_email_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_my_email_").Attributes("text").Value = fields(1).Trim
                     Case "{My Website}"
-                        QueryMacro("_web_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_web_").Attributes("text").Value = fields(1).Trim
                     Case "{My Company Name}"
-                        QueryMacro("_comp_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_comp_").Attributes("text").Value = fields(1).Trim
                     Case "{My Tel No.}"
-                        QueryMacro("_tel_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_tel_").Attributes("text").Value = fields(1).Trim
                     Case "{My Mobile Phone}"
-                        QueryMacro("_mobile_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_mobile_").Attributes("text").Value = fields(1).Trim
                     Case "{My Fax No.}"
-                        QueryMacro("_fax_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_fax_").Attributes("text").Value = fields(1).Trim
                     Case "{My Bank Account}"
-                        QueryMacro("_bank_").Attributes("text").Value = mac(1).Trim
+                        QueryMacro("_bank_").Attributes("text").Value = fields(1).Trim
                     Case Else
                         Dim macro As String = String.Empty
                         If xd("SE_DATA")("Macros").HasChildNodes Then
@@ -1510,11 +1509,11 @@ L3:
                         End If
                         xd("SE_DATA")("Macros").AppendChild(xd.CreateElement(macro))
                         With xd("SE_DATA")("Macros")(macro)
-                            data = mac(0).Trim.Substring(1)
+                            data = fields(0).Trim.Substring(1)
                             data = data.Substring(0, data.Length - 1)
                             .SetAttribute("name", data)
-                            .SetAttribute("text", mac(1).Trim)
-                            .SetAttribute("category", IIf(mac(2).Trim = GetLangText("my_info"), "M", "O").ToString)
+                            .SetAttribute("text", fields(1).Trim)
+                            .SetAttribute("category", IIf(fields(2).Trim = GetLangText("my_info"), "M", "O").ToString)
                             .SetAttribute("preset", "N")
                         End With
                 End Select
@@ -1636,34 +1635,34 @@ L3:
                         Dim sr As New StreamReader(sche, UTF8Encoding.Default)
                         data = sr.ReadToEnd
                         sr.Close()
-                        Dim sa As String() = Split(data, vbCrLf)
+                        Dim lines As String() = Split(data, vbCrLf)
                         data = String.Empty
-                        Dim sb As String = String.Empty
-                        Dim sc As String = String.Empty
-                        For Each sd As String In sa
-                            If sd.Trim.Length > 10 Then
-                                sb = sd.Substring(10)
-                                If sb.IndexOf(" (") >= 0 Then sb = sb.Substring(0, sb.IndexOf(" ("))
-                                sc = sd.Substring(0, 10).Trim
-                                Select Case sc
+                        Dim whenText As String = String.Empty
+                        Dim kind As String = String.Empty
+                        For Each line As String In lines
+                            If line.Trim.Length > 10 Then
+                                whenText = line.Substring(10)
+                                If whenText.IndexOf(" (") >= 0 Then whenText = whenText.Substring(0, whenText.IndexOf(" ("))
+                                kind = line.Substring(0, 10).Trim
+                                Select Case kind
                                     Case "Yearly"
-                                        data &= "Yearly " & Format(CDate(sb.Substring(6)), "MM-dd") & " " & Format(CDate(sb.Substring(7) & ":00"), "HH:mm") & "|"
+                                        data &= "Yearly " & Format(CDate(whenText.Substring(6)), "MM-dd") & " " & Format(CDate(whenText.Substring(7) & ":00"), "HH:mm") & "|"
                                     Case "Monthly"
-                                        If sb.Contains("Last Day") Then
-                                            data &= "Monthly " & sb.Replace("Last Day", "LastDay") & "|"
+                                        If whenText.Contains("Last Day") Then
+                                            data &= "Monthly " & whenText.Replace("Last Day", "LastDay") & "|"
                                         Else
-                                            If InStrings(sb.Split(" ")(0), {"First", "Second", "Third", "Fourth", "Fifth", "Last"}) Then
-                                                data &= "Monthly " & sb.Replace(sb.Split(" ")(1), ReplaceDayName(sb.Split(" ")(1))) & "|"
+                                            If InStrings(whenText.Split(" ")(0), {"First", "Second", "Third", "Fourth", "Fifth", "Last"}) Then
+                                                data &= "Monthly " & whenText.Replace(whenText.Split(" ")(1), ReplaceDayName(whenText.Split(" ")(1))) & "|"
                                             Else
-                                                data &= "Monthly " & sb & "|"
+                                                data &= "Monthly " & whenText & "|"
                                             End If
                                         End If
                                     Case "Weekly"
-                                        data &= "Weekly " & sb.Replace(sb.Split(" ")(0), ReplaceDayName(sb.Split(" ")(0))) & "|"
+                                        data &= "Weekly " & whenText.Replace(whenText.Split(" ")(0), ReplaceDayName(whenText.Split(" ")(0))) & "|"
                                     Case "Daily"
-                                        data &= "Daily " & sb & "|"
+                                        data &= "Daily " & whenText & "|"
                                     Case "Specific"
-                                        data &= "Specific " & Format(CDate(sb & ":00"), "yyyy-MM-dd HH:mm") & "|"
+                                        data &= "Specific " & Format(CDate(whenText & ":00"), "yyyy-MM-dd HH:mm") & "|"
                                 End Select
                             End If
                         Next

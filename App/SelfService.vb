@@ -30,7 +30,7 @@ Module SelfService
             Dim selProxyInfo As Xml.XmlNode
             selProxyInfo = DataService.QueryProxy(defProxies(0), defProxies(1), defProxies(2))
             If selProxyInfo Is Nothing Then
-                GoTo speedit
+                GoTo done
             End If
             conn.ProxyHost = selProxyInfo.Attributes("server").Value
             conn.ProxyPort = CInt(selProxyInfo.Attributes("port").Value)
@@ -46,11 +46,11 @@ Module SelfService
             conn.SMTPPasswd = Encoding.UTF8.GetString(Convert.FromBase64String(selSMTPInfo.Attributes("passwd").Value))
         End If
 
-        If conn.Connect(selSMTPInfo.Attributes("server").Value, CInt(selSMTPInfo.Attributes("port").Value)) = False Then GoTo speedit
+        If conn.Connect(selSMTPInfo.Attributes("server").Value, CInt(selSMTPInfo.Attributes("port").Value)) = False Then GoTo done
 
         If conn.TestLogon() = True Then result = True
 
-speedit:
+done:
         conn = Nothing
         Return result
     End Function
@@ -209,45 +209,45 @@ speedit:
             If .rbFile.Checked = True Then
                 If FileIO.FileSystem.FileExists(.lRecFileTo.Text) = True Then
                     toExist = True
-                    GoTo byesomeone
+                    GoTo done
                 Else
                     GoTo checkRecCC
                 End If
             Else
-                If .tbTo.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+                If .tbTo.Text.Trim.Length > 0 Then toExist = True : GoTo done
             End If
 checkRecCC:
             If .rbFileCC.Checked = True Then
                 If FileIO.FileSystem.FileExists(.lRecFileCC.Text) = True Then
                     toExist = True
-                    GoTo byesomeone
+                    GoTo done
                 Else
                     GoTo checkRecBCC
                 End If
             Else
-                If .tbCC.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+                If .tbCC.Text.Trim.Length > 0 Then toExist = True : GoTo done
             End If
 checkRecBCC:
             If .rbFileBCC.Checked = True Then
                 If FileIO.FileSystem.FileExists(.lRecFileBCC.Text) = True Then
                     toExist = True
-                    GoTo byesomeone
+                    GoTo done
                 Else
                     GoTo checkSubject
                 End If
             Else
-                If .tbBCC.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+                If .tbBCC.Text.Trim.Length > 0 Then toExist = True : GoTo done
             End If
 checkSubject:
-            If .tbSubject.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
-            If .tlvAtts.Items.Count > 0 Then toExist = True : GoTo byesomeone
+            If .tbSubject.Text.Trim.Length > 0 Then toExist = True : GoTo done
+            If .tlvAtts.Items.Count > 0 Then toExist = True : GoTo done
             If .rbPlain.Checked = True Then
-                If .tbBody.Text.Trim.Length > 0 Then toExist = True : GoTo byesomeone
+                If .tbBody.Text.Trim.Length > 0 Then toExist = True : GoTo done
             Else
-                If .wbDesign.Document.Body.InnerText IsNot Nothing Then toExist = True : GoTo byesomeone
+                If .wbDesign.Document.Body.InnerText IsNot Nothing Then toExist = True : GoTo done
             End If
         End With
-byesomeone:
+done:
         checkingTemplate = False
         Return toExist
     End Function
@@ -539,12 +539,12 @@ byesomeone:
 
             If Dir(zipPathManual & "*.zip").Length > 0 Then Kill(zipPathManual & "*.zip")
 
-            Dim tNode As ListViewItem
-            For Each tNode In Main.tlvAtts.Items
-                If FileIO.FileSystem.FileExists(tNode.Tag.ToString) = True Then
-                    .Attachments.Add(New FileInfo(tNode.Tag.ToString), Nothing, Nothing, Nothing)
-                ElseIf FileIO.FileSystem.DirectoryExists(tNode.Tag.ToString) = True Then
-                    Dim dirInfo As New IO.DirectoryInfo(tNode.Tag.ToString)
+            Dim attItem As ListViewItem
+            For Each attItem In Main.tlvAtts.Items
+                If FileIO.FileSystem.FileExists(attItem.Tag.ToString) = True Then
+                    .Attachments.Add(New FileInfo(attItem.Tag.ToString), Nothing, Nothing, Nothing)
+                ElseIf FileIO.FileSystem.DirectoryExists(attItem.Tag.ToString) = True Then
+                    Dim dirInfo As New IO.DirectoryInfo(attItem.Tag.ToString)
                     Dim zip As ZipFile
                     If FileIO.FileSystem.FileExists(zipPathManual & dirInfo.Name & ".zip") = True Then
                         For nd As Integer = 0 To 9999
@@ -556,7 +556,7 @@ byesomeone:
                     Else
                         zip = New ZipFile(zipPathManual & dirInfo.Name & ".zip")
                     End If
-                    zip.AddDirectory(tNode.Tag.ToString)
+                    zip.AddDirectory(attItem.Tag.ToString)
                     zip.Save()
                     .Attachments.Add(New FileInfo(zip.Name), Nothing, Nothing, Nothing)
                 End If
@@ -673,15 +673,15 @@ sendEND:
             .Subject = .Subject.Replace("{" & GetLangText("_shortt_") & "}", Format(Now, "t"))
             .Subject = .Subject.Replace("{" & GetLangText("_longdt_") & "}", Format(Now, "D") & " " & Format(Now, "T"))
             .Subject = .Subject.Replace("{" & GetLangText("_shortdt_") & "}", Format(Now, "d") & " " & Format(Now, "t"))
-            Dim presetVar As String = String.Empty
+            Dim macroName As String = String.Empty
             For Each x As Xml.XmlElement In xd("SE_DATA")("Macros").ChildNodes
                 If x.GetAttribute("preset") = "N" Then
-                    presetVar = x.GetAttribute("name")
-                    If presetVar Like "_*_" Then
-                        presetVar = GetLangText(presetVar)
+                    macroName = x.GetAttribute("name")
+                    If macroName Like "_*_" Then
+                        macroName = GetLangText(macroName)
                     End If
-                    .Body = .Body.Replace("{" & presetVar & "}", x.GetAttribute("text"))
-                    .Subject = .Subject.Replace("{" & presetVar & "}", x.GetAttribute("text"))
+                    .Body = .Body.Replace("{" & macroName & "}", x.GetAttribute("text"))
+                    .Subject = .Subject.Replace("{" & macroName & "}", x.GetAttribute("text"))
                 End If
             Next
 
@@ -693,7 +693,7 @@ sendEND:
         Try
             latestVer = wbC.DownloadString(My.Settings.u_ver)
             If latestVer.Length > 2 AndAlso latestVer.Length < 10 Then
-                If latestVer <> "18.4" Then
+                If latestVer <> MAIN_VER Then
                     If MsgBox(GetLangText("new_ver_found"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or _
                               MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
                         OpenRes(My.Settings.u_updates)
@@ -746,13 +746,13 @@ sendEND:
     Public Function ReadRecipientsFromFile(ByVal fn As String, ByVal pass As Boolean, _
                                            ByRef mac As TSSFL.Net.Mail.TMailAddressCollection) As String
         On Error Resume Next
-        Dim reetxt As String = String.Empty
+        Dim errText As String = String.Empty
         If FileIO.FileSystem.FileExists(fn) = False Then
-            reetxt = GetLangText("file_no_exist") & vbCrLf & fn : GoTo reciEnd
+            errText = GetLangText("file_no_exist") & vbCrLf & fn : GoTo reciEnd
         End If
         Dim txtTParse As FileIO.TextFieldParser
         Dim Fields() As String
-        Dim frstfield As String
+        Dim emailField As String
         Dim frstline As Boolean = True
         Dim macr As System.Net.Mail.MailAddress
 
@@ -763,12 +763,12 @@ sendEND:
 
             xlA = CreateObject("Excel.Application")
             If xlA Is Nothing Then
-                reetxt = GetLangText("excel") : GoTo reciEnd
+                errText = GetLangText("excel") : GoTo reciEnd
             End If
 
             xlWB = xlA.Workbooks.Open(fn, , True)
             If xlWB Is Nothing Then
-                reetxt = GetLangText("invalid_pass") : GoTo excelEnd
+                errText = GetLangText("invalid_pass") : GoTo excelEnd
             End If
 
             Dim sheetCount As Integer = xlWB.Worksheets.Count
@@ -808,7 +808,7 @@ sendEND:
                                         End If
                                     Else
                                         If pass = False Then
-                                            reetxt = "'" & cell & "' is an invalid eMail address in " & fn & " at line " & CStr(i) & "."
+                                            errText = "'" & cell & "' is an invalid eMail address in " & fn & " at line " & CStr(i) & "."
                                             GoTo excelEnd
                                         End If
                                     End If
@@ -857,7 +857,7 @@ sendEND:
                                         End If
                                     Else
                                         If pass = False Then
-                                            reetxt = GetLangText("found_invalid") & vbCrLf & fn & ":" & cell
+                                            errText = GetLangText("found_invalid") & vbCrLf & fn & ":" & cell
                                             GoTo excelEnd
                                         End If
                                     End If
@@ -900,107 +900,107 @@ excelEnd:
                 If frstline = True Then
                     If Fields.Length = 1 Then
                         If TMailMessage.CheckEmailAddress(Fields(0).Trim) = True Then
-                            GoTo readnormf
+                            GoTo readRecord
                         Else
-                            GoTo contWhi
+                            GoTo nextLine
                         End If
                     ElseIf Fields.Length = 2 Then
                         If TMailMessage.CheckEmailAddress(Fields(1).Trim) = True Then
-                            GoTo readnormf
+                            GoTo readRecord
                         Else
-                            GoTo contWhi
+                            GoTo nextLine
                         End If
                     End If
                 Else
-readnormf:
+readRecord:
                     If Fields.Length = 1 Then
-                        frstfield = Fields(0).Trim
-                        If frstfield.Length > 0 Then
+                        emailField = Fields(0).Trim
+                        If emailField.Length > 0 Then
 
-                            If TMailMessage.CheckEmailAddress(frstfield) Then
-                                macr = New System.Net.Mail.MailAddress(frstfield)
+                            If TMailMessage.CheckEmailAddress(emailField) Then
+                                macr = New System.Net.Mail.MailAddress(emailField)
                                 If mac.Contains(macr) = False Then
                                     mac.Add(macr)
-                                    GoTo contWhi
+                                    GoTo nextLine
                                 Else
-                                    GoTo contWhi
+                                    GoTo nextLine
                                 End If
                             Else
                                 If pass = False Then
-                                    reetxt = GetLangText("found_invalid") & vbCrLf & fn & ":" & frstfield
+                                    errText = GetLangText("found_invalid") & vbCrLf & fn & ":" & emailField
                                     Exit Do
                                 Else
-                                    GoTo contWhi
+                                    GoTo nextLine
                                 End If
                             End If
                         Else
-                            GoTo contWhi
+                            GoTo nextLine
                         End If
                     ElseIf Fields.Length = 2 Then
-                        frstfield = Fields(1).Trim
-                        If frstfield.Length > 0 Then
-                            If TMailMessage.CheckEmailAddress(frstfield) Then
+                        emailField = Fields(1).Trim
+                        If emailField.Length > 0 Then
+                            If TMailMessage.CheckEmailAddress(emailField) Then
                                 If Fields(0).Trim.Length > 0 Then
-                                    macr = New System.Net.Mail.MailAddress(frstfield, Fields(0).Trim)
+                                    macr = New System.Net.Mail.MailAddress(emailField, Fields(0).Trim)
                                 Else
-                                    macr = New System.Net.Mail.MailAddress(frstfield)
+                                    macr = New System.Net.Mail.MailAddress(emailField)
                                 End If
                                 If mac.Contains(macr) = False Then
                                     mac.Add(macr)
                                 End If
                             Else
                                 If pass = False Then
-                                    reetxt = GetLangText("found_invalid") & vbCrLf & fn & ":" & frstfield
+                                    errText = GetLangText("found_invalid") & vbCrLf & fn & ":" & emailField
                                     Exit Do
                                 End If
                             End If
                         End If
                     End If
                 End If
-contWhi:
+nextLine:
                 frstline = False
             Loop
             txtTParse.Close()
         End If
 reciEnd:
-        Return reetxt
+        Return errText
     End Function
     Public Function ReadRecipientsFromStr(ByVal recs As String, ByRef mac As TSSFL.Net.Mail.TMailAddressCollection, Optional ByVal pass As Boolean = False) As String
         If startPath Like "*Debug" = False Then On Error Resume Next
-        Dim pR, reetxt As String, retmr As System.Net.Mail.MailAddress
-        pR = String.Empty : reetxt = String.Empty
-        pR = recs.Trim.Replace(vbCrLf, ",").Replace(vbCr, ",").Replace(vbLf, ",").Replace(";", ",")
-        pR = pR.Replace(",,", ",")
-        If Microsoft.VisualBasic.Left(pR, 1) = "," Then
-            pR = pR.Substring(1)
+        Dim recText, errText As String, addr As System.Net.Mail.MailAddress
+        recText = String.Empty : errText = String.Empty
+        recText = recs.Trim.Replace(vbCrLf, ",").Replace(vbCr, ",").Replace(vbLf, ",").Replace(";", ",")
+        recText = recText.Replace(",,", ",")
+        If Microsoft.VisualBasic.Left(recText, 1) = "," Then
+            recText = recText.Substring(1)
         End If
-        If Microsoft.VisualBasic.Right(pR, 1) = "," Then
-            pR = pR.Substring(0, pR.Length - 1)
+        If Microsoft.VisualBasic.Right(recText, 1) = "," Then
+            recText = recText.Substring(0, recText.Length - 1)
         End If
 
-        Dim rA() As String = pR.Split(",")
-        If pR.Length < 1 Then
-            reetxt = GetLangText("input_rece")
+        Dim parts() As String = recText.Split(",")
+        If recText.Length < 1 Then
+            errText = GetLangText("input_rece")
             GoTo proRecEnd
         End If
-        For Each rA0 As String In rA
-            pR = rA0.Trim
-            If pR.Length > 0 Then
-                retmr = CheckGetRecip(pR)
-                If retmr Is Nothing Then
+        For Each part As String In parts
+            recText = part.Trim
+            If recText.Length > 0 Then
+                addr = CheckGetRecip(recText)
+                If addr Is Nothing Then
                     If pass = False Then
-                        reetxt = GetLangText("invalid_rec") & pR
+                        errText = GetLangText("invalid_rec") & recText
                         Exit For
                     Else
                         Continue For
                     End If
                 Else
-                    If mac.Contains(retmr) = False Then mac.Add(retmr)
+                    If mac.Contains(addr) = False Then mac.Add(addr)
                 End If
             End If
-        Next rA0
+        Next part
 proRecEnd:
-        Return reetxt
+        Return errText
     End Function
     Public Function SelectSMTP(Optional checkDefault As Boolean = True, Optional ByVal proxy As String = "", Optional ByVal special As String = "", Optional ByVal pass As String = "") As String
         If startPath Like "*Debug" = False Then On Error Resume Next
@@ -1021,16 +1021,16 @@ proRecEnd:
             End If
         End If
 
-        Dim acci As String = String.Empty
+        Dim email As String = String.Empty
 
         For Each selNode As Xml.XmlElement In xd("SE_DATA")("SMTPs").ChildNodes
-            acci = selNode.GetAttribute("email").ToLower
-            If acci _
+            email = selNode.GetAttribute("email").ToLower
+            If email _
                 <> My.Settings.defSMTP.ToLower AndAlso _
-                acci <> special.Trim.ToLower AndAlso _
-                acci <> pass.Trim.ToLower Then
-                If TestSMTP(acci, proxy) Then
-                    selSMTP = acci
+                email <> special.Trim.ToLower AndAlso _
+                email <> pass.Trim.ToLower Then
+                If TestSMTP(email, proxy) Then
+                    selSMTP = email
                     Return selSMTP
                 End If
             End If
@@ -1123,92 +1123,92 @@ quit:
     End Sub
     Public Function SetMailSMTPInfo(ByRef tmm As TMailMessage, ByVal smtp As String) As Boolean
         If startPath Like "*Debug" = False Then On Error Resume Next
-        Dim retR As Boolean
-        Dim seletNodeThird As Xml.XmlNode
-        seletNodeThird = DataService.QuerySMTP(smtp)
-        If seletNodeThird Is Nothing Then
-            GoTo setSender
+        Dim result As Boolean
+        Dim smtpNode As Xml.XmlNode
+        smtpNode = DataService.QuerySMTP(smtp)
+        If smtpNode Is Nothing Then
+            GoTo done
         End If
         With tmm
             ' Sender
-            .Sender = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+            .Sender = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value)
 
             ' From
-            If seletNodeThird.Attributes("senderemail").Value.Length > 0 Then
-                If seletNodeThird.Attributes("sendername").Value.Length > 0 Then
-                    .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("senderemail").Value, seletNodeThird.Attributes("sendername").Value)
+            If smtpNode.Attributes("senderemail").Value.Length > 0 Then
+                If smtpNode.Attributes("sendername").Value.Length > 0 Then
+                    .From = New System.Net.Mail.MailAddress(smtpNode.Attributes("senderemail").Value, smtpNode.Attributes("sendername").Value)
                 Else
-                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
-                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("senderemail").Value, seletNodeThird.Attributes("dname").Value)
+                    If smtpNode.Attributes("dname").Value.Length > 0 Then
+                        .From = New System.Net.Mail.MailAddress(smtpNode.Attributes("senderemail").Value, smtpNode.Attributes("dname").Value)
                     Else
-                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("senderemail").Value)
+                        .From = New System.Net.Mail.MailAddress(smtpNode.Attributes("senderemail").Value)
 
                     End If
                 End If
             Else
-                If seletNodeThird.Attributes("sendername").Value.Length > 0 Then
-                    .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("sendername").Value)
+                If smtpNode.Attributes("sendername").Value.Length > 0 Then
+                    .From = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value, smtpNode.Attributes("sendername").Value)
                 Else
-                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
-                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("dname").Value)
+                    If smtpNode.Attributes("dname").Value.Length > 0 Then
+                        .From = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value, smtpNode.Attributes("dname").Value)
                     Else
-                        .From = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+                        .From = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value)
                     End If
                 End If
 
             End If
 
             ' Reply to
-            If seletNodeThird.Attributes("replyemail").Value.Length > 0 Then
-                If seletNodeThird.Attributes("replyname").Value.Length > 0 Then
-                    .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("replyemail").Value, seletNodeThird.Attributes("replyname").Value)
+            If smtpNode.Attributes("replyemail").Value.Length > 0 Then
+                If smtpNode.Attributes("replyname").Value.Length > 0 Then
+                    .ReplyTo = New System.Net.Mail.MailAddress(smtpNode.Attributes("replyemail").Value, smtpNode.Attributes("replyname").Value)
                 Else
-                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
-                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("replyemail").Value, seletNodeThird.Attributes("dname").Value)
+                    If smtpNode.Attributes("dname").Value.Length > 0 Then
+                        .ReplyTo = New System.Net.Mail.MailAddress(smtpNode.Attributes("replyemail").Value, smtpNode.Attributes("dname").Value)
                     Else
-                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("replyemail").Value)
+                        .ReplyTo = New System.Net.Mail.MailAddress(smtpNode.Attributes("replyemail").Value)
                     End If
                 End If
             Else
-                If seletNodeThird.Attributes("replyname").Value.Length > 0 Then
-                    .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("replyname").Value)
+                If smtpNode.Attributes("replyname").Value.Length > 0 Then
+                    .ReplyTo = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value, smtpNode.Attributes("replyname").Value)
                 Else
-                    If seletNodeThird.Attributes("dname").Value.Length > 0 Then
-                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("dname").Value)
+                    If smtpNode.Attributes("dname").Value.Length > 0 Then
+                        .ReplyTo = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value, smtpNode.Attributes("dname").Value)
                     Else
-                        .ReplyTo = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+                        .ReplyTo = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value)
                     End If
                 End If
             End If
 
             'Receipt
             If .Receipt = True Then
-                If seletNodeThird.Attributes("receiptemail").Value.Length > 0 Then
-                    If seletNodeThird.Attributes("receiptname").Value.Length > 0 Then
-                        .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("receiptemail").Value, seletNodeThird.Attributes("receiptname").Value)
+                If smtpNode.Attributes("receiptemail").Value.Length > 0 Then
+                    If smtpNode.Attributes("receiptname").Value.Length > 0 Then
+                        .ReceiptReceiver = New System.Net.Mail.MailAddress(smtpNode.Attributes("receiptemail").Value, smtpNode.Attributes("receiptname").Value)
                     Else
-                        If seletNodeThird.Attributes("dname").Value.Length > 0 Then
-                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("receiptemail").Value, seletNodeThird.Attributes("dname").Value)
+                        If smtpNode.Attributes("dname").Value.Length > 0 Then
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(smtpNode.Attributes("receiptemail").Value, smtpNode.Attributes("dname").Value)
                         Else
-                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("receiptemail").Value)
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(smtpNode.Attributes("receiptemail").Value)
                         End If
                     End If
                 Else
-                    If seletNodeThird.Attributes("receiptname").Value.Length > 0 Then
-                        .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("receiptname").Value)
+                    If smtpNode.Attributes("receiptname").Value.Length > 0 Then
+                        .ReceiptReceiver = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value, smtpNode.Attributes("receiptname").Value)
                     Else
-                        If seletNodeThird.Attributes("dname").Value.Length > 0 Then
-                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value, seletNodeThird.Attributes("dname").Value)
+                        If smtpNode.Attributes("dname").Value.Length > 0 Then
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value, smtpNode.Attributes("dname").Value)
                         Else
-                            .ReceiptReceiver = New System.Net.Mail.MailAddress(seletNodeThird.Attributes("email").Value)
+                            .ReceiptReceiver = New System.Net.Mail.MailAddress(smtpNode.Attributes("email").Value)
                         End If
                     End If
                 End If
             End If
         End With
-        retR = True
-setSender:
-        Return retR
+        result = True
+done:
+        Return result
     End Function
     Public Sub WaitPrompt(ByVal prompt As String, _
                           ByRef f As Form, ByRef l As Label)
@@ -1230,11 +1230,11 @@ setSender:
     Public Sub UpgradeSettings()
         If startPath Like "*Debug" = False Then On Error Resume Next
         If My.Settings.upgraded = False Then
-            Dim lanTemp As String = My.Settings.lang
+            Dim savedLang As String = My.Settings.lang
             My.Settings.Upgrade()
             My.Settings.upgraded = True
             If My.Settings.lang.Trim.Length < 1 Then
-                My.Settings.lang = lanTemp
+                My.Settings.lang = savedLang
             End If
             My.Settings.Save()
         End If
