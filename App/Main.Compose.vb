@@ -9,7 +9,6 @@ Imports TSSFL.Serialization
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-#Region "1. Header Control"
     Private Sub Colors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles lBl.Click, lMa.Click, lMore.Click, lTe.Click, lSi.Click, lOl.Click, _
         lNa.Click, lRe.Click, lLi.Click, lPu.Click, lGra.Click, lWh.Click, _
@@ -122,7 +121,7 @@ Partial Public Class Main
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' Recipient suggestions stay off while the fields are being reset. They come back on at
         ' the end.
-        _R2PPrompt = False
+        _suggestRecipients = False
         Me.Text = String.Concat("Auto Mail Sender™ Standard Edition - ", SelfService.GetLangText("unsaved_t"))
         If My.Settings.defSMTP.Length > 0 Then cbAcc.Text = My.Settings.defSMTP
         tbSubject.Text = ""
@@ -196,19 +195,19 @@ Partial Public Class Main
             If Not FileIO.FileSystem.FileExists(signContent) Then GoTo ENDBLOCK
             ' Encoding.Default reads the file in the system ANSI code page.
             Dim signReader As New StreamReader(signContent, Encoding.Default)
-            Dim signContent2 As String = signReader.ReadToEnd
+            Dim signText As String = signReader.ReadToEnd
             signReader.Close()
             ' HTML is chosen by the .htm or .html extension only.
             If Microsoft.VisualBasic.Right(signContent.ToLower, 4) = ".htm" _
                OrElse Microsoft.VisualBasic.Right(signContent.ToLower, 5) = ".html" Then
-                wbDesign.DocumentText = signContent2
+                wbDesign.DocumentText = signText
                 ' Lets the document load before its body text is read back for the plain-text box.
                 Application.DoEvents()
                 tbBody.Text = wbDesign.Document.Body.InnerText
             Else
-                tbBody.Text = signContent2
+                tbBody.Text = signText
                 wbDesign.DocumentText = "<html><body><font face=""" + My.Settings.defFont + """ size=" + _
-                                       defSizeConverted + ">" + signContent2 + _
+                                       defSizeConverted + ">" + signText + _
                                        "</font></body></html>"
             End If
         End If
@@ -222,7 +221,7 @@ ENDBLOCK:
         End If
         ' The reset's own TextChanged events have already marked the template changed. Clearing
         ' the flag last leaves a fresh template unchanged.
-        _R2PPrompt = True
+        _suggestRecipients = True
         Declarer.templateChanged = False
     End Sub
 
@@ -236,7 +235,7 @@ ENDBLOCK:
         If signNode Is Nothing Then Exit Sub
         ' An empty text signature inserts nothing.
         If signNode.Attributes("type").Value = "T" AndAlso signNode.Attributes("content").Value.Trim.Length < 1 Then Exit Sub
-        Dim signContent2 As String = String.Empty
+        Dim signText As String = String.Empty
         ' Inserting goes through the clipboard and Ctrl+V, so whatever the user had copied is
         ' lost.
         Clipboard.Clear()
@@ -245,13 +244,13 @@ ENDBLOCK:
         Else
             If Not FileIO.FileSystem.FileExists(signNode.Attributes("content").Value) Then Exit Sub
             Dim signReader As New StreamReader(signNode.Attributes("content").Value, Encoding.Default)
-            signContent2 = signReader.ReadToEnd()
+            signText = signReader.ReadToEnd()
             signReader.Close()
             If Microsoft.VisualBasic.Right(signNode.Attributes("content").Value.ToLower, 4) = ".htm" _
                OrElse Microsoft.VisualBasic.Right(signNode.Attributes("content").Value.ToLower, 5) = ".html" Then
                 ' HTML is rendered in wbPreview and copied from there so the formatting survives
                 ' the paste. This replaces what the preview showed.
-                wbPreview.DocumentText = signContent2
+                wbPreview.DocumentText = signText
                 ' Each DoEvents lets the browser finish the previous step before the next command
                 ' runs.
                 Application.DoEvents()
@@ -260,7 +259,7 @@ ENDBLOCK:
                 wbPreview.Document.ExecCommand("Copy", False, VariantType.Null)
                 Application.DoEvents()
             Else
-                Clipboard.SetText(signContent2)
+                Clipboard.SetText(signText)
             End If
         End If
         ' SendKeys goes to the focused control, so the paste target is focused first.
@@ -296,18 +295,18 @@ ENDBLOCK:
         filePath = ofd.FileName
         If filePath.Length < 1 Then Exit Sub
         Dim sr As New StreamReader(filePath, Encoding.Default)
-        Dim signContent2 As String = sr.ReadToEnd()
+        Dim fileText As String = sr.ReadToEnd()
         sr.Close()
         If Microsoft.VisualBasic.Right(filePath.ToLower, 4) = ".htm" _
            OrElse Microsoft.VisualBasic.Right(filePath.ToLower, 5) = ".html" Then
-            wbPreview.DocumentText = signContent2
+            wbPreview.DocumentText = fileText
             Application.DoEvents()
             wbPreview.Document.ExecCommand("SelectAll", False, VariantType.Null)
             Application.DoEvents()
             wbPreview.Document.ExecCommand("Copy", False, VariantType.Null)
             Application.DoEvents()
         Else
-            Clipboard.SetText(signContent2)
+            Clipboard.SetText(fileText)
         End If
         ' Right after the file dialog the window may not be active again yet (on X11 the window
         ' manager hands it back later) and keys sent now are lost, so plain text is pasted into
@@ -350,25 +349,21 @@ ENDBLOCK:
         Declarer.templateChanged = True
     End Sub
 
-#End Region
-
-#Region "2. Main Control"
-
     Private Sub Recs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
        Handles tbCC.TextChanged, tbBCC.TextChanged, tbTo.TextChanged
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' The suggestion list is hidden on every keystroke and shown again only when there is a
         ' match.
         lbFilter.Visible = False
-        If Not _R2PPrompt Then Exit Sub
+        If Not _suggestRecipients Then Exit Sub
         If Declarer.checkingTemplate Then Exit Sub
         Dim tb As TextBox = DirectCast(sender, TextBox)
         ' Filter keeps the prompts that contain the typed fragment. Blank entries are dropped
         ' below.
-        Dim input As String() = Filter(Declarer.prompts, GetUserInput(tb))
-        If input Is Nothing Then Exit Sub
+        Dim matches As String() = Filter(Declarer.prompts, GetUserInput(tb))
+        If matches Is Nothing Then Exit Sub
         lbFilter.Items.Clear()
-        For Each item As String In input
+        For Each item As String In matches
             If item.Trim.Length > 0 Then lbFilter.Items.Add(item)
         Next
         If lbFilter.Items.Count < 1 Then Exit Sub
@@ -380,7 +375,4 @@ ENDBLOCK:
         lbFilter.Top = tb.Top + tb.Height
         lbFilter.BringToFront()
     End Sub
-
-#End Region
-
 End Class

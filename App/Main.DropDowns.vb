@@ -38,11 +38,11 @@ Partial Public Class Main
                 If scLeft.SplitterDistance > 0 Then 'Hide
                     scLeft.SplitterDistance = 0
                 Else
-                    scLeft.SplitterDistance = _left 'MOST IMPORTANT NOT MAIN
+                    scLeft.SplitterDistance = _left
                 End If
             Case "tsmiSche"
                 If scLeft.SplitterDistance >= scLeft.Height - scLeft.SplitterWidth Then 'Show
-                    scLeft.SplitterDistance = _left 'MOST IMPORTANT NOT MAIN
+                    scLeft.SplitterDistance = _left
                 Else 'Hide
                     ' Setting the distance to the full height collapses Panel2.
                     scLeft.SplitterDistance = scLeft.Height
@@ -51,11 +51,11 @@ Partial Public Class Main
                 If scRight.SplitterDistance > 0 Then 'Hide
                     scRight.SplitterDistance = 0
                 Else
-                    scRight.SplitterDistance = _right 'MOST IMPORTANT NOT MAIN
+                    scRight.SplitterDistance = _right
                 End If
             Case "tsmiContent"
                 If scRight.SplitterDistance >= scRight.Width - scRight.SplitterWidth Then 'Show
-                    scRight.SplitterDistance = _right 'MOST IMPORTANT NOT MAIN
+                    scRight.SplitterDistance = _right
                 Else 'Hide
                     scRight.SplitterDistance = scRight.Width
                 End If
@@ -63,11 +63,11 @@ Partial Public Class Main
                 If scMain.SplitterDistance > 0 Then 'Hide
                     scMain.SplitterDistance = 0
                 Else
-                    scMain.SplitterDistance = _main 'MOST IMPORTANT NOT MAIN
+                    scMain.SplitterDistance = _main
                 End If
             Case "tsmiRight"
                 If scMain.SplitterDistance >= scMain.Width - scMain.SplitterWidth Then 'Show
-                    scMain.SplitterDistance = _main 'MOST IMPORTANT NOT MAIN
+                    scMain.SplitterDistance = _main
                 Else 'Hide
                     scMain.SplitterDistance = scMain.Width
                 End If
@@ -263,26 +263,26 @@ Partial Public Class Main
     Private Function GetUserInput(ByRef tb As TextBox) As String
         If Not startPath Like "*Debug" Then On Error Resume Next
         Dim result As String = String.Empty
-        Dim temp As String = String.Empty
-        Dim startindex As Integer = 0
+        Dim beforeCaret As String = String.Empty
+        Dim spaceindex As Integer = 0
         Dim commaindex As Integer = 0
         Dim breakindex As Integer = 0
         Dim startpos As Integer = 0
-        Dim nextindex As Integer = 0
+        Dim nextspaceindex As Integer = 0
         Dim nextcommaindex As Integer = 0
         Dim nextbreakindex As Integer = 0
-        Dim midlength As Integer = 0
+        Dim wordlength As Integer = 0
 
         ' Only the text before the caret is searched, so the word under the caret starts after the
         ' nearest delimiter to its left.
-        temp = tb.Text.Substring(0, tb.SelectionStart)
-        startindex = temp.LastIndexOf(" ")
-        commaindex = temp.LastIndexOf(",")
-        breakindex = temp.LastIndexOf(ControlChars.NewLine)
+        beforeCaret = tb.Text.Substring(0, tb.SelectionStart)
+        spaceindex = beforeCaret.LastIndexOf(" ")
+        commaindex = beforeCaret.LastIndexOf(",")
+        breakindex = beforeCaret.LastIndexOf(ControlChars.NewLine)
 
         ' A start after a space, a comma or a line break is taken, whichever lies furthest right.
         ' With no delimiter, LastIndexOf gives -1 and the word starts at 0.
-        startpos = startindex + 1
+        startpos = spaceindex + 1
         If commaindex > -1 Then
             If startpos < commaindex + 1 Then startpos = commaindex + 1
         End If
@@ -295,18 +295,18 @@ Partial Public Class Main
         ' The rest of the text from the word start is then cut at the first following space, comma
         ' or break that is closest.
         result = tb.Text.Substring(startpos)
-        nextindex = result.IndexOf(" ")
+        nextspaceindex = result.IndexOf(" ")
         nextcommaindex = result.IndexOf(",")
         nextbreakindex = result.IndexOf(ControlChars.NewLine)
-        midlength = nextindex
+        wordlength = nextspaceindex
         If nextcommaindex > -1 Then
-            If midlength = -1 OrElse midlength > nextcommaindex Then midlength = nextcommaindex
+            If wordlength = -1 OrElse wordlength > nextcommaindex Then wordlength = nextcommaindex
         End If
         If nextbreakindex > -1 Then
-            If midlength = -1 OrElse midlength > nextbreakindex Then midlength = nextbreakindex
+            If wordlength = -1 OrElse wordlength > nextbreakindex Then wordlength = nextbreakindex
         End If
-        If midlength > -1 Then
-            result = result.Substring(0, midlength)
+        If wordlength > -1 Then
+            result = result.Substring(0, wordlength)
         End If
 
         Return result
@@ -324,8 +324,8 @@ Partial Public Class Main
         If Not startPath Like "*Debug" Then On Error Resume Next
         lbFilter.Visible = False
         pColor.Visible = False
-        Dim lastTB As Control = CType(sender, Control)
-        Select Case lastTB.Name
+        Dim tb As Control = CType(sender, Control)
+        Select Case tb.Name
             Case "tbTo"
                 ' The height toggles between 23 and 115, and any other height becomes 23. The
                 ' other two boxes are reset, so at most one box is enlarged.
@@ -342,7 +342,7 @@ Partial Public Class Main
                 tbCC.Height = 23
         End Select
         ' The enlarged box is brought to the front so it covers the boxes below it.
-        lastTB.BringToFront()
+        tb.BringToFront()
     End Sub
 
 
@@ -360,7 +360,7 @@ Partial Public Class Main
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub tlv_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tlvAtts.DragDrop
+    Private Sub tlvAtts_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tlvAtts.DragDrop
         If Not startPath Like "*Debug" Then On Error Resume Next
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim myFilesAndFolders() As String
@@ -388,8 +388,8 @@ Partial Public Class Main
             MsgBox(GetLangText("drive_att"), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-        Dim fso1 As New IWshRuntimeLibrary.FileSystemObject
-        Dim f As IWshRuntimeLibrary.Folder = fso1.GetFolder(folderToAdd)
+        Dim fso As New IWshRuntimeLibrary.FileSystemObject
+        Dim f As IWshRuntimeLibrary.Folder = fso.GetFolder(folderToAdd)
 
         Dim item As ListViewItem
         ' The Tag holds the full folder path. A folder already listed, compared without case, is

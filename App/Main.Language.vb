@@ -187,13 +187,13 @@ Partial Public Class Main
         ' Left at 0 (chType) unless chTime or chRepeat carries a sort arrow. If both carry one,
         ' chRepeat wins with 2. The arrows must be read here, before the new texts below overwrite
         ' them.
-        Dim intIndex As Integer
+        Dim column As Integer
         If chTime.Text.Contains("▲") OrElse chTime.Text.Contains("▼") Then
-            intIndex = 1
+            column = 1
         End If
         chTime.Text = GetLangText("time2")
         If chRepeat.Text.Contains("▲") OrElse chRepeat.Text.Contains("▼") Then
-            intIndex = 2
+            column = 2
         End If
         chRepeat.Text = GetLangText("repeat")
         chTemp.Text = GetLangText("temp")
@@ -202,11 +202,11 @@ Partial Public Class Main
             ' Columns are indexed by position, so tlvSche must keep chType, chTime and chRepeat as
             ' columns 0, 1 and 2. Any Sorting value other than Ascending, None included, gets the
             ' down arrow.
-            With Me.tlvSche.Columns(intIndex)
+            With Me.tlvSche.Columns(column)
                 .Text = .Text + " ▲"
             End With
         Else
-            With Me.tlvSche.Columns(intIndex)
+            With Me.tlvSche.Columns(column)
                 .Text = .Text + " ▼"
             End With
         End If
@@ -235,7 +235,7 @@ Partial Public Class Main
             ' entry's text and that comparison must come from the same language.
             .DropDownItems.Add(GetLangText("free_key"))
         End With
-        Dim intCheck As Boolean
+        Dim langChecked As Boolean
         ' An item is checked only when the saved code and its display name both match. These pairs
         ' must agree with the Select Case in tsddbLang_DropDownItemClicked. The menu was rebuilt
         ' just above, so no check mark is left over from before.
@@ -258,14 +258,14 @@ Partial Public Class Main
                        (My.Settings.lang = "ko" AndAlso .Text = "한국어") OrElse
                     (My.Settings.lang = "tc" AndAlso .Text = "繁體中文") Then
                         .Checked = True
-                        intCheck = True
+                        langChecked = True
                         Exit For
                     End If
                 End With
             End If
         Next
         ' A saved code with no match here falls back to checking "English".
-        If Not intCheck Then
+        If Not langChecked Then
             For Each i In tsddbLang.DropDownItems
                 If TypeOf i Is ToolStripMenuItem Then
                     With CType(i, ToolStripMenuItem)
@@ -296,7 +296,7 @@ Partial Public Class Main
 
         ' Kept so the texts are reloaded only when the code actually changes. Picking the current
         ' language, or the free_key entry, reloads nothing.
-        Dim sLang As String = My.Settings.lang
+        Dim previousLang As String = My.Settings.lang
         Select Case e.ClickedItem.Text
             Case "Deutsch"
                 My.Settings.lang = "de"
@@ -337,7 +337,7 @@ Partial Public Class Main
         ' Saved on every click, even when nothing changed.
         My.Settings.Save()
 
-        If sLang <> My.Settings.lang Then
+        If previousLang <> My.Settings.lang Then
             ' Reads startPath\langs\<code>.xml, for example "\langs\pt_br.xml", with LANG_TEXT as
             ' the root element. Both xdL and xeL are replaced before LoadLangText runs, so any
             ' lookup through xeL during it sees the new file.

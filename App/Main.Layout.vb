@@ -170,13 +170,13 @@ Partial Public Class Main
                 DataService.SaveTemplate(False)
             End If
         End If
-        _R2PPrompt = False
+        _suggestRecipients = False
 
         DataService.LoadTemplate($"{Declarer.tPath}{tlvTemps.SelectedItems(0).Text}.amsse")
         ' This is reset after loading, so that change handlers fired during the load do not count
         ' as edits.
         Declarer.templateChanged = False
-        _R2PPrompt = True
+        _suggestRecipients = True
     End Sub
 
     Private Sub cbAcc_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbAcc.SelectedIndexChanged
@@ -193,21 +193,21 @@ Partial Public Class Main
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' The window is maximised before it shows, and Me_Resize leaves it alone meanwhile:
         ' Mono still reports it minimised while it shows it again.
-        _doNothing = True
+        _showingFromTray = True
         Me.WindowState = FormWindowState.Maximized
         Me.Show()
         Me.Activate()
-        _doNothing = False
+        _showingFromTray = False
     End Sub
 
     Private Sub Me_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' Minimizing hides the window; clicking the tray icon brings it back maximized.
-        If _doNothing Then Exit Sub
+        If _showingFromTray Then Exit Sub
         If Me.WindowState = FormWindowState.Minimized Then Me.Hide()
     End Sub
 
-    Private Sub tPos_Tick(sender As Object, e As EventArgs) Handles tStart.Tick
+    Private Sub tStart_Tick(sender As Object, e As EventArgs) Handles tStart.Tick
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' The timer is used only once, after startup.
         tStart.Stop()

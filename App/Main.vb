@@ -129,16 +129,8 @@ Partial Public Class Main
     Friend WithEvents tsmiNew As ToolStripMenuItem
     Friend WithEvents zalvinia2 As ToolStripSeparator
 
-    ''' <summary>
-    ''' These fields are plain state and are not WithEvents, so no Handles clause can bind to them.
-    ''' Until code assigns them, the Booleans read False and the Integers read 0.
-    ''' </summary>
-    Private _R2PPrompt As Boolean
-    Private _doNothing As Boolean
-    ''' <summary>
-    ''' This field holds a reference to an existing TextBox, not a copy. It starts as Nothing, so
-    ''' reading any member through it before it is assigned throws a NullReferenceException.
-    ''' </summary>
+    Private _suggestRecipients As Boolean
+    Private _showingFromTray As Boolean
     Private _activeTB As TextBox
     Private _saving As Boolean
     Private _left As Integer
