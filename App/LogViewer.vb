@@ -6,7 +6,6 @@ Imports System.Drawing
 
 Public Class LogViewer
 
-#Region "Make pie chart"
     Private Sub Me_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Errors are swallowed unless startPath ends in "Debug".
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
@@ -21,7 +20,7 @@ Public Class LogViewer
         tlvS.Columns(8).ImageIndex = 0
         tlvS.Columns(9).ImageIndex = 1
         tlvS.Columns(10).ImageIndex = 2
-        Dim dic As IO.DirectoryInfo
+        Dim templateDir As IO.DirectoryInfo
         With pc
             ' These three arrays must keep the same length and the same success, failure,
             ' cancelled order as the values set in UpdateChart.
@@ -64,10 +63,10 @@ Public Class LogViewer
         ' Add items to Templates combo box
         cbEmails.Items.Clear()
         cbEmails.Items.Add(SelfService.GetLangText("all"))
-        dic = New IO.DirectoryInfo(Declarer.tPath)
+        templateDir = New IO.DirectoryInfo(Declarer.tPath)
         ' Of the "simple-personalized-template-*" files, only the one for the current language is
         ' listed.
-        For Each fi As FileInfo In dic.GetFiles
+        For Each fi As FileInfo In templateDir.GetFiles
             If fi.Extension.ToLower = ".amsse" Then
                 If fi.Name Like "simple-personalized-template-*" Then
                     If fi.Name = "simple-personalized-template-" & My.Settings.lang & ".amsse" Then cbEmails.Items.Add(fi.Name.Replace(".amsse", ""))
@@ -90,7 +89,6 @@ Public Class LogViewer
             tlvD.Sorting = SortOrder.Ascending
         End With
     End Sub
-#End Region
 
 #Region "Click full detail tlv"
     ''' <summary>
@@ -128,16 +126,15 @@ Public Class LogViewer
 
 #End Region
 
-#Region "Not get information and clean full detail tlv if not select record on tbSummary"
     Private Sub tlvS_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlvS.DoubleClick
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
 
         If tlvS.SelectedItems.Count > 0 Then
             With tlvS.SelectedItems(0)
                 ' tPath is joined to the name with no separator added.
-                Dim tempFile As String = Declarer.tPath & .Text & ".amsse"
-                If FileIO.FileSystem.FileExists(tempFile) Then
-                    Shell("notepad.exe """ & tempFile & """", AppWinStyle.NormalFocus)
+                Dim templateFile As String = Declarer.tPath & .Text & ".amsse"
+                If FileIO.FileSystem.FileExists(templateFile) Then
+                    Shell("notepad.exe """ & templateFile & """", AppWinStyle.NormalFocus)
                 Else
                     MsgBox(SelfService.GetLangText("unsaved_temp"), MsgBoxStyle.Exclamation)
                 End If
@@ -213,7 +210,6 @@ Public Class LogViewer
             End If
         End With
     End Sub
-#End Region
 
 #Region "Resize controls"
     Private Sub Me_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
@@ -330,10 +326,10 @@ Public Class LogViewer
             ElseIf cbExact.Text Like SelfService.GetLangText("this_mon") & "*" Then
                 DataService.LoadLog(New DateTime(Now.Year, Now.Month, 1), Now, Template)
             ElseIf cbExact.Text Like SelfService.GetLangText("last_mon") & "*" Then
-                Dim dtmp As DateTime = Now.AddMonths(-1)
+                Dim lastMonth As DateTime = Now.AddMonths(-1)
                 ' This covers the whole previous month. Run in January, it is December of the year
                 ' before. Run in March, it ends on February 28 or 29.
-                DataService.LoadLog(New DateTime(dtmp.Year, dtmp.Month, 1), New DateTime(dtmp.Year, dtmp.Month, DateTime.DaysInMonth(dtmp.Year, dtmp.Month)), Template)
+                DataService.LoadLog(New DateTime(lastMonth.Year, lastMonth.Month, 1), New DateTime(lastMonth.Year, lastMonth.Month, DateTime.DaysInMonth(lastMonth.Year, lastMonth.Month)), Template)
             End If
         Else
             DataService.LoadLog(dtpF.Value, dtpT.Value, Template)

@@ -27,14 +27,14 @@ Public Class MacroEditor
             cbCate.SelectedIndex = 0
             tbName.Select()
         Else
-            Dim _li As ListViewItem = CType(MacrosManager.Tag, ListViewItem)
+            Dim li As ListViewItem = CType(MacrosManager.Tag, ListViewItem)
             ' The name is appended to the title so it never equals the add title, which CheckMacro
             ' uses to tell add mode from edit mode.
-            Me.Text = GetLangText("edit_macro") & _li.Text
-            tbName.Text = _li.Text
-            tbText.Text = _li.SubItems(1).Text
-            cbCate.Text = _li.SubItems(2).Text
-            If _li.Tag IsNot Nothing Then  'macro has arguments defined, so name is not editable
+            Me.Text = GetLangText("edit_macro") & li.Text
+            tbName.Text = li.Text
+            tbText.Text = li.SubItems(1).Text
+            cbCate.Text = li.SubItems(2).Text
+            If li.Tag IsNot Nothing Then  'macro has arguments defined, so name is not editable
                 tbName.Enabled = False
                 tbText.Select()
             Else
@@ -80,8 +80,8 @@ Public Class MacroEditor
         ElseIf Not tbName.Enabled Then
             Return True
         Else
-            For Each _li As ListViewItem In MacrosManager.tlv.Items
-                If _li.Text = tbName.Text.Trim Then
+            For Each li As ListViewItem In MacrosManager.tlv.Items
+                If li.Text = tbName.Text.Trim Then
                     ' When editing, a match with the selected item's own name is allowed.
                     If Me.Text = GetLangText("add_macro") OrElse tbName.Text.Trim <> MacrosManager.tlv.SelectedItems(0).Text Then
                         MsgBox(GetLangText("dup_macro"), MsgBoxStyle.Information)
@@ -96,11 +96,11 @@ Public Class MacroEditor
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim _wid As Integer
-        For Each _c As Control In Me.Controls
+        Dim labelRight As Integer
+        For Each c As Control In Me.Controls
             ' AccessibleDescription holds the translation key; controls without one keep their
             ' designer text.
-            If _c.AccessibleDescription IsNot Nothing AndAlso _c.AccessibleDescription.Length > 0 Then _c.Text = GetLangText(_c.AccessibleDescription)
+            If c.AccessibleDescription IsNot Nothing AndAlso c.AccessibleDescription.Length > 0 Then c.Text = GetLangText(c.AccessibleDescription)
         Next
 
         ' Index 0 must be "my_info", since add mode selects index 0.
@@ -112,15 +112,15 @@ Public Class MacroEditor
 
         ' Right-aligns the labels on the widest one. With widths 74, 63 and 55, the edge is 83 and
         ' the boxes start at 92.
-        _wid = l1.Width
-        If l2.Width > _wid Then _wid = l2.Width
-        If l3.Width > _wid Then _wid = l3.Width
-        _wid += 9
-        l1.Left = _wid - l1.Width
-        l2.Left = _wid - l2.Width
-        l3.Left = _wid - l3.Width
+        labelRight = l1.Width
+        If l2.Width > labelRight Then labelRight = l2.Width
+        If l3.Width > labelRight Then labelRight = l3.Width
+        labelRight += 9
+        l1.Left = labelRight - l1.Width
+        l2.Left = labelRight - l2.Width
+        l3.Left = labelRight - l3.Width
 
-        tbName.Left = _wid + 9
+        tbName.Left = labelRight + 9
         tbText.Left = tbName.Left
         cbCate.Left = tbName.Left
         Me.ClientSize = New System.Drawing.Size(tbName.Left + tbName.Width + 9, Me.ClientSize.Height)

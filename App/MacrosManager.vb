@@ -133,10 +133,10 @@ Public Class MacrosManager
       Me.Text = SelfService.GetLangText(Me.AccessibleDescription)
       ' AccessibleDescription is the translation key, and controls without one keep their designer
       ' text. Columns use Tag instead.
-      For Each lab As Control In Me.Controls
-        If lab.AccessibleDescription IsNot Nothing Then
-          If lab.AccessibleDescription.Length > 0 Then
-            lab.Text = SelfService.GetLangText(lab.AccessibleDescription)
+      For Each c As Control In Me.Controls
+        If c.AccessibleDescription IsNot Nothing Then
+          If c.AccessibleDescription.Length > 0 Then
+            c.Text = SelfService.GetLangText(c.AccessibleDescription)
           End If
         End If
       Next

@@ -120,11 +120,11 @@ jobEnd:
     ''' </summary>
     Private Sub Finish()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim rests As New Dictionary(Of String, String)
+        Dim logEntry As New Dictionary(Of String, String)
         Dim contentStr As String = String.Empty
         Dim num As Integer = macTo.Count + macCC.Count + macBCC.Count
 
-        With rests
+        With logEntry
             .Add("Template", _template)
             .Add("OBO", "N")
             .Add("Method", "M")
@@ -149,7 +149,7 @@ jobEnd:
             contentStr = contentStr.Substring(0, contentStr.Length - 4)
             .Add("Receivers", contentStr)
         End With
-        DataService.Log(rests)
+        DataService.Log(logEntry)
 
         If _succeed Then
             ' One successful job counts once, whatever the number of recipients (as in the service).

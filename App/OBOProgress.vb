@@ -167,7 +167,7 @@ Public Class OBOProgress
     ''' </summary>
     Private Sub SendThread(ByVal sn As Object)
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim no As Integer = CInt(sn)
+        Dim threadNo As Integer = CInt(sn)
         Dim accForThread As String = String.Empty
         Dim smtpForThread As TSSFL.Net.Mail.SMTP
         Dim tmmForThread As New TSSFL.Net.Mail.TMailMessage
@@ -175,12 +175,12 @@ Public Class OBOProgress
         Dim obo As SendOne
         Dim first As Boolean = True
 
-        If _tItems(no).Count < 1 Then Exit Sub
+        If _tItems(threadNo).Count < 1 Then Exit Sub
 
         accForThread = _acc
         smtpForThread = New TSSFL.Net.Mail.SMTP
         If ConnectSMTP(smtpForThread, accForThread, selProxy) Then
-            If smtpForThread.StartSession Then GoTo kid
+            If smtpForThread.StartSession Then GoTo sessionReady
             smtpForThread.QuitSession()
             smtpForThread.Disconnect()
         End If
@@ -190,7 +190,7 @@ Public Class OBOProgress
             accForThread = My.Settings.defSMTP
             smtpForThread = New TSSFL.Net.Mail.SMTP
             If ConnectSMTP(smtpForThread, accForThread, selProxy) Then
-                If smtpForThread.StartSession Then GoTo kid
+                If smtpForThread.StartSession Then GoTo sessionReady
                 smtpForThread.QuitSession()
                 smtpForThread.Disconnect()
             End If
@@ -199,21 +199,21 @@ Public Class OBOProgress
         ' Any other working account.
         accForThread = SelectSMTP(False, selProxy, String.Empty, _acc)
         If accForThread.Length < 1 Then
-            MarkAll(no, "-", SelfService.GetLangText("no_smtp"))
+            MarkAll(threadNo, "-", SelfService.GetLangText("no_smtp"))
             Exit Sub
         End If
         smtpForThread = New TSSFL.Net.Mail.SMTP
         If ConnectSMTP(smtpForThread, accForThread, selProxy) Then
             If smtpForThread.StartSession = False Then
-                MarkAll(no, accForThread, SelfService.GetLangText("not_login"))
-                GoTo dia
+                MarkAll(threadNo, accForThread, SelfService.GetLangText("not_login"))
+                GoTo endSession
             End If
         Else
-            MarkAll(no, accForThread, SelfService.GetLangText("not_conn"))
+            MarkAll(threadNo, accForThread, SelfService.GetLangText("not_conn"))
             Exit Sub
         End If
 
-kid:
+sessionReady:
         ' The parts every message shares come from tmmMain.
         With tmmForThread
             .Subject = tmmMain.Subject
@@ -226,15 +226,15 @@ kid:
         End With
 
         If SetMailSMTPInfo(tmmForThread, accForThread) = False Then
-            MarkAll(no, accForThread, SelfService.GetLangText("lost"))
-            GoTo dia
+            MarkAll(threadNo, accForThread, SelfService.GetLangText("lost"))
+            GoTo endSession
         End If
 
         ' One SendOne serves the whole thread: each Send points it at the next row. A new one per
         ' row would leave the earlier ones listening to the same SMTP object, and a later error
         ' would be written into the reason of a row already failed.
         obo = New SendOne()
-        For Each i As Integer In _tItems(no)
+        For Each i As Integer In _tItems(threadNo)
             li = _items(i)
 
             ' oboInterval seconds between two messages of this thread; Stop ends the wait.
@@ -274,17 +274,17 @@ kid:
         Next
 
 ' Reached only when a session was started.
-dia:
+endSession:
         smtpForThread.QuitSession()
         smtpForThread.Disconnect()
     End Sub
 
     ''' <summary>
-    ''' Marks every recipient of thread sn as failed with the account and reason given.
+    ''' Marks every recipient of thread threadNo as failed with the account and reason given.
     ''' </summary>
-    Private Sub MarkAll(ByVal sn As Integer, ByVal acc As String, ByVal reason As String)
+    Private Sub MarkAll(ByVal threadNo As Integer, ByVal acc As String, ByVal reason As String)
         If Not startPath Like "*Debug" Then On Error Resume Next
-        For Each i As Integer In _tItems(sn)
+        For Each i As Integer In _tItems(threadNo)
             Me.Invoke(New Action(Of ListViewItem, Integer, String, String, String)(AddressOf SetResult), _items(i), _FAILED, acc, SelfService.GetLangText("failure"), reason)
         Next
     End Sub
@@ -342,12 +342,12 @@ dia:
     ''' </summary>
     Private Sub Finish()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim rests As New Dictionary(Of String, String)
+        Dim logEntry As New Dictionary(Of String, String)
         Dim contentStr As String = String.Empty
         Dim succeed As Integer, failed As Integer, cancelled As Integer
         Dim acc As String, result As String, reason As String
 
-        With rests
+        With logEntry
             .Add("Template", _template)
             .Add("OBO", "Y")
             .Add("Method", "M")
@@ -375,7 +375,7 @@ dia:
             .Add("Cancels", cancelled.ToString)
             .Add("Receivers", contentStr)
         End With
-        DataService.Log(rests)
+        DataService.Log(logEntry)
 
         If succeed > 0 Then
             ' One job counts once, whatever the number of recipients (as in the service).

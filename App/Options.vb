@@ -698,7 +698,7 @@ Public Class Options
 
     End Function
 
-    Private Sub tbCC_GotFocus(sender As Object, e As EventArgs) Handles tbGetCopy.GotFocus
+    Private Sub tbGetCopy_GotFocus(sender As Object, e As EventArgs) Handles tbGetCopy.GotFocus
 
         If Not startPath Like "*Debug" Then On Error Resume Next
 

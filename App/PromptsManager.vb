@@ -71,9 +71,9 @@ Me_Input:
                 End If
 
                 If MsgBox(GetLangText("del_rec_p"), vbQuestion + vbYesNoCancel + vbDefaultButton2) = MsgBoxResult.Yes Then
-                    Dim rs As String = String.Empty
+                    Dim content As String = String.Empty
                     Dim sr As New IO.StreamReader(promptFile, UTF8)
-                    rs = sr.ReadToEnd
+                    content = sr.ReadToEnd
                     sr.Close()
 
                     ' Walks backwards so RemoveAt does not shift indexes still to be checked.
@@ -81,13 +81,13 @@ Me_Input:
                         If lb.GetSelected(i) Then
                             ' Matches the whole line, from the line end before it (one is put in
                             ' front of the first line) to the CRLF that WriteLine appends.
-                            rs = (vbNewLine & rs).Replace(vbNewLine & lb.Items(i).ToString & vbNewLine, vbNewLine).Substring(vbNewLine.Length)
+                            content = (vbNewLine & content).Replace(vbNewLine & lb.Items(i).ToString & vbNewLine, vbNewLine).Substring(vbNewLine.Length)
                             lb.Items.RemoveAt(i)
                         End If
                     Next
 
                     Dim sw As New IO.StreamWriter(promptFile, False, UTF8)
-                    sw.Write(rs)
+                    sw.Write(content)
                     sw.Close()
 
                     ' Restores the placeholder that the Items(0) checks rely on.
@@ -151,16 +151,16 @@ Me_Input2:
                     GoTo Me_Input2
                 End If
 
-                Dim tx As String = String.Empty
+                Dim content As String = String.Empty
                 Dim sr As New IO.StreamReader(promptFile, UTF8)
-                tx = sr.ReadToEnd
+                content = sr.ReadToEnd
                 sr.Close()
                 ' Replaces every line that holds the old text, whether or not the last line ends
                 ' in CRLF.
-                tx = (vbCrLf & tx & vbCrLf).Replace(vbCrLf & lb.SelectedItem.ToString & vbCrLf, vbCrLf & newitem & vbCrLf)
-                tx = tx.Substring(2, tx.Length - 4)
+                content = (vbCrLf & content & vbCrLf).Replace(vbCrLf & lb.SelectedItem.ToString & vbCrLf, vbCrLf & newitem & vbCrLf)
+                content = content.Substring(2, content.Length - 4)
                 Dim sw As New IO.StreamWriter(promptFile, False, UTF8)
-                sw.Write(tx)
+                sw.Write(content)
                 sw.Close()
 
                 lb.Items(lb.SelectedIndex) = newitem
@@ -207,9 +207,9 @@ Me_Input2:
         ' AccessibleDescription holds the text key. Controls without one keep their designer text.
         Me.Text = GetLangText(Me.AccessibleDescription)
 
-        For Each icontrol As Control In Me.Controls
-            If icontrol.AccessibleDescription IsNot Nothing AndAlso icontrol.AccessibleDescription.Length > 0 Then
-                icontrol.Text = GetLangText(icontrol.AccessibleDescription)
+        For Each c As Control In Me.Controls
+            If c.AccessibleDescription IsNot Nothing AndAlso c.AccessibleDescription.Length > 0 Then
+                c.Text = GetLangText(c.AccessibleDescription)
             End If
         Next
     End Sub

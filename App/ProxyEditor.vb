@@ -79,15 +79,15 @@ Err:
         Select Case Options.Tag.ToString
             Case "E", "C"
                 With Options.tlvProxies.SelectedItems(0)
-                    Dim tmpNode As Xml.XmlNode = QueryProxy(.Text, .SubItems(1).Text, .SubItems(2).Text)
-                    Me.Text = IIf(Options.Tag.ToString = "E", GetLangText("edit_proxy") & tmpNode.Attributes("server").Value & ":" & tmpNode.Attributes("port").Value, GetLangText("add_proxy")).ToString
-                    tbAddr.Text = tmpNode.Attributes("server").Value
-                    tbPort.Text = tmpNode.Attributes("port").Value
+                    Dim proxyNode As Xml.XmlNode = QueryProxy(.Text, .SubItems(1).Text, .SubItems(2).Text)
+                    Me.Text = IIf(Options.Tag.ToString = "E", GetLangText("edit_proxy") & proxyNode.Attributes("server").Value & ":" & proxyNode.Attributes("port").Value, GetLangText("add_proxy")).ToString
+                    tbAddr.Text = proxyNode.Attributes("server").Value
+                    tbPort.Text = proxyNode.Attributes("port").Value
                     cbProtocol.SelectedIndex = 0
-                    cbAuth.Checked = tmpNode.Attributes("auth").Value = "Y"
-                    tbUser.Text = tmpNode.Attributes("user").Value
+                    cbAuth.Checked = proxyNode.Attributes("auth").Value = "Y"
+                    tbUser.Text = proxyNode.Attributes("user").Value
                     ' The password attribute holds Base64 of UTF-8 bytes.
-                    tbPasswd.Text = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(tmpNode.Attributes("passwd").Value))
+                    tbPasswd.Text = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(proxyNode.Attributes("passwd").Value))
                     tbAddr.Select()
                 End With
             Case "A"
@@ -117,32 +117,32 @@ Err:
     ''' </summary>
     Public Function CheckProxy() As Boolean
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Dim pS As String = String.Empty
-        Dim pP As String = String.Empty
-        Dim pU As String = String.Empty
+        Dim server As String = String.Empty
+        Dim port As String = String.Empty
+        Dim user As String = String.Empty
         CheckProxy = False
-        pS = tbAddr.Text.Trim
-        pP = tbPort.Text
-        pU = tbUser.Text.Trim
-        If pS.Length = 0 Then
+        server = tbAddr.Text.Trim
+        port = tbPort.Text
+        user = tbUser.Text.Trim
+        If server.Length = 0 Then
             MsgBox(GetLangText("lost_server"), vbInformation)
             tbAddr.Select()
-        ElseIf pP.Length = 0 Then
+        ElseIf port.Length = 0 Then
             MsgBox(GetLangText("lost_port"), vbInformation)
             tbPort.Select()
-        ElseIf cbAuth.Checked AndAlso pU.Length = 0 Then
+        ElseIf cbAuth.Checked AndAlso user.Length = 0 Then
             MsgBox(GetLangText("lost_user"), vbInformation)
             tbUser.Select()
-        ElseIf pS.Contains(Chr(34)) Then
+        ElseIf server.Contains(Chr(34)) Then
             MsgBox(GetLangText("server_quote"), vbInformation)
             tbAddr.Select()
-        ElseIf pU.Contains(Chr(34)) Then
+        ElseIf user.Contains(Chr(34)) Then
             MsgBox(GetLangText("user_quote"), vbInformation)
             tbUser.Select()
         Else
             For Each li As ListViewItem In Options.tlvProxies.Items
                 ' The host is compared without case, while the port and user are compared exactly.
-                If li.Text.ToLower = pS.ToLower AndAlso li.SubItems(1).Text = pP AndAlso li.SubItems(2).Text = pU Then
+                If li.Text.ToLower = server.ToLower AndAlso li.SubItems(1).Text = port AndAlso li.SubItems(2).Text = user Then
                     If Me.Text = GetLangText("add_proxy") Then
                         MsgBox(GetLangText("dup_proxy"), vbInformation)
                         tbAddr.Select()
@@ -150,7 +150,7 @@ Err:
                     Else
                         ' When editing, a match is allowed only if it is the selected row itself.
                         With Options.tlvProxies.SelectedItems(0)
-                            If (pS & pP).ToLower & pU <> (.Text & .SubItems(1).Text).ToLower & .SubItems(2).Text Then
+                            If (server & port).ToLower & user <> (.Text & .SubItems(1).Text).ToLower & .SubItems(2).Text Then
                                 MsgBox(GetLangText("dup_proxy"), vbInformation)
                                 tbAddr.Select()
                                 Exit Function
@@ -166,7 +166,7 @@ Err:
 
     Private Sub LoadLangText()
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
-        Dim th As Integer
+        Dim labelWidth As Integer
         ' A non-empty AccessibleDescription is used as the key for the control's translated text.
         For Each ctl As Control In Controls
             If ctl.AccessibleDescription IsNot Nothing Then
@@ -179,19 +179,19 @@ Err:
 
         ' Each label column is as wide as its widest label plus 9, so both labels end at the same
         ' right edge.
-        th = lP.Width
-        If lUser.Width > th Then th = lUser.Width
-        th = th + 9
-        lP.Left = tbAddr.Left + tbAddr.Width + th - lP.Width
-        lUser.Left = tbAddr.Left + tbAddr.Width + th - lUser.Width
+        labelWidth = lP.Width
+        If lUser.Width > labelWidth Then labelWidth = lUser.Width
+        labelWidth = labelWidth + 9
+        lP.Left = tbAddr.Left + tbAddr.Width + labelWidth - lP.Width
+        lUser.Left = tbAddr.Left + tbAddr.Width + labelWidth - lUser.Width
 
         tbPort.Left = lP.Left + lP.Width + 9
         tbUser.Left = tbPort.Left
-        th = lPro.Width
-        If lPasswd.Width > th Then th = lPasswd.Width
-        th = th + 9
-        lPro.Left = tbPort.Left + tbPort.Width + th - lPro.Width
-        lPasswd.Left = tbUser.Left + tbUser.Width + th - lPasswd.Width
+        labelWidth = lPro.Width
+        If lPasswd.Width > labelWidth Then labelWidth = lPasswd.Width
+        labelWidth = labelWidth + 9
+        lPro.Left = tbPort.Left + tbPort.Width + labelWidth - lPro.Width
+        lPasswd.Left = tbUser.Left + tbUser.Width + labelWidth - lPasswd.Width
 
         cbProtocol.Left = lPro.Left + lPro.Width + 9
         tbPasswd.Left = cbProtocol.Left

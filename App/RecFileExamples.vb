@@ -54,8 +54,8 @@ Public Class RecFileExamples
 
         ' Only direct children are visited; each AccessibleDescription is the language key, and
         ' controls without one, like PictureBox1, keep their designer text.
-        For Each lab As Control In Me.Controls
-            If lab.AccessibleDescription IsNot Nothing AndAlso lab.AccessibleDescription.Length > 0 Then lab.Text = GetLangText(lab.AccessibleDescription)
+        For Each c As Control In Me.Controls
+            If c.AccessibleDescription IsNot Nothing AndAlso c.AccessibleDescription.Length > 0 Then c.Text = GetLangText(c.AccessibleDescription)
         Next
     End Sub
 

@@ -203,29 +203,29 @@ Public Class SMTPEditor
         Select Case Options.Tag.ToString
             Case "E", "C"
                 With Options.tlvSMTPs.SelectedItems(0)
-                    Dim xReturn As XmlNode = QuerySMTP(.SubItems(2).Text)
+                    Dim smtpNode As XmlNode = QuerySMTP(.SubItems(2).Text)
 
-                    Text = IIf(Options.Tag.ToString = "E", GetLangText("edit_smtp") & xReturn.Attributes("email").Value, GetLangText("add_smtp")).ToString
+                    Text = IIf(Options.Tag.ToString = "E", GetLangText("edit_smtp") & smtpNode.Attributes("email").Value, GetLangText("add_smtp")).ToString
 
-                    tbServer.Text = xReturn.Attributes("server").Value
-                    tbUser.Text = xReturn.Attributes("user").Value
-                    tbEmail.Text = xReturn.Attributes("email").Value
-                    tbDisp.Text = xReturn.Attributes("dname").Value
+                    tbServer.Text = smtpNode.Attributes("server").Value
+                    tbUser.Text = smtpNode.Attributes("user").Value
+                    tbEmail.Text = smtpNode.Attributes("email").Value
+                    tbDisp.Text = smtpNode.Attributes("dname").Value
 
-                    tbSDisp.Text = xReturn.Attributes("sendername").Value
-                    tbSEmail.Text = xReturn.Attributes("senderemail").Value
+                    tbSDisp.Text = smtpNode.Attributes("sendername").Value
+                    tbSEmail.Text = smtpNode.Attributes("senderemail").Value
 
-                    tbRRDisp.Text = xReturn.Attributes("replyname").Value
-                    tbRREmail.Text = xReturn.Attributes("replyemail").Value
+                    tbRRDisp.Text = smtpNode.Attributes("replyname").Value
+                    tbRREmail.Text = smtpNode.Attributes("replyemail").Value
 
-                    tbRRRDisp.Text = xReturn.Attributes("receiptname").Value
-                    tbRRREmail.Text = xReturn.Attributes("receiptemail").Value
+                    tbRRRDisp.Text = smtpNode.Attributes("receiptname").Value
+                    tbRRREmail.Text = smtpNode.Attributes("receiptemail").Value
 
                     tbPasswd.Select()
 
-                    tbPort.Text = xReturn.Attributes("port").Value
+                    tbPort.Text = smtpNode.Attributes("port").Value
 
-                    Select Case xReturn.Attributes("protocol").Value
+                    Select Case smtpNode.Attributes("protocol").Value
                         Case "N"
                             rbNone.Checked = True
                         Case "S"
@@ -234,9 +234,9 @@ Public Class SMTPEditor
                             rbTLS.Checked = True
                     End Select
 
-                    cbAuth.Checked = xReturn.Attributes("auth").Value = "Y"
+                    cbAuth.Checked = smtpNode.Attributes("auth").Value = "Y"
 
-                    tbPasswd.Text = Encoding.UTF8.GetString(Convert.FromBase64String(xReturn.Attributes("passwd").Value))
+                    tbPasswd.Text = Encoding.UTF8.GetString(Convert.FromBase64String(smtpNode.Attributes("passwd").Value))
 
                 End With
             Case "AN"
@@ -295,49 +295,49 @@ Public Class SMTPEditor
             End If
         Next
 
-        Dim intLength As Integer = 0
+        Dim labelRight As Integer = 0
 
 
-        intLength = l1.Width
-        If l2.Width > intLength Then intLength = l2.Width
-        If l3.Width > intLength Then intLength = l3.Width
-        If l4.Width > intLength Then intLength = l4.Width
-        If l5.Width > intLength Then intLength = l5.Width
-        If l6.Width > intLength Then intLength = l6.Width
+        labelRight = l1.Width
+        If l2.Width > labelRight Then labelRight = l2.Width
+        If l3.Width > labelRight Then labelRight = l3.Width
+        If l4.Width > labelRight Then labelRight = l4.Width
+        If l5.Width > labelRight Then labelRight = l5.Width
+        If l6.Width > labelRight Then labelRight = l6.Width
 
-        intLength = intLength + 9
+        labelRight = labelRight + 9
 
-        l1.Left = intLength - l1.Width
-        l2.Left = intLength - l2.Width
-        l3.Left = intLength - l3.Width
-        l4.Left = intLength - l4.Width
-        l5.Left = intLength - l5.Width
-        l6.Left = intLength - l6.Width
+        l1.Left = labelRight - l1.Width
+        l2.Left = labelRight - l2.Width
+        l3.Left = labelRight - l3.Width
+        l4.Left = labelRight - l4.Width
+        l5.Left = labelRight - l5.Width
+        l6.Left = labelRight - l6.Width
 
-        tbServer.Left = intLength + 9
+        tbServer.Left = labelRight + 9
         tbUser.Left = tbServer.Left
         tbDisp.Left = tbServer.Left
         tbSDisp.Left = tbServer.Left
         tbRRDisp.Left = tbServer.Left
         tbRRRDisp.Left = tbServer.Left
 
-        intLength = l7.Width
-        If l8.Width > intLength Then intLength = l8.Width
-        If l9.Width > intLength Then intLength = l9.Width
-        If l10.Width > intLength Then intLength = l10.Width
-        If l11.Width > intLength Then intLength = l11.Width
-        If l12.Width > intLength Then intLength = l12.Width
+        labelRight = l7.Width
+        If l8.Width > labelRight Then labelRight = l8.Width
+        If l9.Width > labelRight Then labelRight = l9.Width
+        If l10.Width > labelRight Then labelRight = l10.Width
+        If l11.Width > labelRight Then labelRight = l11.Width
+        If l12.Width > labelRight Then labelRight = l12.Width
 
-        intLength = intLength + (tbServer.Left + tbServer.Width + 9)
+        labelRight = labelRight + (tbServer.Left + tbServer.Width + 9)
 
-        l7.Left = intLength - l7.Width
-        l8.Left = intLength - l8.Width
-        l9.Left = intLength - l9.Width
-        l10.Left = intLength - l10.Width
-        l11.Left = intLength - l11.Width
-        l12.Left = intLength - l12.Width
+        l7.Left = labelRight - l7.Width
+        l8.Left = labelRight - l8.Width
+        l9.Left = labelRight - l9.Width
+        l10.Left = labelRight - l10.Width
+        l11.Left = labelRight - l11.Width
+        l12.Left = labelRight - l12.Width
 
-        tbPort.Left = intLength + 9
+        tbPort.Left = labelRight + 9
 
         lSec.Left = cbAuth.Left + cbAuth.Width + 9
         rbNone.Left = lSec.Left + lSec.Width + 9

@@ -108,10 +108,10 @@ Public Class Schedule
 
         Select Case CType(sender, Control).Name
             Case "bAdd"
-                Dim type, sche, backup, repeat As String
+                Dim type, sche, timeSpec, repeat As String
                 type = String.Empty
                 sche = String.Empty
-                backup = String.Empty
+                timeSpec = String.Empty
                 repeat = String.Empty
 
                 Dim t As String = String.Empty
@@ -120,13 +120,13 @@ Public Class Schedule
                     Case rbYearly.Checked
                         type = "Yearly"
                         sche = GetLangText("yearly2")
-                        backup = Format(dtpYD.Value, "MM-dd") & " " & Format(dtpYT.Value, "HH:mm")
+                        timeSpec = Format(dtpYD.Value, "MM-dd") & " " & Format(dtpYT.Value, "HH:mm")
                     Case rbMonthly.Checked
                         type = "Monthly"
                         sche = GetLangText("monthly3")
                         ' The localized "last day" text is stored as the token LastDay, and the
                         ' display line turns it back.
-                        backup = cbMonthly.Text.Replace(GetLangText("last_day"), "LastDay") & " " & Format(dtpMT.Value, "HH:mm")
+                        timeSpec = cbMonthly.Text.Replace(GetLangText("last_day"), "LastDay") & " " & Format(dtpMT.Value, "HH:mm")
                     Case rbMonthly2.Checked
                         type = "Monthly"
                         sche = GetLangText("monthly3")
@@ -142,19 +142,19 @@ Public Class Schedule
                         End Select
                         ' Example: "Third 2 09:00" means the third Tuesday at 09:00, because 2 is
                         ' a weekday index from cbM2.
-                        backup = n & " " & cbM2.SelectedIndex & " " & Format(dtpMT2.Value, "HH:mm")
+                        timeSpec = n & " " & cbM2.SelectedIndex & " " & Format(dtpMT2.Value, "HH:mm")
                     Case rbWeekly.Checked
                         type = "Weekly"
                         sche = GetLangText("weekly2")
-                        backup = cbWeekday.SelectedIndex & " " & Format(dtpW.Value, "HH:mm")
+                        timeSpec = cbWeekday.SelectedIndex & " " & Format(dtpW.Value, "HH:mm")
                     Case rbDaily.Checked
                         type = "Daily"
                         sche = GetLangText("daily2")
-                        backup = Format(dtpD.Value, "HH:mm")
+                        timeSpec = Format(dtpD.Value, "HH:mm")
                     Case rbHourly.Checked
                         type = "Hourly"
                         sche = GetLangText("hourly2")
-                        backup = Format(nudHourly.Value, "00")
+                        timeSpec = Format(nudHourly.Value, "00")
                     Case rbSpec.Checked
                         ' A one-off time already in the past is refused before anything is added.
                         If dtpS.Value < Now Then
@@ -163,7 +163,7 @@ Public Class Schedule
                         End If
                         type = "Specific"
                         sche = GetLangText("spec1")
-                        backup = Format(dtpS.Value, "yyyy-MM-dd HH:mm")
+                        timeSpec = Format(dtpS.Value, "yyyy-MM-dd HH:mm")
                 End Select
                 If cbRepeat.Checked = True Then
                     ' Example: an interval of 26 and 1 time gives "26 * 1".
@@ -171,36 +171,36 @@ Public Class Schedule
                 End If
 
                 For Each li As ListViewItem In Main.tlvSche.Items
-                    If li.Text = sche AndAlso li.SubItems(1).Tag = backup Then
+                    If li.Text = sche AndAlso li.SubItems(1).Tag = timeSpec Then
                         MsgBox(GetLangText("item_exist"), vbInformation)
                         Exit Sub
                     End If
                 Next
 
-                ' t keeps the culture-independent form for the item's Tag. backup is rewritten
+                ' t keeps the culture-independent form for the item's Tag. timeSpec is rewritten
                 ' from here on as display text only.
-                t = backup
+                t = timeSpec
                 Select Case type
                     Case "Weekly"
-                        backup = WeekdayName(CInt(backup.Split(" "c)(0)) + 1) & " " & backup.Split(" "c)(1)
+                        timeSpec = WeekdayName(CInt(timeSpec.Split(" "c)(0)) + 1) & " " & timeSpec.Split(" "c)(1)
                     Case "Monthly"
-                        If InStrings(backup.Split(" "c)(0), "First", "Second", "Third", "Fourth", "Fifth", "Last") Then
-                            backup = GetLangText(backup.Split(" "c)(0).ToLower) & " " & WeekdayName(CInt(backup.Split(" "c)(1)) + 1) & " " & backup.Split(" "c)(2)
+                        If InStrings(timeSpec.Split(" "c)(0), "First", "Second", "Third", "Fourth", "Fifth", "Last") Then
+                            timeSpec = GetLangText(timeSpec.Split(" "c)(0).ToLower) & " " & WeekdayName(CInt(timeSpec.Split(" "c)(1)) + 1) & " " & timeSpec.Split(" "c)(2)
                         End If
                     Case "Yearly"
                         ' The year 2015 only makes the MM-dd HH:mm text parseable, and the format
                         ' drops it again. Example: "03-15 08:30" becomes "March 15 08:30".
-                        backup = Format(CDate("2015-" & backup & ":00"), "MMMM dd HH:mm")
+                        timeSpec = Format(CDate("2015-" & timeSpec & ":00"), "MMMM dd HH:mm")
                     Case "Specific"
                         ' Keeps the raw form's last five characters, the HH:mm part, after the
                         ' locale's short date.
-                        backup = Format(CDate(backup & ":00"), "d") & " " & backup.Substring(backup.Length - 5)
+                        timeSpec = Format(CDate(timeSpec & ":00"), "d") & " " & timeSpec.Substring(timeSpec.Length - 5)
                 End Select
 
-                Dim li1 = Main.tlvSche.Items.Add(sche)
-                li1.SubItems.Add(backup.Replace("LastDay", GetLangText("last_day")))
-                li1.SubItems(1).Tag = t
-                li1.SubItems.Add(repeat)
+                Dim newItem = Main.tlvSche.Items.Add(sche)
+                newItem.SubItems.Add(timeSpec.Replace("LastDay", GetLangText("last_day")))
+                newItem.SubItems(1).Tag = t
+                newItem.SubItems.Add(repeat)
 
                 Main.tlvSche.Sort()
 

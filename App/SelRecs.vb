@@ -39,14 +39,14 @@ Public Class SelRecs
                 lCount.Text = GetLangText("sum2") & lb.Items.Count
                 lb.Select()
             Case ("bOpen")
-                Dim emlFile As String = SelRecFile()
-                If emlFile.Length > 0 Then
+                Dim recFile As String = SelRecFile()
+                If recFile.Length > 0 Then
                     Dim tmpAddr As String = String.Empty
                     WaitPrompt(GetLangText("imping"),
                     Me, lProgress)
                     Dim adr As New TMailAddressCollection
                     Dim res As String =
-                        ReadRecipientsFromFile(emlFile, True, adr)
+                        ReadRecipientsFromFile(recFile, True, adr)
                     If res.Length > 0 Then
                         MsgBox(res,
                         MsgBoxStyle.Information)
