@@ -33,29 +33,28 @@ Module DataService
         If Not Directory.Exists(lPath) Then Directory.CreateDirectory(lPath)
 
         Try
-            Dim xd As New XmlDocument
+            Dim logDoc As New XmlDocument
             Dim xe As XmlNode
             If FileIO.FileSystem.FileExists(lFile) Then
-                xd.Load(lFile)
-                Dim log As String = String.Empty
-                log = "L" & CInt(xd("SE_LOG").LastChild.Name.Substring(1)) + 1
-                xe = xd("SE_LOG").AppendChild(xd.CreateElement(log))
+                logDoc.Load(lFile)
+                Dim element As String = "L" & CInt(logDoc("SE_LOG").LastChild.Name.Substring(1)) + 1
+                xe = logDoc("SE_LOG").AppendChild(logDoc.CreateElement(element))
             Else
-                xd.LoadXml("<?xml version=""1.0"" encoding=""utf-8""?><SE_LOG><L1></L1></SE_LOG>")
-                xe = xd("SE_LOG")("L1")
+                logDoc.LoadXml("<?xml version=""1.0"" encoding=""utf-8""?><SE_LOG><L1></L1></SE_LOG>")
+                xe = logDoc("SE_LOG")("L1")
             End If
-            xe.AppendChild(xd.CreateElement("Template")).InnerText = dic("Template")
-            xe.AppendChild(xd.CreateElement("OBO")).InnerText = dic("OBO")
-            xe.AppendChild(xd.CreateElement("Method")).InnerText = dic("Method")
-            xe.AppendChild(xd.CreateElement("Plan")).InnerText = dic("Plan")
-            xe.AppendChild(xd.CreateElement("Begin")).InnerText = dic("Begin")
-            xe.AppendChild(xd.CreateElement("End")).InnerText = dic("End")
-            xe.AppendChild(xd.CreateElement("Counts")).InnerText = dic("Counts")
-            xe.AppendChild(xd.CreateElement("Successes")).InnerText = dic("Successes")
-            xe.AppendChild(xd.CreateElement("Failures")).InnerText = dic("Failures")
-            xe.AppendChild(xd.CreateElement("Cancels")).InnerText = dic("Cancels")
-            xe.AppendChild(xd.CreateElement("Receivers")).InnerText = dic("Receivers")
-            xd.Save(lFile)
+            xe.AppendChild(logDoc.CreateElement("Template")).InnerText = dic("Template")
+            xe.AppendChild(logDoc.CreateElement("OBO")).InnerText = dic("OBO")
+            xe.AppendChild(logDoc.CreateElement("Method")).InnerText = dic("Method")
+            xe.AppendChild(logDoc.CreateElement("Plan")).InnerText = dic("Plan")
+            xe.AppendChild(logDoc.CreateElement("Begin")).InnerText = dic("Begin")
+            xe.AppendChild(logDoc.CreateElement("End")).InnerText = dic("End")
+            xe.AppendChild(logDoc.CreateElement("Counts")).InnerText = dic("Counts")
+            xe.AppendChild(logDoc.CreateElement("Successes")).InnerText = dic("Successes")
+            xe.AppendChild(logDoc.CreateElement("Failures")).InnerText = dic("Failures")
+            xe.AppendChild(logDoc.CreateElement("Cancels")).InnerText = dic("Cancels")
+            xe.AppendChild(logDoc.CreateElement("Receivers")).InnerText = dic("Receivers")
+            logDoc.Save(lFile)
         Catch ex As Exception
             WriteLog(GetLangText("fail_log") & vbCrLf & GetLangText("inter_err") & ex.Message)
         End Try

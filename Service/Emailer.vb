@@ -23,7 +23,7 @@ Module Emailer
 
     Public Sub Start()
         On Error Resume Next
-        Dim oTempContent As System.IO.StreamReader
+        Dim reader As System.IO.StreamReader
         Dim sw As System.IO.StreamWriter
         Dim contentStr As String = String.Empty
         Dim lines() As String
@@ -31,19 +31,19 @@ Module Emailer
         Dim doc As New System.Xml.XmlDocument
         Dim rt As System.Xml.XmlElement
         Dim r As Integer
-        Dim resent As Date
-        Dim recs() As String
+        Dim began As Date
+        Dim parts() As String
         Dim target As Integer
         Dim obo As Boolean = False
         Dim spent As Integer
-        Dim rests As Dictionary(Of String, String)
+        Dim logEntry As Dictionary(Of String, String)
         Dim ccs As New TMailAddressCollection
         Dim bccs As New TMailAddressCollection
         Dim tos As New TMailAddressCollection
         Dim everyone As New TMailAddressCollection
         Dim subject As String
         Dim sendAt As Date
-        Dim succeedCount As Boolean
+        Dim jobSucceeded As Boolean
         Dim succeed As Integer
         Dim failed As Integer
         Dim foldersToEmpty As String = String.Empty
@@ -53,9 +53,9 @@ Module Emailer
             'Read Queue file
             lines = Nothing
             If System.IO.File.Exists(queueFile) Then
-                oTempContent = New System.IO.StreamReader(queueFile, System.Text.Encoding.UTF8)
-                contentStr = oTempContent.ReadToEnd.Trim
-                oTempContent.Close()
+                reader = New System.IO.StreamReader(queueFile, System.Text.Encoding.UTF8)
+                contentStr = reader.ReadToEnd.Trim
+                reader.Close()
                 ' Line breaks become "?" and a single trailing "?" is removed, so that Split does
                 ' not produce an empty last entry.
                 contentStr = contentStr.Replace(vbCrLf, "?")
@@ -79,14 +79,14 @@ Module Emailer
                 If Math.Abs(DateDiff(DateInterval.Day, CDate(serverDate), NewNow)) > 2 Then
                     WriteLog(GetLangText("invalid_date"))
                 Else
-                    GoTo lehlu
+                    GoTo serverDateOk
                 End If
             Else
                 WriteLog(GetLangText("server_date"))
             End If
-            GoTo enod
+            GoTo passEnd
 
-lehlu:
+serverDateOk:
             'Collect useable proxy first
             selProxy = ""
             ' When a proxy is required and none is available, the whole pass is skipped.
@@ -95,7 +95,7 @@ lehlu:
                 If selProxy.Length < 1 Then
                     WriteLog(GetLangText("no_proxy"))
 
-                    GoTo enod
+                    GoTo passEnd
                 End If
             End If
 
@@ -106,7 +106,7 @@ lehlu:
                 If DateDiff(DateInterval.Day, CDate(serverDate), CDate(licExpire)) <= 0 Then
                     WriteLog(GetLangText("lic_expi"))
 
-                    GoTo enod
+                    GoTo passEnd
                 End If
             End If
 
@@ -126,18 +126,18 @@ lehlu:
                 If spent >= target Then
                     WriteLog(GetLangText("consumed_all"))
 
-                    GoTo enod
+                    GoTo passEnd
                 End If
             End If
 
             ' Queue fields split on "|": field 1 is the template name, field 2 the plan, and field
             ' 3 the retry flag "Y" or "N". Lines without "|" are skipped and stay in the queue.
-            For Each Match As String In lines
-                If Match.Trim.Length < 1 Then Continue For
-                If Match.Contains("|") = False Then Continue For
+            For Each queueLine As String In lines
+                If queueLine.Trim.Length < 1 Then Continue For
+                If queueLine.Contains("|") = False Then Continue For
 
-                resent = NewNow()
-                succeedCount = False	'重置发送状态,用于单条发送
+                began = NewNow()
+                jobSucceeded = False	'重置发送状态,用于单条发送
                 _reason = String.Empty
                 succeed = 0
                 failed = 0
@@ -151,10 +151,10 @@ lehlu:
                 everyone = New TMailAddressCollection
 
                 'Check & Read Template file
-                If IO.File.Exists(tPath & Match.Split("|")(1) & ".amsse") = False Then
+                If IO.File.Exists(tPath & queueLine.Split("|")(1) & ".amsse") = False Then
                     contentStr = GetLangText("lost_temp")
                 Else
-                    doc.Load(tPath & Match.Split("|")(1) & ".amsse")
+                    doc.Load(tPath & queueLine.Split("|")(1) & ".amsse")
                     rt = doc("SE_TEMP")
                     ' "Y" sends one message per recipient across threads. Any other value sends a
                     ' single message to all recipients.
@@ -174,7 +174,7 @@ lehlu:
                             contentStr = ReadRecipientsFromStr(rt("To").InnerText.Trim, tos, True)
                         End If
                     End If
-                    If contentStr.Length > 1 Then GoTo uofo
+                    If contentStr.Length > 1 Then GoTo logFailure
                     If obo Then		'OBO模式内 Every one
                         For Each ea As Net.Mail.MailAddress In tos
                             If everyone.Contains(ea) = False Then everyone.Add(ea)
@@ -192,7 +192,7 @@ lehlu:
                             contentStr = ReadRecipientsFromStr(rt("CC").InnerText.Trim, ccs, True)
                         End If
                     End If
-                    If contentStr.Length > 1 Then GoTo uofo
+                    If contentStr.Length > 1 Then GoTo logFailure
                     ' The loop runs backwards so that RemoveAt does not shift entries that are
                     ' still to be checked. Outside OBO mode, a CC address already in To is
                     ' dropped. In OBO mode it is merged into everyone.
@@ -215,7 +215,7 @@ lehlu:
                             contentStr = ReadRecipientsFromStr(rt("BCC").InnerText.Trim, bccs, True)
                         End If
                     End If
-                    If contentStr.Length > 1 Then GoTo uofo
+                    If contentStr.Length > 1 Then GoTo logFailure
                     For r = bccs.Count - 1 To 0 Step -1
                         If obo Then
                             If everyone.Contains(bccs(r)) = False Then everyone.Add(bccs(r))
@@ -277,7 +277,7 @@ lehlu:
                                 .Body = rt("Content").InnerText.Trim	'获取邮件内容
                                 ' A step of this job that failed, such as a date that cannot be read,
                                 ' fails the job.
-                                If Err.Number <> 0 Then contentStr = Err.Description : GoTo uofo
+                                If Err.Number <> 0 Then contentStr = Err.Description : GoTo logFailure
                                 ' In OBO mode macros are replaced per recipient in SendThread
                                 ' instead.
                                 If obo = False Then MacrosReplace(tmmMain)		'宏替换,如果是obo模式不在这里处理
@@ -285,8 +285,8 @@ lehlu:
                                 ' its own zips.
                                 If Dir(zipPathAuto & "*.zip").Length > 0 Then Kill(zipPathAuto & "*.zip")
                                 contentStr = rt("Attachments").InnerText.Trim 	'获取附件信息
-                                recs = contentStr.Split("|")
-                                For Each contentStr In recs
+                                parts = contentStr.Split("|")
+                                For Each contentStr In parts
                                     If IO.File.Exists(contentStr) Then 	 '添加具体的文件附件
                                         .Attachments.Add(New System.IO.FileInfo(contentStr), Nothing, Nothing, Nothing)
                                     ElseIf IO.Directory.Exists(contentStr) Then '添加文件夹
@@ -294,23 +294,23 @@ lehlu:
                                         ' the job succeeds.
                                         If emptyFolder Then foldersToEmpty &= contentStr & "|"
                                         Dim di As New IO.DirectoryInfo(contentStr)
-                                        Dim com As ZipFile
+                                        Dim zip As ZipFile
                                         ' Two folders with the same name in one job get separate
                                         ' archives, named Name.zip, then Name_0.zip, Name_1.zip
                                         ' and so on.
                                         If IO.File.Exists(zipPathAuto & di.Name & ".zip") Then
                                             For k As Integer = 0 To 9999
                                                 If Not IO.File.Exists(zipPathAuto & di.Name & "_" & k & ".zip") Then
-                                                    com = New ZipFile(zipPathAuto & di.Name & "_" & k & ".zip")
+                                                    zip = New ZipFile(zipPathAuto & di.Name & "_" & k & ".zip")
                                                     Exit For
                                                 End If
                                             Next
                                         Else
-                                            com = New ZipFile(zipPathAuto & di.Name & ".zip")
+                                            zip = New ZipFile(zipPathAuto & di.Name & ".zip")
                                         End If
-                                        com.AddDirectory(contentStr)
-                                        com.Save()
-                                        .Attachments.Add(New System.IO.FileInfo(com.Name), Nothing, Nothing, Nothing)
+                                        zip.AddDirectory(contentStr)
+                                        zip.Save()
+                                        .Attachments.Add(New System.IO.FileInfo(zip.Name), Nothing, Nothing, Nothing)
                                     End If
                                 Next
                             End With
@@ -349,19 +349,19 @@ lehlu:
                                 ' 加载多个线程，等待所有线程终止
                                 Do
                                     For i As Integer = 0 To maxThreads - 1
-                                        If _tItems(i).Count > 0 Then GoTo uiu
+                                        If _tItems(i).Count > 0 Then GoTo waitAgain
                                     Next
                                     Exit Do
-uiu:
+waitAgain:
                                 Loop
-                                rests = New Dictionary(Of String, String)
+                                logEntry = New Dictionary(Of String, String)
                                 contentStr = String.Empty		'This variable will be reuse to save emails logs
-                                With rests
-                                    .Add("Template", Match.Split("|")(1))
+                                With logEntry
+                                    .Add("Template", queueLine.Split("|")(1))
                                     .Add("OBO", "Y")
                                     .Add("Method", "A")
-                                    .Add("Plan", Match.Split("|")(2))
-                                    .Add("Begin", Format(resent, "yyyy-MM-dd HH:mm:ss"))
+                                    .Add("Plan", queueLine.Split("|")(2))
+                                    .Add("Begin", Format(began, "yyyy-MM-dd HH:mm:ss"))
                                     .Add("End", Format(NewNow, "yyyy-MM-dd HH:mm:ss"))
                                     .Add("Counts", everyone.Count.ToString)
                                     For Each rec As Receiver In _recs
@@ -375,7 +375,7 @@ uiu:
                                         ' field is written as "-". Entries are separated by
                                         ' "||||", and the trailing separator is cut off after the
                                         ' loop.
-                                        contentStr &= rec.Addr.ToString.Replace(Chr(34), "") & "||" & IIf(rec.Account.Length < 1, "-", rec.Account).ToString & "||" & IIf(rec.Result.Length < 1, "-", rec.Result).ToString & "||" & IIf(rec.Reason.Length < 1, "-", rec.Reason).ToString & "||||"
+                                        contentStr &= rec.Addr.ToString.Replace(Chr(34), "") & "||" & If(rec.Account.Length < 1, "-", rec.Account) & "||" & If(rec.Result.Length < 1, "-", rec.Result) & "||" & If(rec.Reason.Length < 1, "-", rec.Reason) & "||||"
 
                                     Next
                                     contentStr = Left(contentStr, contentStr.Length - 4)
@@ -384,8 +384,8 @@ uiu:
                                     .Add("Cancels", "0")
                                     .Add("Receivers", contentStr)
                                 End With
-                                Log(rests)
-                                If succeed > 0 Then succeedCount = True
+                                Log(logEntry)
+                                If succeed > 0 Then jobSucceeded = True
                             Else 	'普通模式
                                 ' If no account, connection or sender settings are found, the rest
                                 ' of the queue is abandoned for this pass. The current line is not
@@ -411,64 +411,64 @@ uiu:
 
                                 ' On failure, _reason holds the last description raised by the
                                 ' ErrorOccurred handler, and the log uses it.
-                                succeedCount = _smtp.SendMsg(tmmMain) 	'发送
+                                jobSucceeded = _smtp.SendMsg(tmmMain) 	'发送
                                 _smtp.Disconnect()
-                                rests = New Dictionary(Of String, String)
+                                logEntry = New Dictionary(Of String, String)
                                 contentStr = String.Empty
-                                With rests
-                                    .Add("Template", Match.Split("|")(1))
+                                With logEntry
+                                    .Add("Template", queueLine.Split("|")(1))
                                     .Add("OBO", "N")
                                     .Add("Method", "A")
-                                    .Add("Plan", Match.Split("|")(2))
-                                    .Add("Begin", Format(resent, "yyyy-MM-dd HH:mm:ss"))
+                                    .Add("Plan", queueLine.Split("|")(2))
+                                    .Add("Begin", Format(began, "yyyy-MM-dd HH:mm:ss"))
                                     .Add("End", Format(NewNow, "yyyy-MM-dd HH:mm:ss"))
                                     ' One message goes to all recipients at once, so every
                                     ' recipient is logged with the same result.
                                     Dim num As Integer = tos.Count + ccs.Count + bccs.Count
                                     .Add("Counts", num.ToString)
-                                    .Add("Successes", IIf(succeedCount, num, 0).ToString)
-                                    .Add("Failures", IIf(succeedCount, 0, num).ToString)
+                                    .Add("Successes", IIf(jobSucceeded, num, 0).ToString)
+                                    .Add("Failures", IIf(jobSucceeded, 0, num).ToString)
                                     .Add("Cancels", "0")
-                                    ' devR holds the To, then CC, then BCC addresses in that
+                                    ' allRecipients holds the To, then CC, then BCC addresses in that
                                     ' order, and its size must equal num.
-                                    Dim devR(num - 1) As Net.Mail.MailAddress
-                                    tos.CopyTo(devR, 0)
-                                    ccs.CopyTo(devR, tos.Count)
-                                    bccs.CopyTo(devR, tos.Count + ccs.Count)
-                                    For Each addr As Net.Mail.MailAddress In devR
-                                        If succeedCount Then
+                                    Dim allRecipients(num - 1) As Net.Mail.MailAddress
+                                    tos.CopyTo(allRecipients, 0)
+                                    ccs.CopyTo(allRecipients, tos.Count)
+                                    bccs.CopyTo(allRecipients, tos.Count + ccs.Count)
+                                    For Each addr As Net.Mail.MailAddress In allRecipients
+                                        If jobSucceeded Then
                                             contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & GetLangText("succ") & "||-||||"
                                         Else
-                                            contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & GetLangText("failure") & "||" & IIf(_reason.Length > 0, _reason, "-").ToString & "||||"
+                                            contentStr &= addr.ToString.Replace(Chr(34), "") & "||" & _acc & "||" & GetLangText("failure") & "||" & If(_reason.Length > 0, _reason, "-") & "||||"
                                         End If
                                     Next
                                     contentStr = Left(contentStr, contentStr.Length - 4)
                                     .Add("Receivers", contentStr)
                                 End With
-                                Log(rests)
+                                Log(logEntry)
                             End If
 
-                            If succeedCount Then
+                            If jobSucceeded Then
                                 If emptyFolder Then EmptyFolders(foldersToEmpty)
                                 ' After a success on a job with flag "N", pending resend entries
                                 ' for the same template (compared case-insensitively) are removed,
                                 ' and the rest of the file is rewritten.
-                                If Match.Split("|")(3) = "N" AndAlso System.IO.File.Exists(resendFile) Then
-                                    oTempContent = New System.IO.StreamReader(resendFile, System.Text.Encoding.UTF8)
-                                    contentStr = oTempContent.ReadToEnd.Trim
-                                    oTempContent.Close()
+                                If queueLine.Split("|")(3) = "N" AndAlso System.IO.File.Exists(resendFile) Then
+                                    reader = New System.IO.StreamReader(resendFile, System.Text.Encoding.UTF8)
+                                    contentStr = reader.ReadToEnd.Trim
+                                    reader.Close()
                                     contentStr = contentStr.Replace(vbCrLf, "?")
                                     If contentStr.Length > 0 Then
                                         If contentStr.Substring(contentStr.Length - 1) = "?" Then contentStr = contentStr.Substring(0, contentStr.Length - 1)
                                     End If
-                                    recs = contentStr.Split("?")
+                                    parts = contentStr.Split("?")
                                     contentStr = ""
-                                    If recs IsNot Nothing Then
-                                        If recs.Length > 0 Then
-                                            For Each s As String In recs
+                                    If parts IsNot Nothing Then
+                                        If parts.Length > 0 Then
+                                            For Each s As String In parts
                                                 If s.Trim.Length < 1 Then Continue For
                                                 If s.Contains("|") = False Then Continue For
-                                                If s.Split("|")(1).ToLower = Match.Split("|")(1).ToLower Then Continue For
+                                                If s.Split("|")(1).ToLower = queueLine.Split("|")(1).ToLower Then Continue For
                                                 contentStr &= s & vbCrLf
                                             Next
                                         End If
@@ -481,13 +481,13 @@ uiu:
                                 ' A failed job with flag "Y" schedules failedTimes retries, spaced
                                 ' failedInterval minutes apart from now. For example, 3 retries at
                                 ' 10 minutes give entries for now+10, now+20 and now+30 minutes.
-                                If Match.Split("|")(3) = "Y" Then
+                                If queueLine.Split("|")(3) = "Y" Then
                                     If failedTimes > 0 Then
                                         contentStr = ""
                                         Dim wt As Date = NewNow()
                                         For i As Integer = 1 To failedTimes
                                             wt = wt.AddMinutes(failedInterval)
-                                            contentStr &= "|" & Match.Split("|")(1) & "|" & Format(wt, "yyyy-MM-dd HH:mm") & "|" & vbCrLf
+                                            contentStr &= "|" & queueLine.Split("|")(1) & "|" & Format(wt, "yyyy-MM-dd HH:mm") & "|" & vbCrLf
                                         Next
                                         ' This drops the last vbCrLf, because WriteLine adds one
                                         ' back.
@@ -505,9 +505,9 @@ uiu:
                             Select Case licType			'将发送数量写入data.db
                                 Case "E"
                                 Case "P", "B"
-                                    If succeedCount Then unsavedSpent += 1
+                                    If jobSucceeded Then unsavedSpent += 1
                                 Case "F"
-                                    If succeedCount Then
+                                    If jobSucceeded Then
                                         Dim d As New System.IO.StreamReader(dataPath & "\data.db", System.Text.Encoding.UTF8)
                                         temp = d.ReadToEnd
                                         d.Close()
@@ -528,21 +528,21 @@ uiu:
                             End Select
                             ' Skips the failure log, because this job has already been logged
                             ' above.
-                            GoTo rtr
+                            GoTo removeFromQueue
                         End If
 
                     End If
                 End If
 ' This logs a template or recipient error as a failure for every counted recipient, with
 ' contentStr as the reason.
-uofo:
-                rests = New Dictionary(Of String, String)
-                With rests
-                    .Add("Template", Match.Split("|")(1))
-                    .Add("OBO", IIf(obo, "Y", "N").ToString)
+logFailure:
+                logEntry = New Dictionary(Of String, String)
+                With logEntry
+                    .Add("Template", queueLine.Split("|")(1))
+                    .Add("OBO", If(obo, "Y", "N"))
                     .Add("Method", "A")
-                    .Add("Plan", Match.Split("|")(2))
-                    .Add("Begin", Format(resent, "yyyy-MM-dd HH:mm:ss"))
+                    .Add("Plan", queueLine.Split("|")(2))
+                    .Add("Begin", Format(began, "yyyy-MM-dd HH:mm:ss"))
                     .Add("End", Format(NewNow, "yyyy-MM-dd HH:mm:ss"))
                     .Add("Counts", IIf(obo, everyone.Count, tos.Count + ccs.Count + bccs.Count).ToString)
                     .Add("Successes", "0")
@@ -550,16 +550,16 @@ uofo:
                     .Add("Cancels", "0")
                     .Add("Receivers", "-||-||" & GetLangText("failure") & "||" & contentStr)
                 End With
-                Log(rests)
+                Log(logEntry)
 ' The processed line is removed from the queue. Writes wait, polling every second, while
 ' writingQueue is set. Replace removes every identical line that is followed by a line break.
-rtr:
+removeFromQueue:
                 Do
                     If writingQueue <> True Then
-                        oTempContent = New System.IO.StreamReader(queueFile, System.Text.Encoding.UTF8)
-                        contentStr = oTempContent.ReadToEnd()
-                        oTempContent.Close()
-                        contentStr = contentStr.Replace(Match & vbCrLf, "")
+                        reader = New System.IO.StreamReader(queueFile, System.Text.Encoding.UTF8)
+                        contentStr = reader.ReadToEnd()
+                        reader.Close()
+                        contentStr = contentStr.Replace(queueLine & vbCrLf, "")
                         sw = New System.IO.StreamWriter(queueFile, False, System.Text.Encoding.UTF8)
                         sw.Write(contentStr)
                         sw.Close()
@@ -570,7 +570,7 @@ rtr:
                 Loop
             Next
 
-enod:
+passEnd:
             System.Threading.Thread.Sleep(60000)
         Loop Until (System.Threading.Thread.CurrentThread.ThreadState And System.Threading.ThreadState.AbortRequested) <> 0 ' OnStop's abort, which Mono lets On Error Resume Next take
 
@@ -582,19 +582,19 @@ enod:
     ''' account. If all of these fail, every recipient assigned to this thread is marked as a
     ''' failure, with the reason.
     ''' </summary>
-    Private Sub SendThread(ByVal sn As Integer)
+    Private Sub SendThread(ByVal threadNo As Integer)
         On Error Resume Next
         Dim accForThread As String = String.Empty	'专注模式使用的每个线程的账户
 
         Dim smtpForThread As New SMTP
         Dim tmmForThread As New TMailMessage
 
-        If _tItems(sn).Count < 1 Then Exit Sub
+        If _tItems(threadNo).Count < 1 Then Exit Sub
 
         accForThread = _acc
 
         If ConnectSMTP(smtpForThread, accForThread, selProxy) Then
-            If smtpForThread.StartSession Then GoTo kid
+            If smtpForThread.StartSession Then GoTo sessionReady
             smtpForThread.QuitSession()
             smtpForThread.Disconnect()
         End If
@@ -604,7 +604,7 @@ enod:
         If defSMTP.Trim.ToLower <> _acc.Trim.ToLower Then
             accForThread = defSMTP
             If ConnectSMTP(smtpForThread, accForThread, selProxy) Then
-                If smtpForThread.StartSession Then GoTo kid
+                If smtpForThread.StartSession Then GoTo sessionReady
                 smtpForThread.QuitSession()
                 smtpForThread.Disconnect()
             End If
@@ -613,32 +613,32 @@ enod:
         '发送账户不可用，重新分配新的发送账户
         accForThread = SelectSMTP(False, selProxy, String.Empty, _acc)
         If accForThread.Length < 1 Then
-            For Each item As Integer In _tItems(sn)
+            For Each item As Integer In _tItems(threadNo)
                 _recs(item).Account = "-"
                 _recs(item).Result = GetLangText("failure")
                 _recs(item).Reason = GetLangText("no_smtp")
             Next
-            GoTo mrid
+            GoTo threadDone
         End If
         If ConnectSMTP(smtpForThread, accForThread, selProxy) Then
             If smtpForThread.StartSession = False Then
-                For Each item As Integer In _tItems(sn)
+                For Each item As Integer In _tItems(threadNo)
                     _recs(item).Account = accForThread
                     _recs(item).Result = GetLangText("failure")
                     _recs(item).Reason = GetLangText("not_login")
                 Next
-                GoTo dia
+                GoTo endSession
             End If
         Else
-            For Each item As Integer In _tItems(sn)
+            For Each item As Integer In _tItems(threadNo)
                 _recs(item).Account = accForThread
                 _recs(item).Result = GetLangText("failure")
                 _recs(item).Reason = GetLangText("not_conn")
             Next
-            GoTo mrid
+            GoTo threadDone
         End If
 
-kid:
+sessionReady:
         ' 开始多线程发送邮件
         '加载信件基本内容。
         With tmmForThread
@@ -652,15 +652,15 @@ kid:
         End With
 
         If SetMailSMTPInfo(tmmForThread, accForThread) = False Then
-            For Each item As Integer In _tItems(sn)
+            For Each item As Integer In _tItems(threadNo)
                 _recs(item).Account = accForThread
                 _recs(item).Result = GetLangText("failure")
                 _recs(item).Reason = GetLangText("lost")
             Next
-            GoTo dia
+            GoTo endSession
         End If
 
-        For Each i As Integer In _tItems(sn)
+        For Each i As Integer In _tItems(threadNo)
             _recs(i).Account = accForThread
 
             '加载个性化信件内容
@@ -689,15 +689,15 @@ kid:
         Next
 
 
-' Reached only when a session was started. Paths without a session go straight to mrid.
-dia:
+' Reached only when a session was started. Paths without a session go straight to threadDone.
+endSession:
         smtpForThread.QuitSession()
         smtpForThread.Disconnect()
-mrid:
+threadDone:
 
         ' Start waits until every thread's list is empty, so each exit path of this thread must
         ' end here. A thread that skipped this line would keep Start waiting forever.
-        _tItems(sn).Clear()
+        _tItems(threadNo).Clear()
     End Sub
 
 End Module

@@ -6,69 +6,69 @@ Imports TSSFL.Utility.General
 Module SelfService
     Public Function TestSMTP(ByVal smtpAcc As String, Optional ByVal proxy As String = "") As Boolean
         On Error Resume Next
-        Dim tempPROXY() As String
+        Dim proxyParts() As String
         ' The result starts as False, so every early exit and every skipped failure reports the
         ' account as unusable. Only a successful TestLogon sets it to True.
         TestSMTP = False
         Dim acc As Xml.XmlNode = DataService.QuerySMTP(smtpAcc)
         If acc Is Nothing Then Return False
-        Dim sp As New SMTP
+        Dim conn As New SMTP
         Select Case acc.Attributes("protocol").Value
             Case "N"
-                sp.Protocol = SecureProtocol.None
+                conn.Protocol = SecureProtocol.None
             Case "S"
-                sp.Protocol = SecureProtocol.SSL
+                conn.Protocol = SecureProtocol.SSL
             Case "T"
-                sp.Protocol = SecureProtocol.TLS
+                conn.Protocol = SecureProtocol.TLS
         End Select
         If proxy.Length > 0 Then
             ' The proxy key is "server<TAB>port<TAB>user", the form that SelectProxy returns, for
             ' example "proxyhost<TAB>1080<TAB>user1".
-            tempPROXY = Split(proxy, vbTab)
-            Dim px As Xml.XmlNode = DataService.QueryProxy(tempPROXY(0), tempPROXY(1), tempPROXY(2))
+            proxyParts = Split(proxy, vbTab)
+            Dim px As Xml.XmlNode = DataService.QueryProxy(proxyParts(0), proxyParts(1), proxyParts(2))
             ' A proxy that is given but not stored means no connection is attempted, and the
             ' result stays False.
             If px Is Nothing Then GoTo Finish
-            sp.ProxyHost = px.Attributes("server").Value
-            sp.ProxyPort = px.Attributes("port").Value
+            conn.ProxyHost = px.Attributes("server").Value
+            conn.ProxyPort = px.Attributes("port").Value
             ' Only "s5" selects SOCKS5; any other value uses HTTP.
-            sp.ProxyProtocol = IIf(px.Attributes("protocol").Value = "s5", ProxyType.Socks5, ProxyType.Http)
+            conn.ProxyProtocol = IIf(px.Attributes("protocol").Value = "s5", ProxyType.Socks5, ProxyType.Http)
             If px.Attributes("auth").Value = "Y" Then
-                sp.ProxyUser = px.Attributes("user").Value
+                conn.ProxyUser = px.Attributes("user").Value
                 ' Stored passwords are Base64 of their UTF-8 bytes.
-                sp.ProxyPasswd = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(px.Attributes("passwd").Value))
+                conn.ProxyPasswd = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(px.Attributes("passwd").Value))
             End If
         End If
         If acc.Attributes("auth").Value = "Y" Then
-            sp.SMTPUser = acc.Attributes("user").Value
-            sp.SMTPPasswd = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(acc.Attributes("passwd").Value))
+            conn.SMTPUser = acc.Attributes("user").Value
+            conn.SMTPPasswd = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(acc.Attributes("passwd").Value))
         End If
-        If sp.Connect(acc.Attributes("server").Value, acc.Attributes("port").Value) Then
-            If sp.TestLogon() Then TestSMTP = True
+        If conn.Connect(acc.Attributes("server").Value, acc.Attributes("port").Value) Then
+            If conn.TestLogon() Then TestSMTP = True
         End If
 Finish:
-        sp = Nothing
+        conn = Nothing
     End Function
 
     Public Function TestProxy(ByVal server As String, ByVal port As String, ByVal user As String) As Boolean
         On Error Resume Next
-        Dim acc As Xml.XmlNode = DataService.QueryProxy(server, port, user)
-        If acc Is Nothing Then Return False
-        Dim sp As New SMTP
+        Dim px As Xml.XmlNode = DataService.QueryProxy(server, port, user)
+        If px Is Nothing Then Return False
+        Dim conn As New SMTP
         TestProxy = False
-        sp.Protocol = SecureProtocol.None
-        sp.ProxyHost = server
-        sp.ProxyPort = port
-        sp.ProxyProtocol = IIf(acc.Attributes("protocol").Value = "s5", ProxyType.Socks5, ProxyType.Http)
-        If acc.Attributes("auth").Value = "Y" Then
-            sp.ProxyUser = acc.Attributes("user").Value
-            sp.ProxyPasswd = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(acc.Attributes("passwd").Value))
+        conn.Protocol = SecureProtocol.None
+        conn.ProxyHost = server
+        conn.ProxyPort = port
+        conn.ProxyProtocol = IIf(px.Attributes("protocol").Value = "s5", ProxyType.Socks5, ProxyType.Http)
+        If px.Attributes("auth").Value = "Y" Then
+            conn.ProxyUser = px.Attributes("user").Value
+            conn.ProxyPasswd = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(px.Attributes("passwd").Value))
         End If
         ' The proxy counts as working if a plain connection to a web host on port 80 can be opened
         ' through it; no SMTP logon is tried.
-        If sp.Connect("www.vendor-site.example", 80) Then TestProxy = True
-        sp.Disconnect()
-        sp = Nothing
+        If conn.Connect("www.vendor-site.example", 80) Then TestProxy = True
+        conn.Disconnect()
+        conn = Nothing
     End Function
 
     Public Function CheckGetRecip(ByVal recip As String) As MailAddress
@@ -98,29 +98,29 @@ Finish:
         Dim fullName As String = String.Empty
         Dim email As String = String.Empty
 
-        Dim tempRece As MailAddress
+        Dim recipient As MailAddress
         With tmm
             ' Personal placeholders are filled only when exactly one recipient can be picked. To
             ' is used if it has one entry; CC only if To is empty; Bcc only if both are empty.
             ' With two To entries, no personal placeholder is replaced and they stay in the text.
             If .To.Count = 1 Then
-                tempRece = .To.Item(0)
+                recipient = .To.Item(0)
             ElseIf .To.Count < 1 Then
                 If .CC.Count = 1 Then
-                    tempRece = .CC.Item(0)
+                    recipient = .CC.Item(0)
                 ElseIf .CC.Count < 1 Then
                     If .Bcc.Count = 1 Then
-                        tempRece = .Bcc.Item(0)
+                        recipient = .Bcc.Item(0)
                     End If
                 End If
             End If
-            If tempRece IsNot Nothing Then
-                If tempRece.DisplayName.Trim.Length < 1 Then
-                    fullName = tempRece.User
+            If recipient IsNot Nothing Then
+                If recipient.DisplayName.Trim.Length < 1 Then
+                    fullName = recipient.User
                 Else
-                    fullName = tempRece.DisplayName
+                    fullName = recipient.DisplayName
                 End If
-                email = tempRece.Address
+                email = recipient.Address
                 ' The name is split on single spaces. "Mary Ann Lee" gives first "Mary" and last
                 ' "Lee". A one-word name gives the same first and last name.
                 firstName = fullName.Split(" ")(0)
@@ -131,7 +131,7 @@ Finish:
             ' was wrapped across a line break, so it can match. Plain-text bodies keep their line
             ' breaks.
             If .IsBodyHtml = True Then .Body = .Body.Replace(vbNewLine, "")
-            If tempRece IsNot Nothing Then
+            If recipient IsNot Nothing Then
                 ' Each field has three spellings: two literal forms and one looked up through
                 ' GetLangText. String.Replace is case-sensitive, so any other capitalisation is left
                 ' untouched.
@@ -262,8 +262,8 @@ Finish:
         Dim xla, xlw, xls As Object
         Dim sheetCount, maxRow, columns As Integer
         Dim currentData(,) As Object
-        Dim cellCnt As String = String.Empty
-        Dim tempMal As MailAddress
+        Dim cellText As String = String.Empty
+        Dim addr As MailAddress
 
         ' Workbooks are read through Excel automation, so Excel must be installed. The third Open
         ' argument opens the file read-only.
@@ -295,24 +295,24 @@ Finish:
                         ' there is skipped even when pass is False, so a header cell such as a
                         ' column title does not abort the import.
                         If currentData(1, 1) IsNot Nothing Then
-                            cellCnt = currentData(1, 1).ToString.Trim
-                            If cellCnt.Length > 0 Then
-                                If TMailMessage.CheckEmailAddress(cellCnt) Then
-                                    tempMal = New MailAddress(cellCnt)
-                                    If mac.Contains(tempMal) = False Then mac.Add(tempMal)
+                            cellText = currentData(1, 1).ToString.Trim
+                            If cellText.Length > 0 Then
+                                If TMailMessage.CheckEmailAddress(cellText) Then
+                                    addr = New MailAddress(cellText)
+                                    If mac.Contains(addr) = False Then mac.Add(addr)
                                 End If
                             End If
                         End If
                         For row As Integer = 2 To maxRow
                             If currentData(row, 1) IsNot Nothing Then
-                                cellCnt = currentData(row, 1).ToString.Trim
-                                If cellCnt.Length > 0 Then
-                                    If TMailMessage.CheckEmailAddress(cellCnt) Then
-                                        tempMal = New MailAddress(cellCnt)
-                                        If mac.Contains(tempMal) = False Then mac.Add(tempMal)
+                                cellText = currentData(row, 1).ToString.Trim
+                                If cellText.Length > 0 Then
+                                    If TMailMessage.CheckEmailAddress(cellText) Then
+                                        addr = New MailAddress(cellText)
+                                        If mac.Contains(addr) = False Then mac.Add(addr)
                                     Else
                                         If pass = False Then
-                                            ReadRecipientsFromFile = "'" & cellCnt & "' is an invalid eMail address in " & fn & " at line " & row & "."
+                                            ReadRecipientsFromFile = "'" & cellText & "' is an invalid eMail address in " & fn & " at line " & row & "."
                                             GoTo close_excel
                                         End If
                                     End If
@@ -323,40 +323,40 @@ Finish:
                         currentData = xls.Range("A1:B" & maxRow.ToString).Value
                         If currentData Is Nothing Then GoTo continue_for
                         If currentData(1, 2) IsNot Nothing Then
-                            cellCnt = currentData(1, 2).ToString.Trim
-                            If cellCnt.Length > 0 Then
-                                If TMailMessage.CheckEmailAddress(cellCnt) Then
+                            cellText = currentData(1, 2).ToString.Trim
+                            If cellText.Length > 0 Then
+                                If TMailMessage.CheckEmailAddress(cellText) Then
                                     If currentData(1, 1) IsNot Nothing Then
                                         If currentData(1, 1).ToString.Trim.Length > 0 Then
-                                            tempMal = New MailAddress(cellCnt, currentData(1, 1).ToString.Trim)
+                                            addr = New MailAddress(cellText, currentData(1, 1).ToString.Trim)
                                         Else
-                                            tempMal = New MailAddress(cellCnt)
+                                            addr = New MailAddress(cellText)
                                         End If
                                     Else
-                                        tempMal = New MailAddress(cellCnt)
+                                        addr = New MailAddress(cellText)
                                     End If
-                                    If mac.Contains(tempMal) = False Then mac.Add(tempMal)
+                                    If mac.Contains(addr) = False Then mac.Add(addr)
                                 End If
                             End If
                         End If
                         For row As Integer = 2 To maxRow
                             If currentData(row, 2) IsNot Nothing Then
-                                cellCnt = currentData(row, 2).ToString.Trim
-                                If cellCnt.Length > 0 Then
-                                    If TMailMessage.CheckEmailAddress(cellCnt) Then
+                                cellText = currentData(row, 2).ToString.Trim
+                                If cellText.Length > 0 Then
+                                    If TMailMessage.CheckEmailAddress(cellText) Then
                                         If currentData(row, 1) IsNot Nothing Then
                                             If currentData(row, 1).ToString.Trim.Length > 0 Then
-                                                tempMal = New MailAddress(cellCnt, currentData(row, 1).ToString.Trim)
+                                                addr = New MailAddress(cellText, currentData(row, 1).ToString.Trim)
                                             Else
-                                                tempMal = New MailAddress(cellCnt)
+                                                addr = New MailAddress(cellText)
                                             End If
                                         Else
-                                            tempMal = New MailAddress(cellCnt)
+                                            addr = New MailAddress(cellText)
                                         End If
-                                        If mac.Contains(tempMal) = False Then mac.Add(tempMal)
+                                        If mac.Contains(addr) = False Then mac.Add(addr)
                                     Else
                                         If pass = False Then
-                                            ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellCnt
+                                            ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellText
                                             GoTo close_excel
                                         End If
                                     End If
@@ -413,32 +413,32 @@ close_excel:
                     End If
                 End If
                 If curr.Length = 1 Then
-                    cellCnt = curr(0).Trim
-                    If cellCnt.Length > 0 Then
-                        If TMailMessage.CheckEmailAddress(cellCnt) Then
-                            tempMal = New MailAddress(cellCnt)
-                            If mac.Contains(tempMal) = False Then mac.Add(tempMal)
+                    cellText = curr(0).Trim
+                    If cellText.Length > 0 Then
+                        If TMailMessage.CheckEmailAddress(cellText) Then
+                            addr = New MailAddress(cellText)
+                            If mac.Contains(addr) = False Then mac.Add(addr)
                         Else
                             If pass = False Then
-                                ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellCnt
+                                ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellText
                                 Exit Do
                             End If
                         End If
                     End If
                 ElseIf curr.Length = 2 Then
-                    cellCnt = curr(1).Trim
-                    If cellCnt.Length > 0 Then
-                        If TMailMessage.CheckEmailAddress(cellCnt) Then
+                    cellText = curr(1).Trim
+                    If cellText.Length > 0 Then
+                        If TMailMessage.CheckEmailAddress(cellText) Then
 
                             If curr(0).Trim.Length > 0 Then
-                                tempMal = New MailAddress(cellCnt, curr(0).Trim)
+                                addr = New MailAddress(cellText, curr(0).Trim)
                             Else
-                                tempMal = New MailAddress(cellCnt)
+                                addr = New MailAddress(cellText)
                             End If
-                            If mac.Contains(tempMal) = False Then mac.Add(tempMal)
+                            If mac.Contains(addr) = False Then mac.Add(addr)
                         Else
                             If pass = False Then
-                                ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellCnt
+                                ReadRecipientsFromFile = GetLangText("found_invalid") & vbNewLine & fn & ":" & cellText
                                 Exit Do
                             End If
                         End If
@@ -515,16 +515,16 @@ continue_do:
                 End If
             End If
         End If
-        Dim datasmtp As String = String.Empty
+        Dim email As String = String.Empty
         For Each el As Xml.XmlElement In xd.Item("SE_DATA").Item("SMTPs").ChildNodes
-            datasmtp = el.GetAttribute("email").ToLower
-            If datasmtp <> defSMTP.ToLower Then
-                If datasmtp <> special.Trim.ToLower Then
-                    If datasmtp <> pass.Trim.ToLower Then
-                        If TestSMTP(datasmtp, proxy) Then
+            email = el.GetAttribute("email").ToLower
+            If email <> defSMTP.ToLower Then
+                If email <> special.Trim.ToLower Then
+                    If email <> pass.Trim.ToLower Then
+                        If TestSMTP(email, proxy) Then
                             ' Accounts found in the list loop are returned in lower case; special
                             ' and the default are returned as given.
-                            SelectSMTP = datasmtp
+                            SelectSMTP = email
                             Exit Function
                         End If
                     End If
@@ -540,7 +540,7 @@ continue_do:
     ''' </summary>
     Public Function ConnectSMTP(ByRef smtpObj As SMTP, ByVal acc As String, Optional ByVal proxy As String = "") As Boolean
         On Error Resume Next
-        Dim tempProxy() As String
+        Dim proxyParts() As String
         ConnectSMTP = False
         Dim account As Xml.XmlNode = DataService.QuerySMTP(acc)
         If account Is Nothing Then Exit Function
@@ -554,9 +554,9 @@ continue_do:
                 smtpObj.Protocol = SecureProtocol.TLS
         End Select
         If proxy.Length > 0 Then
-            tempProxy = Split(proxy, vbTab)
-            If tempProxy.Length <> 3 Then Exit Function
-            Dim px As Xml.XmlNode = DataService.QueryProxy(tempProxy(0), tempProxy(1), tempProxy(2))
+            proxyParts = Split(proxy, vbTab)
+            If proxyParts.Length <> 3 Then Exit Function
+            Dim px As Xml.XmlNode = DataService.QueryProxy(proxyParts(0), proxyParts(1), proxyParts(2))
             If px Is Nothing Then Exit Function
             smtpObj.ProxyHost = px.Attributes("server").Value
             smtpObj.ProxyPort = CInt(px.Attributes("port").Value)

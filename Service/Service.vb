@@ -14,7 +14,7 @@ Public Class Service
     Dim _searcherThread As Thread
     Dim _emailerThread As Thread
     Dim _spentUpdateThread As Thread
-    Dim _syncData As Thread
+    Dim _syncDataThread As Thread
     Dim _startupThread As Thread
 
     Public Sub New()
@@ -116,7 +116,7 @@ PATHFOUND:
         ' A settings file that is locked or malformed is not taken: it is read again a minute later.
         If Err.Number <> 0 Then GoTo SETTINGSWAIT
 
-        Dim lg As String = doc.SelectSingleNode("/configuration/userSettings/My.MySettings/*[@name=""lang""]").Item("value").InnerText
+        Dim lang As String = doc.SelectSingleNode("/configuration/userSettings/My.MySettings/*[@name=""lang""]").Item("value").InnerText
         key = doc.SelectSingleNode("/configuration/userSettings/My.MySettings/*[@name=""key""]").Item("value").InnerText
         ' A flag is true only for the exact text "True". Any other text, including lowercase,
         ' reads as false.
@@ -135,7 +135,7 @@ PATHFOUND:
 
         ' The settings document is reused for the language file, so every setting must be read
         ' before this load.
-        doc.Load(startPath & "\langs\" & lg & ".xml")
+        doc.Load(startPath & "\langs\" & lang & ".xml")
         xeL = doc.Item("LANG_TEXT")
 
         If File.Exists(dataFile) Then
@@ -177,8 +177,8 @@ CONNECTED:
         Me._emailerThread.Start()
         Me._spentUpdateThread = New Thread(AddressOf UpdateSpent)
         Me._spentUpdateThread.Start()
-        Me._syncData = New Thread(AddressOf SyncData)
-        Me._syncData.Start()
+        Me._syncDataThread = New Thread(AddressOf SyncData)
+        Me._syncDataThread.Start()
     End Sub
 
     Protected Overrides Sub OnStop()
@@ -190,7 +190,7 @@ CONNECTED:
         Me._searcherThread.Abort()
         Me._emailerThread.Abort()
         Me._spentUpdateThread.Abort()
-        Me._syncData.Abort()
+        Me._syncDataThread.Abort()
     End Sub
 
 End Class
