@@ -106,8 +106,8 @@ Public Class Service
             ' No settings file was found yet, or it could not be read. Check again every minute,
             ' with no limit, until the desktop application has written it.
 SETTINGSWAIT:
-            Thread.Sleep(60000)
             If (Thread.CurrentThread.ThreadState And ThreadState.AbortRequested) <> 0 Then Exit Sub ' OnStop's abort, which Mono lets On Error Resume Next take
+            Thread.Sleep(60000)
         Loop
 PATHFOUND:
         Dim doc As New XmlDocument
