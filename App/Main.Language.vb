@@ -282,6 +282,8 @@ Partial Public Class Main
         ' Needs a selected item in tlvTemps. The file read is tPath plus that item's text plus
         ' ".amsse".
         If Me.tlvTemps.SelectedItems.Count > 0 Then Call DataService.LoadTemplate(tPath + Me.tlvTemps.SelectedItems(0).Text + ".amsse")
+        ' As after a load through tlvTemps, the load itself is no edit.
+        templateChanged = False
     End Sub
 
     ''' <summary>

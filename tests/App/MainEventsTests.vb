@@ -5,12 +5,20 @@
 Public Class MainEventsTests
     Implements IClassFixture(Of Closing)
 
-    ''' <summary>Shows Main as the start does, with queue.txt holding the given lines.</summary>
-    Private Shared Function Start(Optional queue As String = Nothing) As Main
+    ''' <summary>
+    ''' Shows Main as the start does, with queue.txt holding the given lines and a saved template
+    ''' (the English one, with that subject) for each of the given names.
+    ''' </summary>
+    Private Shared Function Start(Optional queue As String = Nothing, Optional templates As String() = Nothing) As Main
         Reset()
         Dim m As Main = Nothing
         Ui(Sub()
                If queue IsNot Nothing Then File.WriteAllText(Path.Combine(DataDir, "queue.txt"), queue)
+               Directory.CreateDirectory(Path.Combine(DataDir, "templates"))
+               For Each name In If(templates, {})
+                   File.WriteAllText(Path.Combine(DataDir, "templates", name & ".amsse"),
+                                     File.ReadAllText(Path.Combine(Bin, "templates", "simple-personalized-template-en.amsse")).Replace("Hello {First Name of the Recipient}", name))
+               Next
                m = My.MyProject.Forms.Main
                m.Show()
                ' An account is listed, so the start does not ask for one.
@@ -70,6 +78,18 @@ Public Class MainEventsTests
                ClickYes(m.bRemove)
                Assert.False(File.Exists(Path.Combine(temps, "Letter.amsse")))
                Assert.Equal(0, m.tlvTemps.Items.Count)
+           End Sub)
+
+        ' Started on saved templates and nothing edited, choosing another loads it, and neither
+        ' saves the one shown nor asks anything (a save would end at the size check here).
+        m = Start(templates:={"Alpha news", "Beta news"})
+        Ui(Sub()
+               Assert.False(Declarer.templateChanged)
+               Dim other As String = m.tlvTemps.Items.Cast(Of ListViewItem).First(Function(i) Not i.Selected AndAlso i.Text.EndsWith(" news")).Text
+               SelectRow(m.tlvTemps, other)
+               Assert.Equal(other, m.tbSubject.Text)
+               Assert.EndsWith(other, m.Text)
+               Assert.Empty(Shown)
            End Sub)
     End Sub
 
